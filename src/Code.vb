@@ -18,7 +18,6 @@ Friend Class Code
     Private m_running As Boolean
     Private m_error As InterpreterError
 
-    Private Declare Function GetTickCount Lib "kernel32" () As Integer
 
     Event Assign(ByVal name As String, ByVal Value As Object, ByRef accepted As Boolean)
     Event DebugClear()

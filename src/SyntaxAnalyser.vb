@@ -296,52 +296,52 @@ Friend Class SyntaxAnalyser
 				CallSMotCircle(False)
 			Case Symbol.Tokens.tokAInLoadTable
 				GetNextSymbol()
-				CallAInLoadTable(False)
+				CallAInLoadTable(True)
 			Case Symbol.Tokens.tokAInUseTable
 				GetNextSymbol()
-				CallAInUseTable(False)
+				CallAInUseTable(True)
 			Case Symbol.Tokens.tokAInTableUnit
 				GetNextSymbol()
-				CallAInTableUnit(False)
+				CallAInTableUnit(True)
 			Case Symbol.Tokens.tokRandBruch
 				GetNextSymbol()
-				CallRandBruch(False)
+				CallRandBruch(True)
 			Case Symbol.Tokens.tokRandGanz
 				GetNextSymbol()
-				CallRandGanz(False)
+				CallRandGanz(True)
 			Case Symbol.Tokens.tokGetSecond
 				GetNextSymbol()
-				CallGetSecond(False)
+				CallGetSecond(True)
 			Case Symbol.Tokens.tokGetMinute
 				GetNextSymbol()
-				CallGetMinute(False)
+				CallGetMinute(True)
 			Case Symbol.Tokens.tokGetHour
 				GetNextSymbol()
-				CallGetHour(False)
+				CallGetHour(True)
 			Case Symbol.Tokens.tokGetDay
 				GetNextSymbol()
-				CallGetDay(False)
+				CallGetDay(True)
 			Case Symbol.Tokens.tokGetMonth
 				GetNextSymbol()
-				CallGetMonth(False)
+				CallGetMonth(True)
 			Case Symbol.Tokens.tokGetYear
 				GetNextSymbol()
-				CallGetYear(False)
+				CallGetYear(True)
 			Case Symbol.Tokens.tokDInTimer
 				GetNextSymbol()
-				CallDInTimer(False)
+				CallDInTimer(True)
 			Case Symbol.Tokens.tokDInGatedTimer
 				GetNextSymbol()
-				CallDInGatedTimer(False)
+				CallDInGatedTimer(True)
 			Case Symbol.Tokens.tokKeyPressed
 				GetNextSymbol()
-				CallKeyPressed(False)
+				CallKeyPressed(True)
 			Case Symbol.Tokens.tokDInPeriodDuration
 				GetNextSymbol()
-				CallDInPeriodDuration(False)
+				CallDInPeriodDuration(True)
 			Case Symbol.Tokens.tokCountEdges
 				GetNextSymbol()
-				CallCountEdges(False)
+				CallCountEdges(True)
 			Case Symbol.Tokens.tokCountEdgesInTime
 				GetNextSymbol()
 				CallCountEdgesInTime(False)
@@ -357,20 +357,20 @@ Friend Class SyntaxAnalyser
 				CallDeleteFile(False)
 			Case Symbol.Tokens.tokExistFile
 				GetNextSymbol()
-				CallExistFile(False)
+				CallExistFile(True)
 			Case Symbol.Tokens.tokCreateWindow
 				GetNextSymbol()
-				callCreateWindow(False)
+				callCreateWindow(True)
 			Case Symbol.Tokens.tokChangeWindow
 				GetNextSymbol()
 				CallChangeWindow(False)
 
 			Case Symbol.Tokens.tokValString
 				GetNextSymbol()
-				CallValString(False)
+				CallValString(True)
 			Case Symbol.Tokens.tokSqr
 				GetNextSymbol()
-				CallSqr(False)
+				CallSqr(True)
 			Case Symbol.Tokens.tokDMot
 				GetNextSymbol()
 				CallDMot(False)
@@ -415,10 +415,10 @@ Friend Class SyntaxAnalyser
 							m_error.Raise(-2147221467, "Meldung", "Variable/Funktion '" & ident & "' nicht definiert", m_sym.Line, m_sym.Col, ident)
 						' For compound forms the current value goes on the stack before the
 						' right side, so the binary opcode sees the operands in source order.
-						' Example: i -= 3 emits PushVar i, the code for 3, opSub, PopVar i.
+						' Example: i -= 3 emits opPushVariable i, the code for 3, opSub, opAssign i.
 						If relOperation <> Symbol.Tokens.tokEq Then
 							' at not simple assignments, push the current variable onto the calculation-stack
-							m_code.Add(Code.Opcodes.opPushVar, ident)
+							m_code.Add(Code.Opcodes.opPushVariable, ident)
 						End If
 
 						GetNextSymbol()
@@ -442,7 +442,7 @@ Friend Class SyntaxAnalyser
 							Case Symbol.Tokens.tokModEq
 								m_code.Add(Code.Opcodes.opMod)
 						End Select
-						m_code.Add(Code.Opcodes.opPopVar, ident) ' assignment
+						m_code.Add(Code.Opcodes.opAssign, ident) ' assignment
 
 					Case Else ' it must be a function or sub call ...
 						' The call sites in Terminal push the function's result variable after
@@ -526,7 +526,7 @@ Friend Class SyntaxAnalyser
 					' external variables are already generated before (and filled with data by the host)
 				Else
 					m_symboltable.Allocate(m_sym.Text, Nothing, Identifier.IdentifierTypes.idVariable)
-					m_code.Add(Code.Opcodes.opPopVarDecl, m_sym.Text)
+					m_code.Add(Code.Opcodes.opAllocVar, m_sym.Text)
 				End If
 
 				' symbol after declaration
@@ -592,8 +592,8 @@ Friend Class SyntaxAnalyser
 			ident = m_symboltable.Allocate(name, Nothing, IIf(subs, Identifier.IdentifierTypes.idSub, Identifier.IdentifierTypes.idFunction))
 			' A variable named after the function is declared in the enclosing code, outside
 			' the function's scope. The body stores its result by assigning to this name, and
-			' Terminal reads it back with opPushVar after the call.
-			m_code.Add(Code.Opcodes.opPopVarDecl, name)
+			' Terminal reads it back with opPushVariable after the call.
+			m_code.Add(Code.Opcodes.opAllocVar, name)
 
 			' Place "jump around" code: the body of the function is skipped
 			' during normal program execution
@@ -702,7 +702,7 @@ Friend Class SyntaxAnalyser
 				Condition()
 
 				' assign the start value
-				m_code.Add(Code.Opcodes.opPopVar, ident)
+				m_code.Add(Code.Opcodes.opAssign, ident)
 
 				If m_sym.Token = Symbol.Tokens.tokTO Then
 					GetNextSymbol()
@@ -718,7 +718,7 @@ Friend Class SyntaxAnalyser
 						Condition()
 
 					Else ' Loops default to 1 
-						m_code.Add(Code.Opcodes.opPushConst, CType(1, Object))
+						m_code.Add(Code.Opcodes.opPushValue, CType(1, Object))
 					End If
 
 					' Exit address for 'EXIT FOR', fixed up at the end of the loop
@@ -739,14 +739,14 @@ Friend Class SyntaxAnalyser
 						m_error.Raise(-2147221468, "SyntaxAnalyser.FORStatement", "Expected: 'NEXT' at end of FOR-statement", m_sym.Line, m_sym.Col, m_sym.Text)
 					End If
 					' add Code to increase counter variable
-					m_code.Add(Code.Opcodes.opPushStackValue, CType(1, Object))
-					m_code.Add(Code.Opcodes.opPushVar, ident)
+					m_code.Add(Code.Opcodes.opPopWithIndexForNextStep, CType(1, Object))
+					m_code.Add(Code.Opcodes.opPushVariable, ident)
 					m_code.Add(Code.Opcodes.opAdd)
-					m_code.Add(Code.Opcodes.opPopVar, ident)
+					m_code.Add(Code.Opcodes.opAssign, ident)
 
 					' compare the control variable with the end value
-					m_code.Add(Code.Opcodes.opPushWithIndex, CType(2, Object))
-					m_code.Add(Code.Opcodes.opPushVar, ident) ' control variable
+					m_code.Add(Code.Opcodes.opPopWithIndex, CType(2, Object))
+					m_code.Add(Code.Opcodes.opPushVariable, ident) ' control variable
 					m_code.Add(Code.Opcodes.opCompareForNextStep)
 
 					' iterate again: jump back to the beginning of the loop body
@@ -1008,12 +1008,12 @@ Friend Class SyntaxAnalyser
 
 		If exitpatch.Count > 0 Then
 			exitpatch.Add(m_code.Add(Code.Opcodes.opJumpFalse)) ' The last False value
-			m_code.Add(Code.Opcodes.opPushConst, CType(True, Object))
+			m_code.Add(Code.Opcodes.opPushValue, CType(True, Object))
 			patch = m_code.Add(Code.Opcodes.opJump)
 			For i = 1 To CType(exitpatch.Count, Short)
 				m_code.FixUp(CType(exitpatch(i), Short), CType(m_code.EndOfCodePC + 1, Object))
 			Next i
-			m_code.Add(Code.Opcodes.opPushConst, CType(False, Object))
+			m_code.Add(Code.Opcodes.opPushValue, CType(False, Object))
 			m_code.FixUp(patch, CType(m_code.EndOfCodePC + 1, Object))
 		End If
 
@@ -1185,7 +1185,7 @@ Friend Class SyntaxAnalyser
 				m_code.Add(Code.Opcodes.opNot)
 			Case Symbol.Tokens.tokString, Symbol.Tokens.tokNumber
 
-				m_code.Add(Code.Opcodes.opPushConst, m_sym.Value)
+				m_code.Add(Code.Opcodes.opPushValue, m_sym.Value)
 				GetNextSymbol()
 			Case Symbol.Tokens.tokIdentifier
 				If m_optionExplicit = True And Not m_symboltable(m_sym.Text, False, 0) Then _
@@ -1200,58 +1200,58 @@ Friend Class SyntaxAnalyser
 					CallUserdefinedFunction(storeIDName)
 					' This is read after the opPopScope emitted by CallUserdefinedFunction.
 					' That is why the result variable must live outside the function's scope.
-					m_code.Add(Code.Opcodes.opPushVar, storeIDName)
+					m_code.Add(Code.Opcodes.opPushVariable, storeIDName)
 				ElseIf m_symboltable(m_sym.Text, False, 8) Then
 					' identifier is a sub-call
 					m_error.Raise(-2147221465, "SyntaxAnalyser Meldung", "Sub " & m_sym.Text & " kann nicht aufgerufen werden ", m_sym.Line, m_sym.Col, "")
 				Else
-					m_code.Add(Code.Opcodes.opPushVar, m_sym.Text)
+					m_code.Add(Code.Opcodes.opPushVariable, m_sym.Text)
 					GetNextSymbol()
 				End If
 			Case Symbol.Tokens.tokTrue
-				m_code.Add(Code.Opcodes.opPushConst, CType(True, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(True, Object))
 				GetNextSymbol()
 			Case Symbol.Tokens.tokFalse
-				m_code.Add(Code.Opcodes.opPushConst, CType(False, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(False, Object))
 				GetNextSymbol()
 			Case Symbol.Tokens.tokPI
-				m_code.Add(Code.Opcodes.opPushConst, CType(3.141592653589793, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(3.141592653589793, Object))
 				GetNextSymbol()
 
 			Case Symbol.Tokens.tokCrlf
-				m_code.Add(Code.Opcodes.opPushConst, CType(ControlChars.CrLf, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(ControlChars.CrLf, Object))
 				GetNextSymbol()
 
 			Case Symbol.Tokens.tokTab
-				m_code.Add(Code.Opcodes.opPushConst, CType(ControlChars.Tab, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(ControlChars.Tab, Object))
 				GetNextSymbol()
 
 			Case Symbol.Tokens.tokCr
-				m_code.Add(Code.Opcodes.opPushConst, CType(ControlChars.Cr, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(ControlChars.Cr, Object))
 				GetNextSymbol()
 
 			Case Symbol.Tokens.tokLf
-				m_code.Add(Code.Opcodes.opPushConst, CType(ControlChars.Lf, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(ControlChars.Lf, Object))
 				GetNextSymbol()
 			Case Symbol.Tokens.tokAbsolut
 				' These keywords compile to plain numbers, so at runtime Relativ and Off both
 				' push 0, and Left and On both push 1.
-				m_code.Add(Code.Opcodes.opPushConst, CType(-1, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(-1, Object))
 				GetNextSymbol()
 			Case Symbol.Tokens.tokRelativ
-				m_code.Add(Code.Opcodes.opPushConst, CType(0, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(0, Object))
 				GetNextSymbol()
 			Case Symbol.Tokens.tokLeft
-				m_code.Add(Code.Opcodes.opPushConst, CType(1, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(1, Object))
 				GetNextSymbol()
 			Case Symbol.Tokens.tokRight
-				m_code.Add(Code.Opcodes.opPushConst, CType(2, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(2, Object))
 				GetNextSymbol()
 			Case Symbol.Tokens.tokOff
-				m_code.Add(Code.Opcodes.opPushConst, CType(0, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(0, Object))
 				GetNextSymbol()
 			Case Symbol.Tokens.tokOn
-				m_code.Add(Code.Opcodes.opPushConst, CType(1, Object))
+				m_code.Add(Code.Opcodes.opPushValue, CType(1, Object))
 				GetNextSymbol()
 			Case _
 				Symbol.Tokens.tokMsgbox, _
@@ -1587,7 +1587,7 @@ Friend Class SyntaxAnalyser
 		' 20) pushes 10, 20, 200, 200, "Überschrift", 12, "Wert".
 		If m_sym.Token = Symbol.Tokens.tokcomma Or m_sym.Token = Symbol.Tokens.tokStatementDelimiter _
 			 Or m_sym.Token = Symbol.Tokens.tokEOF Or m_sym.Token = Symbol.Tokens.tokRightParent Then
-			m_code.Add(Code.Opcodes.opPushConst, Default_Renamed)
+			m_code.Add(Code.Opcodes.opPushValue, Default_Renamed)
 		Else
 			Condition()
 		End If
@@ -1654,8 +1654,8 @@ Friend Class SyntaxAnalyser
 		' NOTE: There should be just as many actual parameters in the stack as
 		'       there are formal parameters to bind them to!
 		For i = function_id.formalParameters.Count To 1 Step -1
-			m_code.Add(Code.Opcodes.opPopVarDecl, function_id.formalParameters(i)) ' declare local variable
-			m_code.Add(Code.Opcodes.opPopVar, function_id.formalParameters(i)) ' assign the actual parameter
+			m_code.Add(Code.Opcodes.opAllocVar, function_id.formalParameters(i)) ' declare local variable
+			m_code.Add(Code.Opcodes.opAssign, function_id.formalParameters(i)) ' assign the actual parameter
 		Next i
 
 		' If necessary, get the trailing right parent symbol prior to any jump away
@@ -1669,7 +1669,7 @@ Friend Class SyntaxAnalyser
 
 		' Now go to the code for the function, which will return at runtime (see
 		' code generated at the end of each function at GenerateEndFunctionCode)
-		m_code.Add(Code.Opcodes.opCallSubroutine, function_id.address)
+		m_code.Add(Code.Opcodes.opCall, function_id.address)
 
 		' When calling a sub/function, the environment (called variables and parameters)
 		' can not be popped from the stack because of recursive calls of a function
@@ -1697,21 +1697,21 @@ Friend Class SyntaxAnalyser
 		varname = "LocalBreakVariable"
 		' The scope of a function is local
 		m_symboltable.Allocate(varname, Nothing, Identifier.IdentifierTypes.idVariable)
-		m_code.Add(Code.Opcodes.opPopVarDecl, varname) ' Map from result stack to local variable
+		m_code.Add(Code.Opcodes.opAllocVar, varname) ' declare the local variable
 
 		ActualOptionalParameter(0)                      ' SUL = 0 oder 1 wenn die unterkapelle Mask ausgelsen werden soll.
 
-		m_code.Add(Code.Opcodes.opPopVar, varname)
+		m_code.Add(Code.Opcodes.opAssign, varname)
 
 
 		' Add:                            counter value
-		m_code.Add(Code.Opcodes.opPushVar, varname)
+		m_code.Add(Code.Opcodes.opPushVariable, varname)
 		' The duration is added to the current timer value, so the variable now holds the end
 		' time.
 		CallGetTimer(False)
 		m_code.Add(Code.Opcodes.opAdd)
 		' and pop into the end time variable
-		m_code.Add(Code.Opcodes.opPopVar, varname)
+		m_code.Add(Code.Opcodes.opAssign, varname)
 
 
 		' Start of DoWhile loop
@@ -1719,7 +1719,7 @@ Friend Class SyntaxAnalyser
 		jumpOutPC = (m_code.EndOfCodePC + 1)
 
 
-		m_code.Add(Code.Opcodes.opPushVar, varname) ' end time variable 
+		m_code.Add(Code.Opcodes.opPushVariable, varname) ' end time variable 
 		CallGetTimer(False)
 		' The loop runs while the end time is still at or above the current timer value. Once
 		' the timer passes it, the opJumpFalse leaves the loop.

@@ -73,6 +73,7 @@ Friend Class frmBefehlTool
         Dim lex As New LexicalAnalyser
         Dim Zaehler As Integer
         Zaehler = 0
+        OpenWindows = OpenWindows Or ProParam.ProgrammierFenster
 
 		' Each ReDim Preserve sets the upper bound to exactly Zaehler. A second run of Load
 		' therefore cuts the array back to one element and rebuilds it from index 0, so reopening
@@ -681,5 +682,6 @@ Friend Class frmBefehlTool
     Private Sub frmBefehlTool_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The check mark is cleared only while LastActiveChildWindow is above zero.
         If LastActiveChildWindow > 0 Then mdiObrivoMain.mnuWinProgHelp.Checked = False
+        OpenWindows = OpenWindows And Not ProParam.ProgrammierFenster
     End Sub
 End Class

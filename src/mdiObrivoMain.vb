@@ -1002,6 +1002,25 @@ InterpreterError:
         End If
     End Sub
     ''' <summary>
+    ''' Names in ToolTip1 the dialog that a click opens in the panel zone under the mouse, by the
+    ''' same zones as picInterface_MouseDown.
+    ''' </summary>
+    Private Sub picInterface_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+        Dim Hinweis As String = ""
+        If eventArgs.Y < 144 Then
+            Hinweis = "Digitale Ausgänge"
+        ElseIf eventArgs.Y < 144 + (6 * 8) Then
+            Hinweis = "Analoge Ausgänge"
+        ElseIf eventArgs.Y < 144 + (24 * 8) Then
+            Hinweis = "Digitale Eingänge"
+        ElseIf eventArgs.Y < 144 + (30 * 8) Then
+            Hinweis = "Analoge Eingänge"
+        ElseIf eventArgs.Y >= 144 + (36 * 8) Then
+            Hinweis = "Schrittmotoren"
+        End If
+        If ToolTip1.GetToolTip(picInterface) <> Hinweis Then ToolTip1.SetToolTip(picInterface, Hinweis)
+    End Sub
+    ''' <summary>
     ''' Prints one page and keeps what is left. MeasureString uses the same font, box and format as
     ''' DrawString, so charsFitted matches what was drawn. Example: with 3000 characters and 1200
     ''' fitting, 1800 remain and HasMorePages stays True. strToPrint is empty after the last page,
@@ -1015,7 +1034,7 @@ InterpreterError:
         ' PageNumber only ever goes up here; it is never reset in this handler.
         PageNumber = PageNumber + 1
 
-        If (Header) Then e.Graphics.DrawString("Datum: " & Now.Date.Day & "." & Now.Date.Month & "." & Now.Date.Year & " Datei: " + ChildEditor(ActiveChildWindow).Text, New Font("Arial", 10), System.Drawing.Brushes.Gray, 95, 70)
+        If (Header) Then e.Graphics.DrawString("Datum: " & Now.Date.Day & "." & Now.Date.Month & "." & Now.Date.Year & " Datei: " + Me.ActiveMdiChild.Text, New Font("Arial", 10), System.Drawing.Brushes.Gray, 95, 70)
         e.Graphics.DrawString(strToPrint, myFont, Brushes.Black, e.MarginBounds, StringFormat.GenericTypographic)
 
         ' only if Footer then begin

@@ -299,6 +299,7 @@ Dim i As Short
 Dim ColData() As String
 
     AInTableKeyPressed = False
+    frmUmrechnungsTabelle.DataGridView1.Rows.Clear()
     For i = 0 To 255
         If Table.RichtwertDirty(i) Then
             ColData = New String() {i.ToString(), "entspricht", Table.Richtwerte(i), True}

@@ -61,12 +61,8 @@ Module modObrivo
 	Declare Function MoveToEx Lib "gdi32" (ByVal HDc As Integer, ByVal X As Integer, ByVal Y As Integer, ByVal Nichts As Integer) As Integer
 	Declare Function Arc Lib "gdi32" (ByVal HDc As Integer, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer, ByVal X3 As Integer, ByVal Y3 As Integer, ByVal X4 As Integer, ByVal Y4 As Integer) As Integer
 
-	Declare Function GetTickCount Lib "kernel32" () As Integer
-	Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-	Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 
 	Declare Function ShowScrollBar Lib "user32" (ByVal hwnd As Integer, ByVal wBar As Integer, ByVal bShow As Integer) As Integer
-	Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hWnd As IntPtr, ByVal Msg As UInteger, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
 	Declare Sub SetWindowPos Lib "user32" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal X As Integer, ByVal Y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer)
 #End Region
 
@@ -202,6 +198,27 @@ Module modObrivo
 	Public OnlineModus As Short	 '  1 = mit, 0 = ohne Hardware-Anbindung
 	Public InitOnlineModus As Short	 '  1 = mit, 0 = ohne Hardware-Anbindung
 	Public OpenWindows As Integer
+
+	''' <summary>
+	''' Values of OnlineModus: -1 with the controller attached, 0 without.
+	''' </summary>
+	Public Enum ModeType As Short
+		OFFLINEMODUS = 0
+		ONLINEMODUS = -1
+	End Enum
+
+	''' <summary>
+	''' OpenWindows bit of the programming help (frmBefehlTool). While it is set, a pin click on the
+	''' panel does not switch the output.
+	''' </summary>
+	Public Enum ProParam
+		ProgrammierFenster = &H800
+	End Enum
+
+	''' <summary>
+	''' Index of "DIGITALAUSGANG " in Befehle, the command a pin click sends.
+	''' </summary>
+	Public Const TOR As Short = 0
 	Public ChangeFlag As Boolean
 	Public LastActiveChildWindow As Short
 	Public ActiveChildWindow As Short
@@ -757,7 +774,7 @@ UScheiss:
 
 	Public Function OBRIVOBefehlGetDay() As Short
 		System.Windows.Forms.Application.DoEvents()
-		OBRIVOBefehlGetDay = CShort(Day(Now))
+		OBRIVOBefehlGetDay = CShort(Microsoft.VisualBasic.Day(Now))
 	End Function
 
 	''' <summary>
@@ -1185,8 +1202,8 @@ UScheiss:
 			frmDigiOut.Enabled = True
 			'Neutralsetzen der Ausgänge
 			For Pin = 0 To 15
-				If frmDigiOut.Check1.Item(Pin) Is Nothing = False Then
-					frmDigiOut.Check1.Item(Pin).CheckState = CheckState.Unchecked
+				If frmDigiOut.Check1(Pin) Is Nothing = False Then
+					frmDigiOut.Check1(Pin).CheckState = CheckState.Unchecked
 				End If
 				PinDA(Pin) = False
 			Next Pin
@@ -1204,8 +1221,8 @@ UScheiss:
 			For Pin = 0 To 3
 				' Analog output values are shown in Text1 elements 4..7, one for each of the
 				' channels 1..4.
-				If frmAnaOut.Text1.Item(Pin + 4) Is Nothing = False Then
-					frmAnaOut.Text1.Item(Pin + 4).Text = CStr(0)
+				If frmAnaOut.Text1(Pin + 4) Is Nothing = False Then
+					frmAnaOut.Text1(Pin + 4).Text = CStr(0)
 				End If
 				PinAA(Pin) = False
 			Next Pin
@@ -2637,6 +2654,7 @@ DateiScheiss:
 		If InitUseAutoIndent = 0 Then InitUseAutoIndent = False Else InitUseAutoIndent = True
 		UseAutoIndent = InitUseAutoIndent
 
+		wert = "1"
 		GetPrivateIniString(Beginn, Abteilung, "ProgrammierHilfeFenster", "", wert)
 		DummyValue = CShort(Int(Val(wert)))
 		If DummyValue = 1 Then
@@ -2650,6 +2668,7 @@ DateiScheiss:
 		Abteilung = "RecentFiles"	 '  letzte geöffnete Dateien
 		For dummy = 0 To (RecentFiles.Length - 1)
 			RecentFiles(dummy) = "Kein Eintrag"
+			wert = RecentFiles(dummy)
 			GetPrivateIniString(Beginn, Abteilung, "RecentFile" & dummy, "", wert)
 			' An entry read as "0" or "-1" keeps the placeholder text.
 			If (wert.Equals("0") = False) And (wert.Equals("-1") = False) Then

@@ -54,7 +54,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Fehler ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Datei ähnelt.
         '''</summary>
         Friend ReadOnly Property str1() As String
             Get
@@ -63,7 +63,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Nullabgleich konnte nicht gestartet werden. ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Hilfe ähnelt.
         '''</summary>
         Friend ReadOnly Property str100() As String
             Get
@@ -72,7 +72,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Zurück ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Hilfe ähnelt.
         '''</summary>
         Friend ReadOnly Property str101() As String
             Get
@@ -81,7 +81,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Lagewinkel: ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Version ähnelt.
         '''</summary>
         Friend ReadOnly Property str102() As String
             Get
@@ -90,7 +90,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Offline ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Neu ähnelt.
         '''</summary>
         Friend ReadOnly Property str2() As String
             Get
@@ -99,7 +99,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Obrivo in Offline- bzw. Online Modus stellen... ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Bearbeiten ähnelt.
         '''</summary>
         Friend ReadOnly Property str20() As String
             Get
@@ -108,7 +108,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Verbindungsaufbau zu Obrivo... ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Rückgängig ähnelt.
         '''</summary>
         Friend ReadOnly Property str21() As String
             Get
@@ -117,7 +117,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die OK ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Ausschneiden ähnelt.
         '''</summary>
         Friend ReadOnly Property str22() As String
             Get
@@ -126,7 +126,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Schnittstellenparameter ändern... ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Kopieren ähnelt.
         '''</summary>
         Friend ReadOnly Property str23() As String
             Get
@@ -135,7 +135,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Generelle Schnittstellenparameter... ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Einfügen ähnelt.
         '''</summary>
         Friend ReadOnly Property str24() As String
             Get
@@ -144,7 +144,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Nullabgleich durchführen... ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Löschen ähnelt.
         '''</summary>
         Friend ReadOnly Property str25() As String
             Get
@@ -153,7 +153,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Kalibrierung wird durchgeführt. ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die Alles &amp;markieren ähnelt.
         '''</summary>
         Friend ReadOnly Property str26() As String
             Get
@@ -162,7 +162,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Errechneter Werte Auswahl ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die Ö&amp;ffnen... ähnelt.
         '''</summary>
         Friend ReadOnly Property str3() As String
             Get
@@ -171,7 +171,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Referenz-Wert(e) eingeben ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die Analoge Eingänge ähnelt.
         '''</summary>
         Friend ReadOnly Property str300() As String
             Get
@@ -225,7 +225,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Einstellungen ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Speichern ähnelt.
         '''</summary>
         Friend ReadOnly Property str4() As String
             Get
@@ -234,7 +234,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Extras ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Ausführen ähnelt.
         '''</summary>
         Friend ReadOnly Property str40() As String
             Get
@@ -243,7 +243,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Parallelmessung mit ProFi3 ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Programm prüfen ähnelt.
         '''</summary>
         Friend ReadOnly Property str41() As String
             Get
@@ -252,7 +252,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Sensibilität: ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Start ähnelt.
         '''</summary>
         Friend ReadOnly Property str42() As String
             Get
@@ -261,7 +261,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Aus ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die S&amp;top   ESC ähnelt.
         '''</summary>
         Friend ReadOnly Property str43() As String
             Get
@@ -270,7 +270,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Hilfe ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die Speichern &amp;unter... ähnelt.
         '''</summary>
         Friend ReadOnly Property str5() As String
             Get
@@ -279,7 +279,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Über Obrivo ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Drucken ähnelt.
         '''</summary>
         Friend ReadOnly Property str6() As String
             Get
@@ -288,7 +288,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Übergabe des manuellen Pinzettenabgleichs: ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Parameter ähnelt.
         '''</summary>
         Friend ReadOnly Property str60() As String
             Get
@@ -297,7 +297,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Manueller Pinzetten Abgleich ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Schnittstelle... ähnelt.
         '''</summary>
         Friend ReadOnly Property str61() As String
             Get
@@ -306,7 +306,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Bitte Parallelmessung einschalten ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Editor... ähnelt.
         '''</summary>
         Friend ReadOnly Property str62() As String
             Get
@@ -315,7 +315,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Kalibrierung übernommen ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Farben... ähnelt.
         '''</summary>
         Friend ReadOnly Property str63() As String
             Get
@@ -324,7 +324,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Datenbank Auswahl ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Test... ähnelt.
         '''</summary>
         Friend ReadOnly Property str64() As String
             Get
@@ -333,7 +333,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Kein Pyrometer ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Beenden ähnelt.
         '''</summary>
         Friend ReadOnly Property str7() As String
             Get
@@ -342,7 +342,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Kein Pyrometer ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Fenster ähnelt.
         '''</summary>
         Friend ReadOnly Property str80() As String
             Get
@@ -351,7 +351,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Keine Messeinsätze gesetzt ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Nebeneinander ähnelt.
         '''</summary>
         Friend ReadOnly Property str81() As String
             Get
@@ -360,7 +360,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Linkes IR-Pyrometer ausgewählt ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die &amp;Untereinander ähnelt.
         '''</summary>
         Friend ReadOnly Property str82() As String
             Get
@@ -369,7 +369,7 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Sucht eine lokalisierte Zeichenfolge, die Rechtes IR-Pyrometer ausgewählt ähnelt.
+        '''  Sucht eine lokalisierte Zeichenfolge, die Ü&amp;berlappend ähnelt.
         '''</summary>
         Friend ReadOnly Property str83() As String
             Get

@@ -1,0 +1,102 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Threading
+Imports Obrivo
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's own main window on one UI thread, as My.Application does, with its settings
+''' folder in a temporary folder. Message boxes that the program shows are closed and recorded.
+''' </summary>
+Friend Module Programm
+
+    Private ReadOnly Auftraege As New BlockingCollection(Of Action)
+    Private WithEvents Waechter As Timer
+    Public ReadOnly Meldungen As New List(Of String)
+    Public ReadOnly EinstellungsOrdner As String = Path.Combine(Path.GetTempPath(), "obrivo-test-" & Process.GetCurrentProcess().Id)
+    Private Gestartet As Boolean
+
+    Sub New()
+        Dim Faden As New Thread(Sub()
+                                    For Each Auftrag As Action In Auftraege.GetConsumingEnumerable()
+                                        Auftrag()
+                                    Next
+                                End Sub)
+        Faden.SetApartmentState(ApartmentState.STA)
+        Faden.IsBackground = True
+        Faden.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Runs a step on the UI thread and waits for it. The first call starts the main window.
+    ''' </summary>
+    Public Sub Ui(ByVal Schritt As Action)
+        Dim Fehler As Exception = Nothing
+        Using Fertig As New ManualResetEventSlim
+            Auftraege.Add(Sub()
+                              Try
+                                  If Not Gestartet Then Starten()
+                                  Schritt()
+                                  Application.DoEvents()
+                              Catch ex As Exception
+                                  Fehler = ex
+                              End Try
+                              Fertig.Set()
+                          End Sub)
+            Fertig.Wait()
+        End Using
+        If Fehler IsNot Nothing Then Throw New Exception(Fehler.Message, Fehler)
+    End Sub
+
+    Public Function Ui(Of T)(ByVal Schritt As Func(Of T)) As T
+        Dim Ergebnis As T
+        Ui(Sub() Ergebnis = Schritt())
+        Return Ergebnis
+    End Function
+
+    Public ReadOnly Property Haupt As mdiObrivoMain
+        Get
+            Return Global.Obrivo.My.MyProject.Forms.mdiObrivoMain
+        End Get
+    End Property
+
+    Public ReadOnly Property IniDatei As String
+        Get
+            Return Path.Combine(EinstellungsOrdner, "obrivo", "Obrivo.ini")
+        End Get
+    End Property
+
+    Private Sub Starten()
+        Gestartet = True
+        Directory.CreateDirectory(EinstellungsOrdner)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", EinstellungsOrdner)
+        Waechter = New Timer With {.Interval = 100}
+        Waechter.Start()
+        Haupt.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Closes every message box the program shows and keeps its text in Meldungen.
+    ''' </summary>
+    Private Sub Waechter_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Waechter.Tick
+        For Each Fenster As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Fenster.GetType().Name = "MessageBoxForm" Then
+                Dim Feld As FieldInfo = Fenster.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                Meldungen.Add(If(Feld Is Nothing, Fenster.Text, CStr(Feld.GetValue(Fenster))))
+                Fenster.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Opens a new editor through Datei/Neu and puts the script into it.
+    ''' </summary>
+    Public Function NeuesSkript(ByVal Skript As String) As frmEdit
+        Haupt.mnuFileNew.PerformClick()
+        Dim Editor As frmEdit = CType(Haupt.ActiveMdiChild, frmEdit)
+        Editor.rtbEdit.Text = Skript
+        Return Editor
+    End Function
+
+End Module
