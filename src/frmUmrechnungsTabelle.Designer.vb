@@ -206,10 +206,8 @@ Partial Class frmUmrechnungsTabelle
 		'
 		'Column4
 		'
-		Me.Column4.FalseValue = "False"
 		Me.Column4.HeaderText = "gesetzt"
 		Me.Column4.Name = "Column4"
-		Me.Column4.TrueValue = "True"
 		Me.Column4.Width = 60
 		'
 		'DataGridView1

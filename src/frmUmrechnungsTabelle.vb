@@ -40,6 +40,12 @@ Friend Class frmUmrechnungsTabelle
 			Option1.Checked = True
 		End If
 		FillTable()
+		' FillTable writes the flag as text, which the check box column shows only as Boolean under Mono, and
+		' "0.000" for unset entries, which is no number in every culture (e.g. de-DE).
+		For Each Zeile As DataGridViewRow In DataGridView1.Rows
+			Zeile.Cells(3).Value = CBool(Zeile.Cells(3).Value)
+			If Not Zeile.Cells(3).Value Then Zeile.Cells(2).Value = CStr(0.0)
+		Next
 	End Sub
 
 	''' <summary>
@@ -166,7 +172,7 @@ Friend Class frmUmrechnungsTabelle
 		AlterWert = CStr(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
 	End Sub
 	Private Sub DataGridView1_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-		If e.ColumnIndex = 2 AndAlso CStr(DataGridView1.Rows(e.RowIndex).Cells(2).Value) <> AlterWert Then DataGridView1.Rows(e.RowIndex).Cells(3).Value = "True"
+		If e.ColumnIndex = 2 AndAlso CStr(DataGridView1.Rows(e.RowIndex).Cells(2).Value) <> AlterWert Then DataGridView1.Rows(e.RowIndex).Cells(3).Value = True
 	End Sub
 
 	''' <summary>

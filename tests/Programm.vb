@@ -12,7 +12,7 @@ Imports Obrivo
 Friend Module Programm
 
     Private ReadOnly Auftraege As New BlockingCollection(Of Action)
-    Private WithEvents Waechter As Timer
+    Private WithEvents Waechter As System.Windows.Forms.Timer
     Public ReadOnly Meldungen As New List(Of String)
     Public ReadOnly EinstellungsOrdner As String = Path.Combine(Path.GetTempPath(), "obrivo-test-" & Process.GetCurrentProcess().Id)
     Private Gestartet As Boolean
@@ -61,6 +61,12 @@ Friend Module Programm
         End Get
     End Property
 
+    Public ReadOnly Property Debug As frmDebug
+        Get
+            Return Global.Obrivo.My.MyProject.Forms.frmDebug
+        End Get
+    End Property
+
     Public ReadOnly Property IniDatei As String
         Get
             Return Path.Combine(EinstellungsOrdner, "obrivo", "Obrivo.ini")
@@ -71,7 +77,7 @@ Friend Module Programm
         Gestartet = True
         Directory.CreateDirectory(EinstellungsOrdner)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", EinstellungsOrdner)
-        Waechter = New Timer With {.Interval = 100}
+        Waechter = New System.Windows.Forms.Timer With {.Interval = 100}
         Waechter.Start()
         Haupt.Show()
     End Sub

@@ -1,0 +1,97 @@
+Imports Obrivo
+
+Public Class SkriptTests
+
+    ''' <summary>
+    ''' Opens the script as a .cbp file in a new editor, as Datei/Öffnen does.
+    ''' </summary>
+    Friend Shared Sub SkriptOeffnen(ByVal Skript As String)
+        Dim Datei As String = Path.Combine(EinstellungsOrdner, "test.cbp")
+        File.WriteAllText(Datei, Skript.Replace(vbLf, vbCrLf))
+        Dim Fehler As Short
+        LoadFile(Datei, "test.cbp", Fehler)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the active editor's script with Ausführen/Start and returns the debug window's lines.
+    ''' </summary>
+    Friend Shared Function Starten() As String()
+        Meldungen.Clear()
+        Debug.DebugClear()
+        Haupt.mnuRunExecute_Click(Nothing, EventArgs.Empty)
+        Return Debug.Text1.Lines.Where(Function(z) z <> "").ToArray()
+    End Function
+
+    <Fact>
+    Public Sub SkriptLaeuftUndSchreibtInsDebugFenster()
+        Dim Zeilen As String() = Ui(Function()
+                                        SkriptOeffnen(
+"CONST Gruss = ""Hallo""
+DIM i, s, n
+FUNCTION Fak(k)
+  IF k <= 1 THEN
+    Fak = 1
+  ELSE
+    Fak = k * Fak(k - 1)
+  ENDIF
+ENDFUNCTION
+s = """"
+FOR i = 3 TO 1 STEP -1
+  s = s & i
+NEXT
+FOR i = 1 TO 2
+  s = s & ""-"" & i
+NEXT
+PRINT Gruss & "" "" & s
+n = 0
+DO
+  n = n + 1
+LOOP UNTIL n >= 4
+IF n = 3 THEN
+  PRINT ""drei""
+ELSEIF n = 4 THEN
+  PRINT ""vier""
+ELSE
+  PRINT ""anders""
+ENDIF
+PRINT Fak(5)
+")
+                                        Return Starten()
+                                    End Function)
+        Assert.Empty(Meldungen)
+        Assert.Equal({"Hallo 321-1-2", "vier", "120"}, Zeilen)
+    End Sub
+
+    <Fact>
+    Public Sub OffeneKlammerMeldetZeileUndSpalte()
+        Ui(Sub()
+               SkriptOeffnen("DIM a" & vbLf & "a = (1 + 2" & vbLf)
+               Meldungen.Clear()
+               Haupt.mnuRunSyntaxCheck_Click(Nothing, EventArgs.Empty)
+           End Sub)
+        Dim Meldung As String = Assert.Single(Meldungen)
+        Assert.Contains("Zeile 2", Meldung)
+        Assert.Contains(")", Meldung)
+    End Sub
+
+    <Fact>
+    Public Sub StopBrichtAbUndDerNaechsteLaufGeht()
+        Dim Zeilen As String() = Ui(Function()
+                                        SkriptOeffnen("DIM n" & vbLf & "n = 0" & vbLf & "DO" & vbLf & "n = n + 1" & vbLf & "LOOP WHILE TRUE" & vbLf)
+                                        Dim Stopp As New System.Windows.Forms.Timer With {.Interval = 300}
+                                        AddHandler Stopp.Tick, Sub()
+                                                                   Stopp.Stop()
+                                                                   Haupt.mnuRunStop_Click(Nothing, EventArgs.Empty)
+                                                               End Sub
+                                        Stopp.Start()
+                                        Starten()
+                                        Assert.Equal({"Programm wurde abgebrochen !"}, Meldungen)
+                                        Dim Editor As frmEdit = CType(Haupt.ActiveMdiChild, frmEdit)
+                                        Editor.rtbEdit.Text = "PRINT 6 * 7" & vbLf
+                                        Return Starten()
+                                    End Function)
+        Assert.Empty(Meldungen)
+        Assert.Equal({"42"}, Zeilen)
+    End Sub
+
+End Class
