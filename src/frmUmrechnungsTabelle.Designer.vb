@@ -199,6 +199,7 @@ Partial Class frmUmrechnungsTabelle
 		'
 		'Column3
 		'
+		Me.Column3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
 		Me.Column3.HeaderText = "Wert"
 		Me.Column3.Name = "Column3"
 		Me.Column3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable

@@ -14,6 +14,10 @@ Friend Module Programm
     Private ReadOnly Auftraege As New BlockingCollection(Of Action)
     Private WithEvents Waechter As System.Windows.Forms.Timer
     Public ReadOnly Meldungen As New List(Of String)
+    ''' <summary>
+    ''' Answers the next common dialog (colour, file) that the program opens, then is cleared.
+    ''' </summary>
+    Public Dialogantwort As Action(Of Form)
     Public ReadOnly EinstellungsOrdner As String = Path.Combine(Path.GetTempPath(), "obrivo-test-" & Process.GetCurrentProcess().Id)
     Private Gestartet As Boolean
 
@@ -67,6 +71,13 @@ Friend Module Programm
         End Get
     End Property
 
+    ''' <summary>
+    ''' The default instance of a form. My.Forms is kept per thread, so call this on the UI thread.
+    ''' </summary>
+    Public Function Formular(Of T As Form)() As T
+        Return CType(GetType(Global.Obrivo.My.MyProject.MyForms).GetProperty(GetType(T).Name).GetValue(Global.Obrivo.My.MyProject.Forms), T)
+    End Function
+
     Public ReadOnly Property IniDatei As String
         Get
             Return Path.Combine(EinstellungsOrdner, "obrivo", "Obrivo.ini")
@@ -79,6 +90,8 @@ Friend Module Programm
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", EinstellungsOrdner)
         Waechter = New System.Windows.Forms.Timer With {.Interval = 100}
         Waechter.Start()
+        ' Started without file arguments, not with the test host's.
+        GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Global.Obrivo.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(New String() {}))
         Haupt.Show()
     End Sub
 
@@ -91,6 +104,10 @@ Friend Module Programm
                 Dim Feld As FieldInfo = Fenster.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Meldungen.Add(If(Feld Is Nothing, Fenster.Text, CStr(Feld.GetValue(Fenster))))
                 Fenster.Close()
+            ElseIf Fenster.GetType().DeclaringType Is GetType(CommonDialog) AndAlso Dialogantwort IsNot Nothing Then
+                Dim Antwort As Action(Of Form) = Dialogantwort
+                Dialogantwort = Nothing
+                Antwort(Fenster)
             End If
         Next
     End Sub
