@@ -54,3 +54,58 @@ Public Class FormularTests
     End Sub
 
 End Class
+
+Public Class PinFeldTests
+
+    <Fact>
+    Public Sub SchrittmotorDatenAusDemPinFeldSpeichern()
+        Try
+            Ui(Sub()
+                   Klick(Haupt.picInterface, 20, 440)
+                   Dim SMot As frmSMot = Formular(Of frmSMot)()
+                   Assert.True(SMot.Visible)
+                   SMot.txtHomeWertX.Text = "20000"
+                   SMot.Command1_1.PerformClick()
+               End Sub)
+            Assert.Equal(20000, Ui(Function() KommunikationsParameter.HomeWertX))
+            Assert.Contains("MaxSMot1= 20000", File.ReadAllText(IniDatei))
+        Finally
+            Ui(Sub()
+                   KommunikationsParameter.HomeWertX = 30000
+                   SaveIniFile()
+               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DigitaleAusgaengeSchaltenUndZuruecksetzen()
+        Dim Nach As Boolean() = Ui(Function()
+                                       Klick(Haupt.picInterface, 20, 60)
+                                       Dim DigiOut As frmDigiOut = Formular(Of frmDigiOut)()
+                                       Klick(DigiOut.Check1(0))
+                                       Klick(DigiOut.Check1(15))
+                                       Assert.Equal("DOUTS ""1000 0000 0000 0001""", DigiOut.Text2.Text)
+                                       DigiOut.Command2.PerformClick()
+                                       Dim Geschaltet As Boolean() = CType(PinDA.Clone(), Boolean())
+                                       DigiOut.Command4.PerformClick()
+                                       Assert.False(DigiOut.Check1(0).Checked)
+                                       DigiOut.Command3.PerformClick()
+                                       Return Geschaltet
+                                   End Function)
+        Assert.Equal(Enumerable.Range(0, 16).Select(Function(i) i = 0 OrElse i = 15), Nach.Take(16))
+        Assert.Empty(Meldungen)
+    End Sub
+
+    <Fact>
+    Public Sub ProgrammstartSchliesstOffeneDialoge()
+        Dim Offen As Boolean = Ui(Function()
+                                      Dim SonderFunk As frmSonderFunk = Formular(Of frmSonderFunk)()
+                                      SonderFunk.Show(Haupt)
+                                      SkriptTests.SkriptOeffnen("PRINT 1" & vbLf)
+                                      SkriptTests.Starten()
+                                      Return SonderFunk.Visible OrElse (OpenWindows And &H100) <> 0
+                                  End Function)
+        Assert.False(Offen)
+    End Sub
+
+End Class

@@ -113,6 +113,15 @@ Friend Module Programm
     End Sub
 
     ''' <summary>
+    ''' A mouse click as the user makes it: the control's own OnMouseDown and OnClick.
+    ''' </summary>
+    Public Sub Klick(ByVal Element As Control, Optional ByVal X As Integer = 1, Optional ByVal Y As Integer = 1)
+        Dim Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(Element, {New MouseEventArgs(MouseButtons.Left, 1, X, Y, 0)})
+        Element.GetType().GetMethod("OnClick", Flags, Nothing, {GetType(EventArgs)}, Nothing).Invoke(Element, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
     ''' Opens a new editor through Datei/Neu and puts the script into it.
     ''' </summary>
     Public Function NeuesSkript(ByVal Skript As String) As frmEdit
