@@ -2125,7 +2125,7 @@ Public MustInherit Class AbstraktKommunikation
     ''' DrehWinkel is in degrees, clamped to 0..9999 and converted to radians. Speed is clamped to
     ''' 0..1000. A centre at 0,0 becomes 1,0, so the radius is never zero.
     ''' </summary>
-    Public Sub XYCircle(ByVal MittelPunktA As Integer, ByVal MittelPunktB As Integer, ByVal DrehSinn As Integer, ByVal DrehWinkel As Double, ByVal Speed As Integer, ByVal ErrorCode As Integer)
+    Public Sub XYCircle(ByVal MittelPunktA As Integer, ByVal MittelPunktB As Integer, ByVal DrehSinn As Integer, ByVal DrehWinkel As Double, ByVal Speed As Integer, ByRef ErrorCode As Integer)
         Dim RetCode As Integer
 
         ErrorCode = 0

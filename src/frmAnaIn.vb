@@ -46,7 +46,7 @@ Friend Class frmAnaIn
 			frmUmrechnung.ShowDialog()
 		ElseIf CheckBox(Index).CheckState = System.Windows.Forms.CheckState.Unchecked And CheckBox(Index).Visible Then 
 			AInUmrechnungZuweisungMode = 1
-			AInUseUmrechnung(AktAIn) = False
+			AInUseUmrechnung(Index) = False
 			Buttons(Index).Enabled = False
 			Textboxes2(Index).Text = ""
 			Textboxes2(Index).Enabled = False

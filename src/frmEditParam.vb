@@ -47,8 +47,7 @@ Friend Class frmEditParam
 		CommonDialog1Color.AllowFullOpen = False
 		' The dialog is shared with the comment button and keeps its Color, so it opens on the
 		' last colour picked in either.
-		CommonDialog1Color.ShowDialog()
-		If Err.Number <> 2 Then
+		If CommonDialog1Color.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 			Picture1.BackColor = CommonDialog1Color.Color
 			SKeyWord = CommonDialog1Color.Color
 		End If
@@ -57,8 +56,7 @@ Friend Class frmEditParam
 	Private Sub Command3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command3.Click
 		On Error Resume Next
 		CommonDialog1Color.AllowFullOpen = False
-		CommonDialog1Color.ShowDialog()
-		If Err.Number <> 2 Then
+		If CommonDialog1Color.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 			Picture2.BackColor = CommonDialog1Color.Color
 			SComment = CommonDialog1Color.Color
 		End If
