@@ -1,0 +1,94 @@
+Imports System.Threading
+Imports Obrivo
+
+''' <summary>
+''' Starts the stand-in controller with stubs/start-device.sh and puts the program online on "HID"
+''' through Parameter/Schnittstelle and Parameter/Test, as a user does.
+''' </summary>
+Public Class Geraet
+    Implements IDisposable
+
+    Public ReadOnly Ausgabe As String = Path.Combine(EinstellungsOrdner, "geraet.txt")
+    Private ReadOnly Skript As Process
+
+    Public Sub New()
+        Dim Wurzel As String = AppContext.BaseDirectory
+        Do Until File.Exists(Path.Combine(Wurzel, "stubs", "start-device.sh"))
+            Wurzel = Path.GetDirectoryName(Wurzel.TrimEnd(Path.DirectorySeparatorChar))
+        Loop
+        Dim HidOrdner As String = Path.Combine(EinstellungsOrdner, "hid")
+        Dim Eingaben As String = Path.Combine(EinstellungsOrdner, "eingaben.txt")
+        File.WriteAllText(Eingaben, "DIN=0000 0000 0000 0101" & vbLf & "AIN=0 128 255 17" & vbLf)
+        Environment.SetEnvironmentVariable("OBRIVO_HID_DIR", HidOrdner)
+        Dim Start As New ProcessStartInfo("bash", "-c 'exec ""$0"" ""$1"" > ""$2""' " & Path.Combine(Wurzel, "stubs", "start-device.sh") & " " & Eingaben & " " & Ausgabe) With {.UseShellExecute = False}
+        Start.EnvironmentVariables("OBRIVO_HID_DIR") = HidOrdner
+        Skript = Process.Start(Start)
+        Dim Frist As DateTime = DateTime.Now.AddSeconds(120)
+        Do Until File.Exists(Ausgabe) AndAlso File.ReadAllText(Ausgabe).Contains("X=")
+            If DateTime.Now > Frist OrElse Skript.HasExited Then Throw New Exception("Stand-in controller did not start")
+            Thread.Sleep(100)
+        Loop
+        Ui(Sub()
+               Haupt.mnuOptionPort_Click(Nothing, EventArgs.Empty)
+               Dim Schnittstelle As frmParameter = Formular(Of frmParameter)()
+               Schnittstelle.Combo1.SelectedItem = "HID"
+               Schnittstelle.Command0.PerformClick()
+               Haupt.mnuOptionOnlineMode_Click(Nothing, EventArgs.Empty)
+               Dim Test As frmTest = Formular(Of frmTest)()
+               Test.Option1_0.Checked = True
+               Test.Command0.PerformClick()
+           End Sub)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui(Sub()
+               Haupt.mnuOptionOnlineMode_Click(Nothing, EventArgs.Empty)
+               Dim Test As frmTest = Formular(Of frmTest)()
+               Test.Option1_1.Checked = True
+               Test.Command0.PerformClick()
+           End Sub)
+        Process.Start("kill", "-TERM " & Skript.Id).WaitForExit()
+        Skript.WaitForExit(10000)
+    End Sub
+End Class
+
+Public Class GeraetTests
+    Implements IClassFixture(Of Geraet)
+
+    Private ReadOnly Geraet As Geraet
+
+    Public Sub New(ByVal Geraet As Geraet)
+        Me.Geraet = Geraet
+    End Sub
+
+    Private Function Ausfuehren(ByVal Skript As String) As String()
+        Dim Zeilen As String() = Ui(Function()
+                                        Assert.Equal(CShort(-1), OnlineModus)
+                                        SkriptTests.SkriptOeffnen(Skript)
+                                        Return SkriptTests.Starten()
+                                    End Function)
+        Assert.Empty(Meldungen)
+        Return Zeilen
+    End Function
+
+    <Fact>
+    Public Sub DoutSchaltetDenAusgangDesGeraets()
+        Ausfuehren("DOUT 3, 1" & vbLf)
+        Assert.Contains("DOUT=0000000000000100", File.ReadAllLines(Geraet.Ausgabe))
+    End Sub
+
+    <Fact>
+    Public Sub DinUndAinLesenDieEingabedatei()
+        Assert.Equal({"1", "0", "128", "0000000000000101"}, Ausfuehren("PRINT DIN(3)" & vbLf & "PRINT DIN(2)" & vbLf & "PRINT AIN(2)" & vbLf & "PRINT DINS()" & vbLf))
+    End Sub
+
+    <Fact>
+    Public Sub SmotBewegtDiePositionDieSmotposLiefert()
+        Dim Vorher As String = Ui(Function() CStr(KommunikationsParameter.IstSchritteX))
+        Dim Zeilen As String() = Ausfuehren("SMOT 1, RELATIV, 300, 100" & vbLf & "PRINT SMOTPOS(1)" & vbLf)
+        Dim Erwartet As Integer = CInt(Vorher) + 300
+        Assert.Equal({CStr(Erwartet)}, Zeilen)
+        Assert.Contains(File.ReadAllLines(Geraet.Ausgabe), Function(z) z.StartsWith("X=" & Erwartet & " "))
+    End Sub
+
+End Class
