@@ -90,6 +90,9 @@ Friend Module Programm
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", EinstellungsOrdner)
         Waechter = New System.Windows.Forms.Timer With {.Interval = 100}
         Waechter.Start()
+        ' The program looks for Obrivo.err beside the entry program, which here is the test host.
+        Dim Programmordner As String = Global.Obrivo.My.MyProject.Application.Info.DirectoryPath
+        If Not File.Exists(Path.Combine(Programmordner, "Obrivo.err")) Then File.Copy(Path.Combine(AppContext.BaseDirectory, "Obrivo.err"), Path.Combine(Programmordner, "Obrivo.err"))
         ' Started without file arguments, not with the test host's.
         GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Global.Obrivo.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(New String() {}))
         Haupt.Show()
