@@ -95,3 +95,56 @@ PRINT Fak(5)
     End Sub
 
 End Class
+
+Public Class SprachregelTests
+
+    <Fact>
+    Public Sub OperatorenZuweisungenUndGeltungsbereiche()
+        Dim Zeilen As String() = Ui(Function()
+                                        Dim Kultur As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                                        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                                        Try
+                                            SkriptTests.SkriptOeffnen(
+"dim a, b, i, t ' Kommentar
+SUB Teil(a)
+  FOR i = 1 TO 10
+    IF i = a THEN EXIT SUB
+  NEXT
+ENDSUB
+a = 7 : b = 3.5
+a += 3 : a -= 1 : a *= 2 : a /= 3
+Print a & "" "" & b * 2 & "" "" & 7 DIV 2 & "" "" & (7 MOD 3) & "" "" & 2 ^ 3 & "" "" & 4!
+t = ""x"" : t &= ""y""
+Teil(2)
+PRINT t & i & IIF(a > 5, ""gross"", ""klein"")
+PRINT NOT TRUE = FALSE AND 1 < 2
+")
+                                            Return SkriptTests.Starten()
+                                        Finally
+                                            Threading.Thread.CurrentThread.CurrentCulture = Kultur
+                                        End Try
+                                    End Function)
+        Assert.Empty(Meldungen)
+        Assert.Equal({"6 7 3 1 8 24", "xy2gross", "True"}, Zeilen)
+    End Sub
+
+    <Fact>
+    Public Sub FehlerImLaufUndUnbekanntesZeichen()
+        Ui(Sub()
+               SkriptTests.SkriptOeffnen("DIM a, b" & vbLf & "a = b + 1" & vbLf)
+               SkriptTests.Starten()
+           End Sub)
+        Assert.Single(Meldungen)
+        Assert.StartsWith("Fehler (", Meldungen(0))
+        Dim Markiert As String = Ui(Function()
+                                         SkriptTests.SkriptOeffnen("DIM a" & vbLf & "a = 1 # 2" & vbLf)
+                                         Meldungen.Clear()
+                                         Haupt.mnuRunSyntaxCheck_Click(Nothing, EventArgs.Empty)
+                                         Dim Box As RichTextBox = CType(Haupt.ActiveMdiChild, frmEdit).rtbEdit
+                                         Return Box.SelectedText
+                                     End Function)
+        Assert.Contains("Zeile 2/ Zeichen 7", Assert.Single(Meldungen))
+        Assert.Equal("#", Markiert)
+    End Sub
+
+End Class
