@@ -66,10 +66,10 @@ Friend Class frmUmrechnung
             EntfernModus = False
             ' Removal shifts the later entries down over the selected slot and shrinks the array
             ' by one. Example: with an upper bound of 3 and slot 1 selected, entries 2 and 3 move
-            ' to 1 and 2, and the bound becomes 2. When the upper bound is 1 or less, the whole
-            ' list is erased instead.
+            ' to 1 and 2, and the bound becomes 2. When the list holds only one table, it is erased
+            ' instead.
             I = UBound(AInLoadedTables, 1)
-            If I > 1 Then
+            If I > 0 Then
                 For U = Combo1.SelectedIndex To I - 1
                     AInLoadedTables(U) = AInLoadedTables(U + 1)
                 Next U
@@ -116,7 +116,7 @@ Friend Class frmUmrechnung
 			' The extension is the last three characters. For example, "C:\a\b.ctb" has length 10,
 			' so Mid starts at 8 and gives "ctb". Four-letter extensions match no branch, so
 			' nothing is imported.
-			FileEndung = Mid(FileNInd, (CDbl(FileLen) - 2), 3)
+			FileEndung = LCase(Mid(FileNInd, (CDbl(FileLen) - 2), 3))
 			If (FileEndung = "txt") Or (FileEndung = "csv") Then
 				OBRIVOTable = 0
 				If ImportTextFile(FileNInd, OBRIVOTable, True) = 0 And Me.Visible Then
@@ -158,7 +158,7 @@ Friend Class frmUmrechnung
                                 AInLoadedTables(MySecRes).TabellenName = MyLine(1)
                                 AInLoadedTables(MySecRes).Einheit = MyLine(2)
                                 AInLoadedTables(MySecRes).Art = CShort(MyLine(3))
-                                AInLoadedTables(UBound(AInLoadedTables, 1)).TabellenDatei = FileNInd
+                                AInLoadedTables(MySecRes).TabellenDatei = FileNInd
                                 Combo1.SelectedIndex = MySecRes
                             Else
                                 ' Declining the overwrite drops the entry the import just

@@ -1,6 +1,7 @@
 Imports Obrivo
 
 Public Class EditorTests
+    Inherits Programmtest
 
     <Fact>
     Public Sub BearbeitenKopierenEinfuegenUndZeileSpalte()

@@ -2,6 +2,7 @@ Imports System.Drawing
 Imports Obrivo
 
 Public Class FormularTests
+    Inherits Programmtest
 
     <Fact>
     Public Sub FarbeSpeichernSchreibtFarbenInsIni()
@@ -9,10 +10,10 @@ Public Class FormularTests
             Ui(Sub()
                    Dim Farbe As frmFarbe = Formular(Of frmFarbe)()
                    Haupt.mnuOptionColor_Click(Nothing, EventArgs.Empty)
-                   Dialogantwort = Sub(Dialog)
-                                       Farbe.CommonDialog1Color.Color = Color.Blue
-                                       Dialog.DialogResult = DialogResult.OK
-                                   End Sub
+                   Antwort("DialogForm", Sub(Dialog)
+                                             Farbe.CommonDialog1Color.Color = Color.Blue
+                                             Dialog.DialogResult = DialogResult.OK
+                                         End Sub)
                    Farbe.Command2.PerformClick()
                    Farbe.Command1_1.PerformClick()
                End Sub)
@@ -56,6 +57,7 @@ Public Class FormularTests
 End Class
 
 Public Class PinFeldTests
+    Inherits Programmtest
 
     <Fact>
     Public Sub SchrittmotorDatenAusDemPinFeldSpeichern()
@@ -106,6 +108,43 @@ Public Class PinFeldTests
                                       Return SonderFunk.Visible OrElse (OpenWindows And &H100) <> 0
                                   End Function)
         Assert.False(Offen)
+    End Sub
+
+End Class
+
+Public Class UmrechnungsTabellenTests
+    Inherits Programmtest
+
+    <Fact>
+    Public Sub NeueTabelleFuerAin1RechnetUm()
+        Try
+            Dim Ergebnis As Object() = Ui(Function()
+                                              Klick(Haupt.picInterface, 20, 350)
+                                              Dim AnaIn As frmAnaIn = Formular(Of frmAnaIn)()
+                                              Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command4.PerformClick())
+                                              Antwort("frmUmrechnungsTabelle", Sub(Fenster)
+                                                                                   Dim Tabelle As frmUmrechnungsTabelle = CType(Fenster, frmUmrechnungsTabelle)
+                                                                                   Tabelle.Text1.Text = "Testtabelle"
+                                                                                   Tabelle.DataGridView1.Rows(10).Cells(2).Value = CStr(1.0)
+                                                                                   Tabelle.DataGridView1.Rows(10).Cells(3).Value = True
+                                                                                   Tabelle.DataGridView1.Rows(20).Cells(2).Value = CStr(3.0)
+                                                                                   Tabelle.DataGridView1.Rows(20).Cells(3).Value = True
+                                                                                   Tabelle.Command2.PerformClick()
+                                                                               End Sub)
+                                              Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command1.PerformClick())
+                                              Klick(AnaIn.CheckBox(0))
+                                              Dim Umgerechnet As Double = CalcNewAIn(15, AInUmrechnungsTabelle(0))
+                                              AnaIn.Close()
+                                              Return {AInUmrechnungsTabelle(0).TabellenName, AInUseUmrechnung(0), Umgerechnet}
+                                          End Function)
+            Assert.Equal({"Testtabelle", True, 2.0}, Ergebnis)
+            Assert.Empty(Meldungen)
+        Finally
+            Ui(Sub()
+                   Erase AInLoadedTables
+                   AInUseUmrechnung(0) = False
+               End Sub)
+        End Try
     End Sub
 
 End Class

@@ -53,6 +53,7 @@ Public Class Geraet
 End Class
 
 Public Class GeraetTests
+    Inherits Programmtest
     Implements IClassFixture(Of Geraet)
 
     Private ReadOnly Geraet As Geraet

@@ -15,9 +15,10 @@ Friend Module Programm
     Private WithEvents Waechter As System.Windows.Forms.Timer
     Public ReadOnly Meldungen As New List(Of String)
     ''' <summary>
-    ''' Answers the next common dialog (colour, file) that the program opens, then is cleared.
+    ''' Steps a user takes in the program's modal windows, in order: each runs once a window of its
+    ''' type name is shown ("DialogForm" for the common dialogs).
     ''' </summary>
-    Public Dialogantwort As Action(Of Form)
+    Private ReadOnly Antworten As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
     Public ReadOnly EinstellungsOrdner As String = Path.Combine(Path.GetTempPath(), "obrivo-test-" & Process.GetCurrentProcess().Id)
     Private Gestartet As Boolean
 
@@ -107,12 +108,15 @@ Friend Module Programm
                 Dim Feld As FieldInfo = Fenster.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Meldungen.Add(If(Feld Is Nothing, Fenster.Text, CStr(Feld.GetValue(Fenster))))
                 Fenster.Close()
-            ElseIf Fenster.GetType().DeclaringType Is GetType(CommonDialog) AndAlso Dialogantwort IsNot Nothing Then
-                Dim Antwort As Action(Of Form) = Dialogantwort
-                Dialogantwort = Nothing
-                Antwort(Fenster)
+            ElseIf Antworten.Count > 0 AndAlso Fenster.Visible AndAlso Fenster.GetType().Name = Antworten.Peek().Key Then
+                ' Run after this tick, so a window the step opens does not hold up the next tick.
+                Fenster.BeginInvoke(Antworten.Dequeue().Value, Fenster)
             End If
         Next
+    End Sub
+
+    Public Sub Antwort(ByVal Fenstertyp As String, ByVal Schritt As Action(Of Form))
+        Antworten.Enqueue(New KeyValuePair(Of String, Action(Of Form))(Fenstertyp, Schritt))
     End Sub
 
     ''' <summary>
@@ -135,3 +139,12 @@ Friend Module Programm
     End Function
 
 End Module
+
+''' <summary>
+''' Each test starts with no recorded message boxes.
+''' </summary>
+Public MustInherit Class Programmtest
+    Protected Sub New()
+        Meldungen.Clear()
+    End Sub
+End Class

@@ -1,6 +1,7 @@
 Imports Obrivo
 
 Public Class SkriptTests
+    Inherits Programmtest
 
     ''' <summary>
     ''' Opens the script as a .cbp file in a new editor, as Datei/Öffnen does.
@@ -97,6 +98,7 @@ PRINT Fak(5)
 End Class
 
 Public Class SprachregelTests
+    Inherits Programmtest
 
     <Fact>
     Public Sub OperatorenZuweisungenUndGeltungsbereiche()

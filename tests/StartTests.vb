@@ -1,6 +1,7 @@
 Imports Obrivo
 
 Public Class StartTests
+    Inherits Programmtest
 
     <Fact>
     Public Sub HauptfensterStartetMitMenuesUndSchreibtEinstellungen()
