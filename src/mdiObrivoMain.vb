@@ -1120,6 +1120,7 @@ InterpreterError:
         Dim ExOrdner As String = IniPath
         IniOrdner.ShowDialog()
         If Not IniPath.Equals(ExOrdner) Then
+            If OnlineModus = -1 Then ObrivoCommunication.CloseObrivoCom()
             LoadIniFile()
 
             'einstellen der Hintergrundfarbe der Ausgabebox
