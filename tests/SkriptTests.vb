@@ -117,6 +117,7 @@ a = 7 : b = 3.5
 a += 3 : a -= 1 : a *= 2 : a /= 3
 Print a & "" "" & b * 2 & "" "" & 7 DIV 2 & "" "" & (7 MOD 3) & "" "" & 2 ^ 3 & "" "" & 4!
 t = ""x"" : t &= ""y""
+FOR i = 1 TO 3 : GETSECOND : NEXT : PRINT i
 Teil(2)
 PRINT t & i & IIF(a > 5, ""gross"", ""klein"")
 PRINT NOT TRUE = FALSE AND 1 < 2
@@ -127,7 +128,7 @@ PRINT NOT TRUE = FALSE AND 1 < 2
                                         End Try
                                     End Function)
         Assert.Empty(Meldungen)
-        Assert.Equal({"6 7 3 1 8 24", "xy2gross", "True"}, Zeilen)
+        Assert.Equal({"6 7 3 1 8 24", "4", "xy2gross", "True"}, Zeilen)
     End Sub
 
     <Fact>
