@@ -90,6 +90,24 @@ Public Class GeraetTests
         Dim Erwartet As Integer = CInt(Vorher) + 300
         Assert.Equal({CStr(Erwartet)}, Zeilen)
         Assert.Contains(File.ReadAllLines(Geraet.Ausgabe), Function(z) z.StartsWith("X=" & Erwartet & " "))
+        Ui(Sub()
+               SkriptTests.SkriptOeffnen("SMOT 1, ABSOLUT, 40000, 100" & vbLf)
+               SkriptTests.Starten()
+           End Sub)
+        Assert.Contains("Zielposition von SMOT 1 (X) liegt außerhalb des Verfahrbereichs.", Assert.Single(Meldungen))
+    End Sub
+
+    <Fact>
+    Public Sub PinKlickSchaltetDenAusgangUm()
+        Dim Pin As Boolean() = Ui(Function()
+                                      Klick(Haupt.picInterface, StartX + 16, 18)
+                                      Dim An As Boolean = PinDA(1)
+                                      Klick(Haupt.picInterface, StartX + 16, 18)
+                                      Return {An, PinDA(1)}
+                                  End Function)
+        Assert.Equal({True, False}, Pin)
+        Assert.Contains("DOUT=0000000000000010", File.ReadAllLines(Geraet.Ausgabe))
+        Assert.Empty(Meldungen)
     End Sub
 
 End Class

@@ -23,6 +23,7 @@ Friend Module Programm
     Private Gestartet As Boolean
 
     Sub New()
+        Directory.CreateDirectory(EinstellungsOrdner)
         Dim Faden As New Thread(Sub()
                                     For Each Auftrag As Action In Auftraege.GetConsumingEnumerable()
                                         Auftrag()
@@ -87,7 +88,6 @@ Friend Module Programm
 
     Private Sub Starten()
         Gestartet = True
-        Directory.CreateDirectory(EinstellungsOrdner)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", EinstellungsOrdner)
         Waechter = New System.Windows.Forms.Timer With {.Interval = 100}
         Waechter.Start()
