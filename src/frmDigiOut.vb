@@ -27,20 +27,21 @@ Friend Class frmDigiOut
 		End If
 	End Sub
 	
-	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
+	''' <summary>
+	''' Sends the mask with SubDigitalOutputs, which sets PinDA and redraws the pins (ShowDOUT).
+	''' The form stays disabled until the device call returns; enabling it again shows the outputs
+	''' as they are now (EnabledChanged). Returns True when the device was ready for the mask.
+	''' </summary>
+	Private Function AusgaengeSenden(ByVal Bits As String) As Boolean
 		Dim Fehler As Short
-		' The form stays disabled until the device call returns. Enabling it again shows the
-		' outputs as they are now (EnabledChanged).
 		Me.Enabled = False
 		If Not ObrivoBusy Then
 			ObrivoBusy = True
 			PrintStatus("obrivo führt Befehl aus")
 			If ComPortOK Then
 				If ObrivoCommunication.InitObrivo2 Then
-					If Maske <> "" Then
-						' Sets PinDA and redraws the pins (ShowDOUT).
-						ObrivoCommunication.SubDigitalOutputs(Maske, Fehler)
-					End If
+					If Bits <> "" Then ObrivoCommunication.SubDigitalOutputs(Bits, Fehler)
+					AusgaengeSenden = True
 				Else
 					' 15 means InitObrivo2 failed, and 21 means the COM port was not ready.
 					Fehler = 15
@@ -53,6 +54,10 @@ Friend Class frmDigiOut
 		End If
 		If Fehler Then ObrivoCommunication.ShowError(Fehler)
 		Me.Enabled = True
+	End Function
+	
+	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
+		AusgaengeSenden(Maske)
 	End Sub
 	
 	Private Sub Command3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command3.Click
@@ -60,28 +65,10 @@ Friend Class frmDigiOut
 	End Sub
 	
 	Private Sub Command4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command4.Click
-		Dim Fehler As Short
-		Me.Enabled = False
-		If Not ObrivoBusy Then
-			ObrivoBusy = True
-			PrintStatus("obrivo führt Befehl aus")
-			If ComPortOK Then
-				If ObrivoCommunication.InitObrivo2 Then
-					ObrivoCommunication.SubDigitalOutputs("0000 0000 0000 0000", Fehler)
-					Maske = ""
-					Text2.Text = ""
-				Else
-					Fehler = 15
-				End If
-			Else
-				Fehler = 21
-			End If
-			PrintStatus("obrivo führt im Moment keinen Befehl aus")
-			ObrivoBusy = False
+		If AusgaengeSenden("0000 0000 0000 0000") Then
+			Maske = ""
+			Text2.Text = ""
 		End If
-		If Fehler Then ObrivoCommunication.ShowError(Fehler)
-		' Unticks the boxes through EnabledChanged once PinDA is cleared.
-		Me.Enabled = True
 	End Sub
 	
 	''' <summary>

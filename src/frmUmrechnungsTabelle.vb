@@ -116,21 +116,7 @@ Friend Class frmUmrechnungsTabelle
 		End If
 		AInLoadedTables(Index) = Table
 
-		' A new table for one input is used for it at once, as frmUmrechnung.Command1 does for a chosen one.
-		If Modus = 0 Then
-			AInUmrechnungsTabelle(TableAktAIn) = Table
-			AInUseUmrechnung(TableAktAIn) = True
-			AInRememberLastAIn = TableAktAIn
-			If frmAnaIn.Visible Then
-				frmAnaIn.Buttons(TableAktAIn).Enabled = True
-				frmAnaIn.CheckBox(TableAktAIn).Text = "Tabelle: " & Table.TabellenName
-				frmAnaIn.Labels(TableAktAIn).Text = Table.Einheit
-				frmAnaIn.Textboxes2(TableAktAIn).Text = Trim(Str(CalcNewAIn(LoadAInValue(TableAktAIn), Table)))
-				frmAnaIn.Textboxes2(4).Text = "<...Befehl> AINLOADTABLE(""" & Table.TabellenDatei & """)"
-				frmAnaIn.Textboxes2(5).Text = "AINUSETABLE(""" & Table.TabellenName & """, " & Trim(Str(TableAktAIn + 1)) & ")"
-				frmAnaIn.Frame4.Text = "Befehl für Tabelle benutzen :"
-			End If
-		End If
+		' The list selects the new table, so OK in frmUmrechnung assigns it to the input.
 		FillComboBoxWithTableNames(Table.TabellenName)
 		Return True
 	End Function
