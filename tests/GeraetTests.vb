@@ -100,6 +100,9 @@ Public Class GeraetTests
     <Fact>
     Public Sub PinKlickSchaltetDenAusgangUm()
         Dim Pin As Boolean() = Ui(Function()
+                                      ' Pins switch only while the programming help is closed.
+                                      ProgrammierFenster(2)
+                                      Formular(Of frmBefehlTool)().Close()
                                       Klick(Haupt.picInterface, StartX + 16, 18)
                                       Dim An As Boolean = PinDA(1)
                                       Klick(Haupt.picInterface, StartX + 16, 18)
