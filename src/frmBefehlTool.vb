@@ -73,7 +73,6 @@ Friend Class frmBefehlTool
         Dim lex As New LexicalAnalyser
         Dim Zaehler As Integer
         Zaehler = 0
-        OpenWindows = OpenWindows Or ProParam.ProgrammierFenster
 
 		' Each ReDim Preserve sets the upper bound to exactly Zaehler. A second run of Load
 		' therefore cuts the array back to one element and rebuilds it from index 0, so reopening
@@ -683,5 +682,12 @@ Friend Class frmBefehlTool
         ' The check mark is cleared only while LastActiveChildWindow is above zero.
         If LastActiveChildWindow > 0 Then mdiObrivoMain.mnuWinProgHelp.Checked = False
         OpenWindows = OpenWindows And Not ProParam.ProgrammierFenster
+    End Sub
+
+    ''' <summary>
+    ''' The help is mostly hidden rather than closed, so its OpenWindows bit follows whether it is shown. Closing clears it in FormClosed.
+    ''' </summary>
+    Private Sub frmBefehlTool_VisibleChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.VisibleChanged
+        If Visible Then OpenWindows = OpenWindows Or ProParam.ProgrammierFenster Else OpenWindows = OpenWindows And Not ProParam.ProgrammierFenster
     End Sub
 End Class

@@ -208,7 +208,7 @@ Module modObrivo
 	End Enum
 
 	''' <summary>
-	''' OpenWindows bit of the programming help (frmBefehlTool). While it is set, a pin click on the
+	''' OpenWindows bit of the programming help (frmBefehlTool), set while it is shown. While it is set, a pin click on the
 	''' panel does not switch the output.
 	''' </summary>
 	Public Enum ProParam

@@ -100,15 +100,17 @@ Public Class GeraetTests
     <Fact>
     Public Sub PinKlickSchaltetDenAusgangUm()
         Dim Pin As Boolean() = Ui(Function()
-                                      ' Pins switch only while the programming help is closed.
+                                      ' While the programming help is shown, a pin click does nothing.
                                       ProgrammierFenster(2)
-                                      Formular(Of frmBefehlTool)().Close()
+                                      Klick(Haupt.picInterface, StartX + 16, 18)
+                                      Dim Gesperrt As Boolean = PinDA(1)
+                                      ProgrammierFenster(3)
                                       Klick(Haupt.picInterface, StartX + 16, 18)
                                       Dim An As Boolean = PinDA(1)
                                       Klick(Haupt.picInterface, StartX + 16, 18)
-                                      Return {An, PinDA(1)}
+                                      Return {Gesperrt, An, PinDA(1)}
                                   End Function)
-        Assert.Equal({True, False}, Pin)
+        Assert.Equal({False, True, False}, Pin)
         Assert.Contains("DOUT=0000000000000010", File.ReadAllLines(Geraet.Ausgabe))
         Assert.Empty(Meldungen)
     End Sub
