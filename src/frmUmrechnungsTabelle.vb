@@ -40,12 +40,6 @@ Friend Class frmUmrechnungsTabelle
 			Option1.Checked = True
 		End If
 		FillTable()
-		' FillTable writes the flag as text, which the check box column shows only as Boolean under Mono, and
-		' "0.000" for unset entries, which is no number in every culture (e.g. de-DE).
-		For Each Zeile As DataGridViewRow In DataGridView1.Rows
-			Zeile.Cells(3).Value = CBool(Zeile.Cells(3).Value)
-			If Not Zeile.Cells(3).Value Then Zeile.Cells(2).Value = CStr(0.0)
-		Next
 	End Sub
 
 	''' <summary>

@@ -296,16 +296,16 @@ End Sub
 
 Public Sub FillTable()
 Dim i As Short
-Dim ColData() As String
+Dim ColData() As Object
 
     AInTableKeyPressed = False
     frmUmrechnungsTabelle.DataGridView1.Rows.Clear()
     For i = 0 To 255
         If Table.RichtwertDirty(i) Then
-            ColData = New String() {i.ToString(), "entspricht", Table.Richtwerte(i), True}
+            ColData = New Object() {i.ToString(), "entspricht", CStr(Table.Richtwerte(i)), True}
         Else
-            ' Unset entries show 0.000 and are flagged False in the last column.
-            ColData = New String() {i.ToString(), "entspricht", "0.000", False}
+            ' Unset entries show 0.000 in the current culture and are flagged False in the last column.
+            ColData = New Object() {i.ToString(), "entspricht", Format(0, "0.000"), False}
         End If
         frmUmrechnungsTabelle.DataGridView1.Rows.Add(ColData)
     Next i
