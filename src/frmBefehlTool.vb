@@ -685,7 +685,8 @@ Friend Class frmBefehlTool
     End Sub
 
     ''' <summary>
-    ''' The help is mostly hidden rather than closed, so its OpenWindows bit follows whether it is shown. Closing clears it in FormClosed.
+    ''' The help is mostly hidden rather than closed, so its OpenWindows bit follows whether it is
+    ''' shown. Closing clears it in FormClosed, as Mono raises no VisibleChanged then.
     ''' </summary>
     Private Sub frmBefehlTool_VisibleChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.VisibleChanged
         If Visible Then OpenWindows = OpenWindows Or ProParam.ProgrammierFenster Else OpenWindows = OpenWindows And Not ProParam.ProgrammierFenster
