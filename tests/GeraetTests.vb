@@ -115,4 +115,43 @@ Public Class GeraetTests
         Assert.Empty(Meldungen)
     End Sub
 
+    <Fact>
+    Public Sub AnalogeAusgaengeSetzenUndZuruecksetzen()
+        Ui(Sub()
+               Klick(Haupt.picInterface, 20, 160)
+               Dim AnaOut As frmAnaOut = Formular(Of frmAnaOut)()
+               ' A value typed into the box of AOUT 2, then of AOUT 4, each with Enter and Ausführen.
+               For Each Feld As Integer In {5, 7}
+                   AnaOut.Text1(Feld).Text = CStr(Feld * 20)
+                   GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(AnaOut.Text1(Feld), {New KeyEventArgs(Keys.Enter)})
+                   AnaOut.Command2.PerformClick()
+               Next
+               AnaOut.Command4.PerformClick()
+               AnaOut.Close()
+           End Sub)
+        Assert.Empty(Meldungen)
+        Dim Aout As String() = File.ReadAllLines(Geraet.Ausgabe).Where(Function(z) z.StartsWith("AOUT=")).ToArray()
+        Assert.Equal({"AOUT=0 100 0 0", "AOUT=0 100 0 140", "AOUT=0 0 0 140", "AOUT=0 0 0 0"}, Aout.Skip(Aout.Length - 4))
+    End Sub
+
+    <Fact>
+    Public Sub DigitaleEingaengeZeigenDasMusterDesGeraets()
+        Dim Eingaben As String = Path.Combine(EinstellungsOrdner, "eingaben.txt")
+        Dim Vorher As String = File.ReadAllText(Eingaben)
+        File.WriteAllText(Eingaben, "DIN=1000 0000 0001 0010" & vbLf)
+        Try
+            Dim Muster As String = Ui(Function()
+                                          Klick(Haupt.picInterface, 20, 250)
+                                          Dim DigiIn As frmDigiIn = Formular(Of frmDigiIn)()
+                                          DigiIn.Command1.PerformClick()
+                                          DigiIn.Close()
+                                          Return String.Concat(Enumerable.Range(16, 16).Reverse().Select(Function(i) If(DigiIn.Text1(i).BackColor = PinFarbe, "1", If(DigiIn.Text1(i).BackColor = HintergrundFarbe, "0", "?"))))
+                                      End Function)
+            Assert.Empty(Meldungen)
+            Assert.Equal("1000000000010010", Muster)
+        Finally
+            File.WriteAllText(Eingaben, Vorher)
+        End Try
+    End Sub
+
 End Class

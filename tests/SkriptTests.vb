@@ -151,3 +151,62 @@ PRINT NOT TRUE = FALSE AND 1 < 2
     End Sub
 
 End Class
+
+Public Class DateiUndFensterBefehlTests
+    Inherits Programmtest
+
+    <Fact>
+    Public Sub DateiBefehleSchreibenLeerenUndLoeschen()
+        Dim Ordner As String = Path.Combine(EinstellungsOrdner, "dateien")
+        Directory.CreateDirectory(Ordner)
+        Try
+            File.WriteAllText(Path.Combine(Ordner, "leer.txt"), "alt")
+            File.WriteAllText(Path.Combine(Ordner, "weg.txt"), "alt")
+            Dim Zeilen As String() = Ui(Function()
+                                            SkriptTests.SkriptOeffnen(
+"DIM d
+d = """ & Ordner & "/""
+APPENDLINETOFILE d & ""neu.txt"", ""Zeile 1""
+APPENDLINETOFILE d & ""neu.txt"", 42
+CLEARFILE d & ""leer.txt""
+PRINT EXISTFILE(d & ""weg.txt"")
+DELETEFILE d & ""weg.txt""
+PRINT EXISTFILE(d & ""weg.txt"")
+")
+                                            Return SkriptTests.Starten()
+                                        End Function)
+            Assert.Empty(Meldungen)
+            Assert.Equal({"True", "False"}, Zeilen)
+            Assert.Equal({"Zeile 1", " 42 "}, File.ReadAllLines(Path.Combine(Ordner, "neu.txt")))
+            Assert.Equal("", File.ReadAllText(Path.Combine(Ordner, "leer.txt")))
+            Assert.False(File.Exists(Path.Combine(Ordner, "weg.txt")))
+        Finally
+            Directory.Delete(Ordner, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CreateWindowUndChangeWindow()
+        Try
+            Dim Fenster As String() = Ui(Function()
+                                             SkriptTests.SkriptOeffnen(
+"DIM a, b
+a = CREATEWINDOW(10, 20, 300, 200, ""Fenster A"", 12, ""Text A"")
+b = CREATEWINDOW(30, 40, 300, 200, ""Fenster B"", 12, ""Text B"")
+CHANGEWINDOW b, -1, -1, -1, -1, -1, ""Fenster C"", -1, ""Text C""
+")
+                                             SkriptTests.Starten()
+                                             Return Application.OpenForms.OfType(Of frmWindow)().Select(Function(f) f.Text & ": " & f.Text1.Text).ToArray()
+                                         End Function)
+            Assert.Empty(Meldungen)
+            Assert.Equal({"Fenster A: Text A", "Fenster C: Text C"}, Fenster)
+        Finally
+            Ui(Sub()
+                   For Each f As frmWindow In Application.OpenForms.OfType(Of frmWindow)().ToList()
+                       f.Close()
+                   Next
+               End Sub)
+        End Try
+    End Sub
+
+End Class
