@@ -53,7 +53,6 @@ Partial Class frmEdit
 		Me.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.ShowIcon = False
 		Me.StartPosition = System.Windows.Forms.FormStartPosition.WindowsDefaultBounds
-		Me.WindowState = System.Windows.Forms.FormWindowState.Minimized
 		Me.ResumeLayout(False)
 	End Sub
 #End Region 

@@ -45,21 +45,20 @@ Friend Class frmEdit
 	Private Sub frmEdit_Deactivate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Deactivate
 		'this code was added to allow window activation without a click
 		'on the target line...
-		
-		ActiveChildWindow = WindowNumber
+		' Stores into this window's own entry: under Mono, Deactivate can come after the next
+		' editor has taken the focus and set ActiveChildWindow.
 		' EM_LINEFROMCHAR with -1 returns the 0-based line of the caret; Line and Column are kept
 		' 1-based.
 		Dim line As Integer = SendMessage(rtbEdit.Handle.ToInt32, EM_LINEFROMCHAR, CType(- 1, IntPtr), CType(0, IntPtr))
-		ChildEditInfo(ActiveChildWindow).SelStart = rtbEdit.SelectionStart
-		ChildEditInfo(ActiveChildWindow).SelLength = rtbEdit.SelectionLength
-		ChildEditInfo(ActiveChildWindow).Line = line + 1
+		ChildEditInfo(WindowNumber).SelStart = rtbEdit.SelectionStart
+		ChildEditInfo(WindowNumber).SelLength = rtbEdit.SelectionLength
+		ChildEditInfo(WindowNumber).Line = line + 1
 		' Column = caret index - index of the line's first character + 1. A caret at index 25 on a
 		' line starting at index 20 gives column 6.
-		ChildEditInfo(ActiveChildWindow).Column = rtbEdit.SelectionStart - SendMessage(rtbEdit.Handle.ToInt32, EM_LINEINDEX, CType(line, IntPtr), CType(0, IntPtr)) + 1
-		PrintLineColumn(ChildEditInfo(ActiveChildWindow).Line, ChildEditInfo(ActiveChildWindow).Column)
+		ChildEditInfo(WindowNumber).Column = rtbEdit.SelectionStart - SendMessage(rtbEdit.Handle.ToInt32, EM_LINEINDEX, CType(line, IntPtr), CType(0, IntPtr)) + 1
 	End Sub
 	
-	Private Sub frmEdit_GotFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.GotFocus
+	Private Sub frmEdit_GotFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.GotFocus, rtbEdit.GotFocus
 		ActiveChildWindow = WindowNumber
 	End Sub
 	
@@ -171,20 +170,22 @@ Friend Class frmEdit
 		
 	End Sub
 	
-	Private Sub frmEdit_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+	Private Sub frmEdit_QueryUnload(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim UnloadChildNumber, fileNumber As Short
         Dim msg As String
         Dim response As Short
-        Dim chan As Short
 
 		'This window is closing, so check if the file needs to be
 		'saved...
 		UnloadChildNumber = WindowNumber
-        ' -1 marks a changed file; any other value closes without asking.
-        If ChildEditInfo(UnloadChildNumber).SaveFlag = -1 Then
+        ' -1 marks a changed file; any other value closes without asking. When the main window
+        ' closes, CloseAllFiles asks for each editor after this first MdiFormClosing pass.
+        If ChildEditInfo(UnloadChildNumber).SaveFlag = -1 And Not ProgramIsRunning And eventArgs.CloseReason <> CloseReason.MdiFormClosing Then
             msg = "Soll die geänderte Datei" + vbCrLf
             msg += "'" + ChildEditInfo(UnloadChildNumber).FileName + "'" + vbCrLf
             msg += "gespeichert werden ?"
+            ' FileSave and FileSaveAs act on the active editor.
+            Activate()
             rtbEdit.Focus()
             ' Lets the focus change be processed before the modal box opens.
             System.Windows.Forms.Application.DoEvents()
@@ -207,6 +208,7 @@ Friend Class frmEdit
                         'set flag so frmEdit.QueryUnload knows that the MDIfrm.QueryUnload
                         'has been canceled
                         CancelUnload = -1
+                        eventArgs.Cancel = True
                         Exit Sub
                     End If
 
@@ -216,9 +218,17 @@ Friend Class frmEdit
                 'set flag so frmEdit.QueryUnload knows that the MDIfrm.QueryUnload
                 'has been canceled
                 CancelUnload = -1
+                eventArgs.Cancel = True
                 Exit Sub
             End If
         End If
+    End Sub
+
+	Private Sub frmEdit_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        Dim UnloadChildNumber As Short = WindowNumber
+        Dim msg As String
+        Dim response As Short
+        Dim chan As Short
 
         ' Keeps ChildEditInfo(1 to LastActiveChildWindow) filled without gaps. Closing window 2 of
         ' 4 moves entries 3 and 4 down to 2 and 3, and the count then drops to 3.

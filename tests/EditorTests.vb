@@ -33,4 +33,79 @@ Public Class EditorTests
         Assert.Equal({"Die Schnittstelle ist nicht verfügbar." & vbLf & "Bitte Schnittstellenparameter prüfen."}, Meldungen)
     End Sub
 
+    <Fact>
+    Public Sub KlickInEinenEditorMachtIhnAktiv()
+        Dim Dateien As String() = {Path.Combine(EinstellungsOrdner, "eins.cbp"), Path.Combine(EinstellungsOrdner, "zwei.cbp")}
+        Ui(Sub()
+               Dim Fehler As Short
+               Dim Editoren As New List(Of frmEdit)
+               For Each Datei As String In Dateien
+                   File.WriteAllText(Datei, "DIM a")
+                   LoadFile(Datei, Path.GetFileName(Datei), Fehler)
+                   Editoren.Add(CType(Haupt.ActiveMdiChild, frmEdit))
+               Next
+               Try
+                   ' A click into the first editor: its text box takes the focus and its window comes forward.
+                   Editoren(0).rtbEdit.Focus()
+                   Editoren(0).Activate()
+                   Editoren(0).rtbEdit.SelectedText = "REM "
+                   Haupt.mnuFileSave_Click(Nothing, EventArgs.Empty)
+               Finally
+                   For Each Editor As frmEdit In Editoren
+                       SetFileSaveFlag(Editor.WindowNumber, False)
+                       Editor.Close()
+                   Next
+               End Try
+           End Sub)
+        Assert.Equal({"REM DIM a", "DIM a"}, Dateien.Select(AddressOf File.ReadAllText))
+    End Sub
+
+    <Fact>
+    Public Sub BeendenSpeichertJedenEditorUndAbbrechenHaeltOffen()
+        Dim Dateien As String() = {Path.Combine(EinstellungsOrdner, "drei.cbp"), Path.Combine(EinstellungsOrdner, "vier.cbp")}
+        Dim Offen As Boolean = Ui(Function()
+                                      Dim Fehler As Short
+                                      Dim Rest As frmEdit = NeuesSkript("DIM c")
+                                      Try
+                                          For Each Datei As String In Dateien
+                                              File.WriteAllText(Datei, "DIM a")
+                                              LoadFile(Datei, Path.GetFileName(Datei), Fehler)
+                                              CType(Haupt.ActiveMdiChild, frmEdit).rtbEdit.SelectedText = Path.GetFileNameWithoutExtension(Datei) & " "
+                                          Next
+                                          Rest.Activate()
+                                          Antwort("MessageBoxForm", Sub(Box) Box.DialogResult = DialogResult.Yes)
+                                          Antwort("MessageBoxForm", Sub(Box) Box.DialogResult = DialogResult.Yes)
+                                          Antwort("MessageBoxForm", Sub(Box) Box.DialogResult = DialogResult.Cancel)
+                                          Haupt.mnuFileEnd_Click(Nothing, EventArgs.Empty)
+                                          Return Not Rest.IsDisposed
+                                      Finally
+                                          SetFileSaveFlag(Rest.WindowNumber, False)
+                                          Rest.Close()
+                                      End Try
+                                  End Function)
+        Assert.True(Offen)
+        Assert.Equal({"drei DIM a", "vier DIM a"}, Dateien.Select(AddressOf File.ReadAllText))
+    End Sub
+
+    <Fact>
+    Public Sub FensterMenueOrdnetAlleEditoren()
+        Dim Lagen As New List(Of String)
+        Ui(Sub()
+               Dim Editoren As frmEdit() = {NeuesSkript(""), NeuesSkript(""), NeuesSkript("")}
+               Try
+                   For Each Menue As ToolStripMenuItem In {Haupt.mnuWinTileVer, Haupt.mnuWinTileHor, Haupt.mnuWinCascade}
+                       Menue.PerformClick()
+                       Lagen.Add($"{Editoren.Select(Function(E) E.Top).Distinct().Count()} {Editoren.Select(Function(E) E.Left).Distinct().Count()} " &
+                                 $"{Editoren.All(Function(E) E.WindowState = FormWindowState.Normal AndAlso E.ClientSize.Height > 0)}")
+                   Next
+               Finally
+                   For Each Editor As frmEdit In Editoren
+                       Editor.Close()
+                   Next
+               End Try
+           End Sub)
+        ' Nebeneinander: one row; Untereinander: one column; Überlappend: steps down and right.
+        Assert.Equal({"1 3 True", "3 1 True", "3 3 True"}, Lagen)
+    End Sub
+
 End Class

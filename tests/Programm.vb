@@ -100,17 +100,18 @@ Friend Module Programm
     End Sub
 
     ''' <summary>
-    ''' Closes every message box the program shows and keeps its text in Meldungen.
+    ''' Closes every message box the program shows and keeps its text in Meldungen, unless an
+    ''' Antwort for "MessageBoxForm" is waiting.
     ''' </summary>
     Private Sub Waechter_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Waechter.Tick
         For Each Fenster As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Fenster.GetType().Name = "MessageBoxForm" Then
+            If Antworten.Count > 0 AndAlso Fenster.Visible AndAlso Fenster.GetType().Name = Antworten.Peek().Key Then
+                ' Run after this tick, so a window the step opens does not hold up the next tick.
+                Fenster.BeginInvoke(Antworten.Dequeue().Value, Fenster)
+            ElseIf Fenster.GetType().Name = "MessageBoxForm" Then
                 Dim Feld As FieldInfo = Fenster.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Meldungen.Add(If(Feld Is Nothing, Fenster.Text, CStr(Feld.GetValue(Fenster))))
                 Fenster.Close()
-            ElseIf Antworten.Count > 0 AndAlso Fenster.Visible AndAlso Fenster.GetType().Name = Antworten.Peek().Key Then
-                ' Run after this tick, so a window the step opens does not hold up the next tick.
-                Fenster.BeginInvoke(Antworten.Dequeue().Value, Fenster)
             End If
         Next
     End Sub
