@@ -84,7 +84,6 @@
 		Me.Command3.Size = New System.Drawing.Size(105, 25)
 		Me.Command3.TabIndex = 19
 		Me.Command3.Text = "Abbrechen"
-		Me.ToolTip1.SetToolTip(Me.Command3, "Fenster schließen")
 		Me.Command3.UseVisualStyleBackColor = False
 		Me.Command2.BackColor = System.Drawing.SystemColors.Control
 		Me.Command2.Cursor = System.Windows.Forms.Cursors.Default
@@ -95,7 +94,6 @@
 		Me.Command2.Size = New System.Drawing.Size(105, 25)
 		Me.Command2.TabIndex = 16
 		Me.Command2.Text = "Ausführen"
-		Me.ToolTip1.SetToolTip(Me.Command2, "Befehl von OBRIVO ausführen")
 		Me.Command2.UseVisualStyleBackColor = False
 		Me.Command1.BackColor = System.Drawing.SystemColors.Control
 		Me.Command1.Cursor = System.Windows.Forms.Cursors.Default
@@ -106,7 +104,6 @@
 		Me.Command1.Size = New System.Drawing.Size(105, 25)
 		Me.Command1.TabIndex = 17
 		Me.Command1.Text = "Einfügen"
-		Me.ToolTip1.SetToolTip(Me.Command1, "Befehl im Editor einfügen")
 		Me.Command1.UseVisualStyleBackColor = False
 		Me._Check1_0.Cursor = System.Windows.Forms.Cursors.Default
 		Me._Check1_0.ForeColor = System.Drawing.SystemColors.ControlText
@@ -245,7 +242,6 @@
 		Me.Command4.Size = New System.Drawing.Size(105, 25)
 		Me.Command4.TabIndex = 18
 		Me.Command4.Text = "Rücksetzen (ESC)"
-		Me.ToolTip1.SetToolTip(Me.Command4, "Alle Ausgänge auf 0 setzen")
 		Me.Command4.UseVisualStyleBackColor = False
 		Me.Frame2.BackColor = System.Drawing.SystemColors.Control
 		Me.Frame2.Controls.Add(Me.Text2)

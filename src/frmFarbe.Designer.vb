@@ -16,7 +16,6 @@
 	End Sub
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
-	Public ToolTip1 As System.Windows.Forms.ToolTip
 	Public WithEvents Command1_0 As System.Windows.Forms.Button
 	Public WithEvents Command1_1 As System.Windows.Forms.Button
 	Public WithEvents Command1_2 As System.Windows.Forms.Button
@@ -36,8 +35,6 @@
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-		Me.components = New System.ComponentModel.Container
-		Me.ToolTip1 = New System.Windows.Forms.ToolTip(components)
 		Me.Frame2 = New System.Windows.Forms.GroupBox
 		Me.Command1_0 = New System.Windows.Forms.Button
 		Me.Command1_1 = New System.Windows.Forms.Button
@@ -129,7 +126,6 @@
 		Me.Command2.Size = New System.Drawing.Size(65, 25)
 		Me.Command2.TabIndex = 0
 		Me.Command2.Text = "Ändern"
-		Me.ToolTip1.SetToolTip(Me.Command2, "Farbe des Hintergrunds ändern")
 		Me.Command2.UseVisualStyleBackColor = False
 		Me.Picture1.BackColor = System.Drawing.SystemColors.Control
 		Me.Picture1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
@@ -159,7 +155,6 @@
 		Me.Command3.Size = New System.Drawing.Size(65, 25)
 		Me.Command3.TabIndex = 1
 		Me.Command3.Text = "Ändern"
-		Me.ToolTip1.SetToolTip(Me.Command3, "Farbe der aktiven Pins ändern")
 		Me.Command3.UseVisualStyleBackColor = False
 		Me.Picture2.BackColor = System.Drawing.SystemColors.Control
 		Me.Picture2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
@@ -189,7 +184,6 @@
 		Me.Command4.Size = New System.Drawing.Size(65, 25)
 		Me.Command4.TabIndex = 2
 		Me.Command4.Text = "Ändern"
-		Me.ToolTip1.SetToolTip(Me.Command4, "Farbe der Beschriftung und Leitungen ändern")
 		Me.Command4.UseVisualStyleBackColor = False
 		Me.Picture3.BackColor = System.Drawing.SystemColors.Control
 		Me.Picture3.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D

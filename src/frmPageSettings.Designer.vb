@@ -16,7 +16,6 @@
 	End Sub
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
-	Public ToolTip1 As System.Windows.Forms.ToolTip
 	Public WithEvents Command1_2 As System.Windows.Forms.Button
 	Public WithEvents Command1_1 As System.Windows.Forms.Button
 	Public WithEvents Command1_0 As System.Windows.Forms.Button
@@ -30,8 +29,6 @@
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-		Me.components = New System.ComponentModel.Container
-		Me.ToolTip1 = New System.Windows.Forms.ToolTip(components)
 		Me.Frame2 = New System.Windows.Forms.GroupBox
 		Me.Command1_2 = New System.Windows.Forms.Button
 		Me.Command1_1 = New System.Windows.Forms.Button
@@ -109,7 +106,6 @@
 		Me.Check1.Size = New System.Drawing.Size(241, 17)
 		Me.Check1.TabIndex = 0
 		Me.Check1.Text = "Kopfzeile (Datum, Dateiname)"
-		Me.ToolTip1.SetToolTip(Me.Check1, "Kopfzeile auf jeder Seite drucken")
 		Me.Check1.UseVisualStyleBackColor = False
 		Me.Check2.BackColor = System.Drawing.SystemColors.Control
 		Me.Check2.Cursor = System.Windows.Forms.Cursors.Default
@@ -120,7 +116,6 @@
 		Me.Check2.Size = New System.Drawing.Size(241, 17)
 		Me.Check2.TabIndex = 1
 		Me.Check2.Text = "Fußzeile (Autor, Seitenzahl)"
-		Me.ToolTip1.SetToolTip(Me.Check2, "Fußzeile auf jeder Seite drucken")
 		Me.Check2.UseVisualStyleBackColor = False
 		Me.Label1.BackColor = System.Drawing.SystemColors.Control
 		Me.Label1.Cursor = System.Windows.Forms.Cursors.Default
@@ -141,7 +136,6 @@
 		Me.Text1.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.Text1.Size = New System.Drawing.Size(185, 20)
 		Me.Text1.TabIndex = 2
-		Me.ToolTip1.SetToolTip(Me.Text1, "Name in der Fußzeile")
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.BackColor = System.Drawing.SystemColors.Control

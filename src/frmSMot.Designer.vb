@@ -16,7 +16,6 @@
 	End Sub
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
-	Public ToolTip1 As System.Windows.Forms.ToolTip
 	Public WithEvents Label2_0 As System.Windows.Forms.Label
 	Public WithEvents Label2_1 As System.Windows.Forms.Label
 	Public WithEvents Label1_0 As System.Windows.Forms.Label
@@ -55,8 +54,6 @@
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-		Me.components = New System.ComponentModel.Container
-		Me.ToolTip1 = New System.Windows.Forms.ToolTip(components)
 		Me.Label2_0 = New System.Windows.Forms.Label
 		Me.Label2_1 = New System.Windows.Forms.Label
 		Me.Label1_0 = New System.Windows.Forms.Label
@@ -371,7 +368,6 @@
 		Me.Command1_0.Size = New System.Drawing.Size(80, 25)
 		Me.Command1_0.TabIndex = 15
 		Me.Command1_0.Text = "OK"
-		Me.ToolTip1.SetToolTip(Me.Command1_0, "Werte für diese Sitzung übernehmen")
 		Me.Command1_0.UseVisualStyleBackColor = False
 		Me.Command1_1.BackColor = System.Drawing.SystemColors.Control
 		Me.Command1_1.Cursor = System.Windows.Forms.Cursors.Default
@@ -382,7 +378,6 @@
 		Me.Command1_1.Size = New System.Drawing.Size(80, 25)
 		Me.Command1_1.TabIndex = 16
 		Me.Command1_1.Text = "Speichern"
-		Me.ToolTip1.SetToolTip(Me.Command1_1, "Werte übernehmen und in der Ini-Datei speichern")
 		Me.Command1_1.UseVisualStyleBackColor = False
 		Me.Command1_2.BackColor = System.Drawing.SystemColors.Control
 		Me.Command1_2.Cursor = System.Windows.Forms.Cursors.Default
@@ -393,7 +388,6 @@
 		Me.Command1_2.Size = New System.Drawing.Size(80, 25)
 		Me.Command1_2.TabIndex = 17
 		Me.Command1_2.Text = "Abbrechen"
-		Me.ToolTip1.SetToolTip(Me.Command1_2, "Fenster schließen ohne Änderung")
 		Me.Command1_2.UseVisualStyleBackColor = False
 		Me.Frame1.BackColor = System.Drawing.SystemColors.Control
 		Me.Frame1.Controls.Add(Me.Label2_0)

@@ -17,7 +17,6 @@ Partial Class frmUmrechnungsTabelle
 	End Sub
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
-	Public ToolTip1 As System.Windows.Forms.ToolTip
 	Public CommonDialog1Save As System.Windows.Forms.SaveFileDialog
 	Public WithEvents Label1 As System.Windows.Forms.Label
 	Public WithEvents Text1 As System.Windows.Forms.TextBox
@@ -57,8 +56,6 @@ Partial Class frmUmrechnungsTabelle
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-		Me.components = New System.ComponentModel.Container
-		Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
 		Me.CommonDialog1Save = New System.Windows.Forms.SaveFileDialog
 		Me.Label1 = New System.Windows.Forms.Label
 		Me.Text1 = New System.Windows.Forms.TextBox
@@ -121,7 +118,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Text1.Name = "Text1"
 		Me.Text1.Size = New System.Drawing.Size(308, 20)
 		Me.Text1.TabIndex = 1
-		Me.ToolTip1.SetToolTip(Me.Text1, "Name der Tabelle (für AINUSETABLE)")
 		'
 		'Label2
 		'
@@ -137,7 +133,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Text3.Name = "Text3"
 		Me.Text3.Size = New System.Drawing.Size(120, 20)
 		Me.Text3.TabIndex = 3
-		Me.ToolTip1.SetToolTip(Me.Text3, "Einheit der umgerechneten Werte")
 		'
 		'Label3
 		'
@@ -222,7 +217,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.DataGridView1.RowHeadersVisible = False
 		Me.DataGridView1.Size = New System.Drawing.Size(376, 234)
 		Me.DataGridView1.TabIndex = 9
-		Me.ToolTip1.SetToolTip(Me.DataGridView1, "Wert eintragen, der dem AIn-Wert entspricht; nur gesetzte Einträge zählen")
 		'
 		'Frame3
 		'
@@ -250,7 +244,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Command1.Size = New System.Drawing.Size(85, 25)
 		Me.Command1.TabIndex = 0
 		Me.Command1.Text = "AIn lesen"
-		Me.ToolTip1.SetToolTip(Me.Command1, "aktuellen Wert des Eingangs lesen und zu seinem Eintrag springen")
 		'
 		'Command2
 		'
@@ -259,7 +252,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Command2.Size = New System.Drawing.Size(85, 25)
 		Me.Command2.TabIndex = 1
 		Me.Command2.Text = "OK"
-		Me.ToolTip1.SetToolTip(Me.Command2, "Tabelle übernehmen und für den Eingang benutzen")
 		'
 		'Command3
 		'
@@ -268,7 +260,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Command3.Size = New System.Drawing.Size(85, 25)
 		Me.Command3.TabIndex = 2
 		Me.Command3.Text = "Sichern..."
-		Me.ToolTip1.SetToolTip(Me.Command3, "Tabelle übernehmen und als Datei speichern")
 		'
 		'Command4
 		'
@@ -298,7 +289,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Command5.Size = New System.Drawing.Size(85, 25)
 		Me.Command5.TabIndex = 0
 		Me.Command5.Text = "OK"
-		Me.ToolTip1.SetToolTip(Me.Command5, "importierte Tabelle unter diesem Namen übernehmen")
 		'
 		'Command6
 		'
@@ -307,7 +297,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Command6.Size = New System.Drawing.Size(85, 25)
 		Me.Command6.TabIndex = 1
 		Me.Command6.Text = "Sichern..."
-		Me.ToolTip1.SetToolTip(Me.Command6, "Tabelle übernehmen und als Datei speichern")
 		'
 		'Command7
 		'
@@ -316,7 +305,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Command7.Size = New System.Drawing.Size(85, 25)
 		Me.Command7.TabIndex = 2
 		Me.Command7.Text = "Abbrechen"
-		Me.ToolTip1.SetToolTip(Me.Command7, "importierte Tabelle verwerfen")
 		'
 		'Frame7
 		'
@@ -338,7 +326,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Command8.Size = New System.Drawing.Size(85, 25)
 		Me.Command8.TabIndex = 0
 		Me.Command8.Text = "OK"
-		Me.ToolTip1.SetToolTip(Me.Command8, "Tabelle übernehmen")
 		'
 		'Command9
 		'
@@ -347,7 +334,6 @@ Partial Class frmUmrechnungsTabelle
 		Me.Command9.Size = New System.Drawing.Size(85, 25)
 		Me.Command9.TabIndex = 1
 		Me.Command9.Text = "Sichern..."
-		Me.ToolTip1.SetToolTip(Me.Command9, "Tabelle übernehmen und als Datei speichern")
 		'
 		'Command10
 		'

@@ -839,11 +839,15 @@ InterpreterError:
             FillComboBoxWithTableNames(AInLoadedTables(0).TabellenName)
         Else
             action = MsgBox("Es wurde noch keine Tabelle angelegt/importiert!", MsgBoxStyle.Critical, "obrivo - Fehler")
+            EntfernModus = False
             Exit Sub
         End If
 
         frmUmrechnung.Text = "Tabelle entfernen"
         frmUmrechnung.Command1.Text = "Entfernen"
+        frmUmrechnung.Command1.Visible = True
+        frmUmrechnung.Command3.Text = "Abbrechen"
+        frmUmrechnung.Command3.Left = 144
         frmUmrechnung.ToolTip1.SetToolTip(frmUmrechnung.Command1, "gewählte Tabelle entfernen (die zugehörige Datei bleibt bestehen)")
         frmUmrechnung.Command1.Text = "Entfernen"
         frmUmrechnung.ToolTip1.SetToolTip(frmUmrechnung.Command1, "gewählte Tabelle entfernen (die zugehörige Datei bleibt bestehen)")

@@ -1,4 +1,5 @@
 Imports System.Drawing
+Imports System.Reflection
 Imports Obrivo
 
 Public Class FormularTests
@@ -101,11 +102,12 @@ Public Class PinFeldTests
     <Fact>
     Public Sub ProgrammstartSchliesstOffeneDialoge()
         Dim Offen As Boolean = Ui(Function()
-                                      Dim SonderFunk As frmSonderFunk = Formular(Of frmSonderFunk)()
-                                      SonderFunk.Show(Haupt)
+                                      Klick(Haupt.picInterface, 20, 440)
+                                      Dim SMot As frmSMot = Formular(Of frmSMot)()
+                                      Assert.True(SMot.Visible)
                                       SkriptTests.SkriptOeffnen("PRINT 1" & vbLf)
                                       SkriptTests.Starten()
-                                      Return SonderFunk.Visible OrElse (OpenWindows And &H100) <> 0
+                                      Return SMot.Visible OrElse (OpenWindows And &H80) <> 0
                                   End Function)
         Assert.False(Offen)
     End Sub
@@ -114,6 +116,118 @@ End Class
 
 Public Class UmrechnungsTabellenTests
     Inherits Programmtest
+    Implements IDisposable
+
+    ''' <summary>
+    ''' Each test leaves no table loaded or in use, and the next gets the table dialog as after a new start.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui(Sub()
+               Erase AInLoadedTables
+               Array.Clear(AInUseUmrechnung, 0, 4)
+               Formular(Of frmUmrechnung)().Dispose()
+           End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Writes a file of the test's own into the settings folder.
+    ''' </summary>
+    Private Shared Function Datei(ByVal Name As String, ByVal Inhalt As String) As String
+        Datei = Path.Combine(EinstellungsOrdner, Name)
+        File.WriteAllText(Datei, Inhalt.Replace(vbLf, vbCrLf))
+    End Function
+
+    Private Shared Function Tabellendatei(ByVal Name As String) As String
+        Return Datei(Name & ".ctb", "<OBRIVO-Tabelle, ZenveRix>" & vbLf & Name & vbLf & "V" & vbLf & "0" & vbLf & "0;0" & vbLf & "255;10" & vbLf)
+    End Function
+
+    ''' <summary>
+    ''' Answers frmUmrechnung's Durchsuchen with the file, typed into Mono's open dialog (its name box and Open button).
+    ''' </summary>
+    Private Shared Sub Durchsuchen(ByVal Pfad As String)
+        Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command2.PerformClick())
+        Antwort("DialogForm", Sub(Dialog)
+                                  Dim Oeffnen As OpenFileDialog = Formular(Of frmUmrechnung)().CommonDialog1Open
+                                  Dim Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+                                  CType(GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(Oeffnen), ComboBox).Text = Pfad
+                                  CType(GetType(FileDialog).GetField("openSaveButton", Flags).GetValue(Oeffnen), Button).PerformClick()
+                              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EntfernenNachImportEntferntDieGewaehlteTabelle()
+        Dim Namen As String() = Ui(Function()
+                                       Durchsuchen(Tabellendatei("Erste"))
+                                       Durchsuchen(Tabellendatei("Zweite"))
+                                       Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command3.PerformClick())
+                                       Haupt.mnuTabelleImportieren_Click(Nothing, EventArgs.Empty)
+                                       Antwort("frmUmrechnung", Sub(Fenster)
+                                                                    Dim Umrechnung As frmUmrechnung = CType(Fenster, frmUmrechnung)
+                                                                    Umrechnung.Combo1.SelectedIndex = 0
+                                                                    Umrechnung.Command1.PerformClick()
+                                                                    ' Closes it where no Entfernen button did.
+                                                                    Umrechnung.Close()
+                                                                End Sub)
+                                       Haupt.mnuTabelleEntfernen_Click(Nothing, EventArgs.Empty)
+                                       Return AInLoadedTables.Select(Function(Tabelle) Tabelle.TabellenName).ToArray()
+                                   End Function)
+        Assert.Equal({"Zweite"}, Namen)
+    End Sub
+
+    <Fact>
+    Public Sub NachEntfernenOhneTabelleWirdNeuAngeboten()
+        Dim Neu As Boolean = Ui(Function()
+                                    ' As after a new start: the dialog is not loaded yet.
+                                    Formular(Of frmUmrechnung)().Dispose()
+                                    Haupt.mnuTabelleEntfernen_Click(Nothing, EventArgs.Empty)
+                                    Dim Angeboten As Boolean
+                                    Antwort("frmUmrechnung", Sub(Fenster)
+                                                                 Angeboten = CType(Fenster, frmUmrechnung).Command4.Visible
+                                                                 CType(Fenster, frmUmrechnung).Command3.PerformClick()
+                                                             End Sub)
+                                    Haupt.mnuTabelleImportieren_Click(Nothing, EventArgs.Empty)
+                                    Return Angeboten
+                                End Function)
+        Assert.True(Neu)
+        Assert.Equal({"Es wurde noch keine Tabelle angelegt/importiert!"}, Meldungen)
+    End Sub
+
+    <Fact>
+    Public Sub TextImportLiestEintraegeUndMeldetDateiOhneEintraege()
+        Dim Tabelle As AInTabellenTyp = Ui(Function()
+                                               Durchsuchen(Datei("werte.txt", "AIn;Grad" & vbLf & "10;2,5" & vbLf & "200;-7.25" & vbLf))
+                                               Antwort("frmUmrechnungsTabelle", Sub(Fenster)
+                                                                                    CType(Fenster, frmUmrechnungsTabelle).Text1.Text = "Text"
+                                                                                    CType(Fenster, frmUmrechnungsTabelle).Command5.PerformClick()
+                                                                                End Sub)
+                                               Durchsuchen(Datei("leer.csv", "Grad;AIn" & vbLf & "kein Wert" & vbLf))
+                                               Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command3.PerformClick())
+                                               Haupt.mnuTabelleImportieren_Click(Nothing, EventArgs.Empty)
+                                               Return Assert.Single(AInLoadedTables)
+                                           End Function)
+        Assert.Equal({"Text", "10", "200"}, {Tabelle.TabellenName}.Concat(Enumerable.Range(0, 256).Where(Function(i) Tabelle.RichtwertDirty(i)).Select(Function(i) CStr(i))))
+        Assert.Equal({2.5, -7.25}, {Tabelle.Richtwerte(10), Tabelle.Richtwerte(200)})
+        Assert.Equal({"Hinweis: es wurden keine sinnvollen Tabelleneinträge gefunden (keine Textdatei?), Tabelle konnte nicht angelegt werden!"}, Meldungen)
+    End Sub
+
+    <Fact>
+    Public Sub AbwaehlenSchaltetNurDieUmrechnungDiesesEingangsAb()
+        Dim Ein As Boolean() = Ui(Function()
+                                      Dim Fehler As Short
+                                      OBRIVOBefehlAInLoadTable(Tabellendatei("Erste"), Fehler)
+                                      OBRIVOBefehlAInLoadTable(Tabellendatei("Zweite"), Fehler)
+                                      Klick(Haupt.picInterface, 20, 350)
+                                      Dim AnaIn As frmAnaIn = Formular(Of frmAnaIn)()
+                                      Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command1.PerformClick())
+                                      Klick(AnaIn.CheckBox(0))
+                                      Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command1.PerformClick())
+                                      Klick(AnaIn.CheckBox(1))
+                                      Klick(AnaIn.CheckBox(0))
+                                      AnaIn.Close()
+                                      Return {AInUseUmrechnung(0), AInUseUmrechnung(1)}
+                                  End Function)
+        Assert.Equal({False, True}, Ein)
+    End Sub
 
     <Fact>
     Public Sub NeueTabelleFuerAin1RechnetUm()

@@ -33,8 +33,6 @@ Module Program
     Private doutHigh, doutLowWire As Byte
     Private aout(3) As Byte
     Private x, y As Integer
-    Private limitX As Integer = 30000, limitY As Integer = 30000
-    Private ramp As Byte = &HC0
     Private din As Integer
     Private ain(3) As Byte
     Private timerValue As Integer
@@ -158,14 +156,13 @@ Module Program
                 Dim frame() As Byte = NextBytes(6)
                 Send(6, 5)
                 MoveTo(Get24(frame, 0), Get24(frame, 3))
-            Case &HE8 ' set limits
+            Case &HE8 ' set limits: X[3] Y[3], read and not kept
                 Send(&H16)
-                Dim frame() As Byte = NextBytes(6)
+                NextBytes(6)
                 Send(6, 5)
-                limitX = Get24(frame, 0) : limitY = Get24(frame, 3)
-            Case &HE9 ' ramp
+            Case &HE9 ' ramp: one byte, read and not kept
                 Send(&H16)
-                ramp = NextByte()
+                NextByte()
                 Send(6, 5)
             Case Else ' 1B (cancel) and unknown bytes in idle: nothing to do
         End Select
