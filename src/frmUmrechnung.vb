@@ -239,12 +239,17 @@ Friend Class frmUmrechnung
 		End If
 	End Sub
 	''' <summary>
-	''' Every way of closing clears the mode flags, so the next opening starts in plain selection
-	''' mode.
+	''' Every way of closing clears the mode flags and puts back the buttons of plain selection
+	''' mode, which frmAnaIn's table choice does not set, so the next opening starts in that mode.
 	''' </summary>
 	Private Sub frmUmrechnung_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 		EditModus = False
 		ImportModus = False
 		EntfernModus = False
+		Command1.Text = "OK"
+		Command1.Visible = True
+		Command3.Text = "Abbrechen"
+		Command3.Left = 144
+		Command4.Visible = True
 	End Sub
 End Class

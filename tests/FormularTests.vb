@@ -230,6 +230,27 @@ Public Class UmrechnungsTabellenTests
     End Sub
 
     <Fact>
+    Public Sub NachImportBietetDieTabellenwahlEinesEingangsOK()
+        Dim Ergebnis As Object() = Ui(Function()
+                                          Dim Fehler As Short
+                                          OBRIVOBefehlAInLoadTable(Tabellendatei("Erste"), Fehler)
+                                          Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command3.PerformClick())
+                                          Haupt.mnuTabelleImportieren_Click(Nothing, EventArgs.Empty)
+                                          Klick(Haupt.picInterface, 20, 350)
+                                          Dim AnaIn As frmAnaIn = Formular(Of frmAnaIn)()
+                                          Dim Angeboten As Boolean
+                                          Antwort("frmUmrechnung", Sub(Fenster)
+                                                                       Angeboten = CType(Fenster, frmUmrechnung).Command1.Visible
+                                                                       If Angeboten Then CType(Fenster, frmUmrechnung).Command1.PerformClick() Else Fenster.Close()
+                                                                   End Sub)
+                                          Klick(AnaIn.CheckBox(2))
+                                          AnaIn.Close()
+                                          Return {Angeboten, AInUseUmrechnung(2), AInUmrechnungsTabelle(2).TabellenName}
+                                      End Function)
+        Assert.Equal({True, True, "Erste"}, Ergebnis)
+    End Sub
+
+    <Fact>
     Public Sub NeueTabelleFuerAin1RechnetUm()
         Try
             Dim Ergebnis As Object() = Ui(Function()
