@@ -326,6 +326,7 @@ Friend Class Code
         Dim b_input As Boolean
         Dim accepted As Boolean
         Dim ErrNr As Int16
+        Dim ErrText As String
         Dim pow As Object = 0
 
         ' Every run starts with a fresh scope stack, so script variables do not carry over between
@@ -463,9 +464,10 @@ Friend Class Code
                     ' All of these failures share code 61. The message carries the opcode number
                     ' from Instruction(0) and the runtime error text.
                     If Err.Number Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Rechenfehler (" & Instruction(0) & "): " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Rechenfehler (" & Instruction(0) & "): " & ErrText)
                     End If
 
                 Case Code.Opcodes.opNegate, Code.Opcodes.opNot, Code.Opcodes.opFactorial, Code.Opcodes.opSin, Code.Opcodes.opCos, Code.Opcodes.opTan, Code.Opcodes.opATan
@@ -491,9 +493,10 @@ Friend Class Code
                             m_scopes.Push(Math.Atan(CType(d1, Double)))
                     End Select
                     If Err.Number Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Rechenfehler ( " & Instruction(0) & "): " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Rechenfehler ( " & Instruction(0) & "): " & ErrText)
                     End If
 
                 Case Code.Opcodes.opDebugPrint
@@ -509,9 +512,10 @@ Friend Class Code
                     On Error Resume Next
                     SubWait(CType(d1, Single))
                     If Err.Number Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Wait " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Wait " & ErrText)
                     End If
 
                 Case Code.Opcodes.opDigitOutput
@@ -523,9 +527,10 @@ Friend Class Code
                     ' Err, and an error number returned in ErrNr that GetErrorText turns into
                     ' text. Err number 438 is passed over and does not stop the run.
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Dout " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Dout " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -538,9 +543,10 @@ Friend Class Code
                     On Error Resume Next
                     ObrivoCommunication.SubDigitalOutputs(d3, ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Douts " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Douts " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -551,9 +557,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(ObrivoCommunication.fktDigitalInput(CType(m_scopes.Pop, Short), ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Din " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Din " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -564,9 +571,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(ObrivoCommunication.fktDigitalInputs(ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Dins" & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Dins" & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -579,9 +587,10 @@ Friend Class Code
                     On Error Resume Next
                     ObrivoCommunication.SubAnalogOutput(CType(d1, Short), CType(d2, Short), ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Aout " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Aout " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -592,9 +601,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(ObrivoCommunication.fktAnalogInput(CType(m_scopes.Pop, Short), ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Ain " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Ain " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -614,9 +624,10 @@ Friend Class Code
                         ObrivoCommunication.Gerade(CShort(d2), CShort(l_input), CInt(d1), CInt(d1), CShort(m_tmp), ErrNr)
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SMot " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SMot " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -638,9 +649,10 @@ Friend Class Code
                         m_scopes.Push(CObj(0))
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SMotPos " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SMotPos " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -657,9 +669,10 @@ Friend Class Code
                         ObrivoCommunication.YHome(RampeStart, ErrNr)
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SMotHome " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SMotHome " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -676,9 +689,10 @@ Friend Class Code
                     startwinkel = CType(m_scopes.Pop, Integer)
                     ObrivoCommunication.XYCircle(startwinkel, punkteproumdrehung, deltaWinkel, rampe, l_input, ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SMotCircle " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SMotCircle " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -690,9 +704,10 @@ Friend Class Code
                     d3 = CType(m_scopes.Pop, String)
                     m_scopes.Push(OBRIVOBefehlAInLoadTable(d3, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AInLoadTable " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AInLoadTable " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -705,9 +720,10 @@ Friend Class Code
                     d3 = CType(m_scopes.Pop, String)
                     m_scopes.Push(OBRIVOBefehlAInUseTable(d3, b_output, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AInUseTable " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AInUseTable " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -719,9 +735,10 @@ Friend Class Code
                     d3 = CType(m_scopes.Pop, String)
                     m_scopes.Push(OBRIVOBefehlAInTableUnit(d3, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AInTableUnit " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AInTableUnit " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -735,9 +752,10 @@ Friend Class Code
                     ' RandomInteger below uses the same order.
                     m_scopes.Push(OBRIVOBefehlRandomDecimal(CType(m_scopes.Pop, Double), r8, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler RandomDecimal " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler RandomDecimal " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -749,9 +767,10 @@ Friend Class Code
                     l_input = CType(m_scopes.Pop, Integer)
                     m_scopes.Push(OBRIVOBefehlRandomInteger(CType(m_scopes.Pop, Integer), l_input, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler RandomInteger " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler RandomInteger " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -762,9 +781,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(OBRIVOBefehlGetSecond)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetSecond " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetSecond " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -775,9 +795,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(OBRIVOBefehlGetMinute)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetMinute " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetMinute " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -788,9 +809,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(OBRIVOBefehlGetHour)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetHour " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetHour " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -801,9 +823,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(OBRIVOBefehlGetDay)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetDay " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetDay " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -814,9 +837,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(OBRIVOBefehlGetMonth)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetMonth " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetMonth " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -827,9 +851,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(OBRIVOBefehlGetYear)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetYear " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetYear " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -850,9 +875,10 @@ Friend Class Code
                         ErrNr = 23
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DInTimer " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DInTimer " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -869,9 +895,10 @@ Friend Class Code
                         ErrNr = 23
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DInGatedTimer " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DInGatedTimer " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -883,9 +910,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(OBRIVOBefehlKeyPressed(ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler KeyPressed " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler KeyPressed " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -903,9 +931,10 @@ Friend Class Code
                         ErrNr = 23
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DInPeriodDuration " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DInPeriodDuration " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -922,9 +951,10 @@ Friend Class Code
                         ErrNr = 23
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler CountEdges " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler CountEdges " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -935,9 +965,10 @@ Friend Class Code
                 Case Code.Opcodes.opCountEdgesInTime
                     On Error Resume Next
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler CountEdgesInTime " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler CountEdgesInTime " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -950,9 +981,10 @@ Friend Class Code
                     d3 = CType(m_scopes.Pop, String)
                     OBRIVOBefehlAppendLineToFile(d3, d2, ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AppendLineToFile " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AppendLineToFile " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -964,9 +996,10 @@ Friend Class Code
                     d3 = CType(m_scopes.Pop, String)
                     OBRIVOBefehlClearFile(d3, ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ClearFile " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ClearFile " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -979,9 +1012,10 @@ Friend Class Code
                     d3 = CType(m_scopes.Pop, String)
                     OBRIVOBefehlDeleteFile(d3, ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DeleteFile " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DeleteFile " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -993,9 +1027,10 @@ Friend Class Code
                     d3 = CType(m_scopes.Pop, String)
                     m_scopes.Push(OBRIVOBefehlExistFile(d3, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ExistFile " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ExistFile " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1022,9 +1057,10 @@ Friend Class Code
                     ' int6 as the script's first.
                     m_scopes.Push(OBRIVOBefehlCreateWindow(int6, int5, int4, int3, d4, int1, d5, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler CreateWindow " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler CreateWindow " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1053,9 +1089,10 @@ Friend Class Code
                     ' Takes nine arguments: int8 is the script's first and d5 its last.
                     OBRIVOBefehlChangeWindow(int8, int7, int6, int5, int4, int3, d4, int1, d5, ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ChangeWindow " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ChangeWindow " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1066,9 +1103,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(OBRIVOBefehlValString(CType(m_scopes.Pop, String), ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ValString " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ValString " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1079,9 +1117,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(OBRIVOBefehlSqr(m_scopes.Pop, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Sqr " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Sqr " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1096,9 +1135,10 @@ Friend Class Code
                     On Error Resume Next
                     ObrivoCommunication.Gerade(CShort(d2), 3, l_input, CInt(d1), CShort(m_tmp), ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SGerade " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler SGerade " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1128,9 +1168,10 @@ Friend Class Code
                         End If
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DMot " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DMot " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1159,9 +1200,10 @@ Friend Class Code
                         End If
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AMot " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler AMot " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1172,18 +1214,20 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(fktGetTimer)
                     If Err.Number Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetTimer" & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler GetTimer" & ErrText)
                     End If
 
                 Case Code.Opcodes.opDigitInputsCompare
                     On Error Resume Next
                     m_scopes.Push(ObrivoCommunication.fktDigitalInputsCompare(CType(m_scopes.Pop, String), ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DInsCompare " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler DInsCompare " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1194,9 +1238,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(fktValB(CType(m_scopes.Pop, String), ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ValB " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler ValB " & ErrText)
                     ElseIf ErrNr <> 0 Then
                         On Error GoTo 0
                         m_running = False
@@ -1228,9 +1273,10 @@ Friend Class Code
                     Application.DoEvents()
                     m_scopes.Push(MsgBox(m_scopes.Pop, CType(CInt(d1), MsgBoxStyle), d2))
                     If Err.Number Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler beim Aufruf der MsgBox: " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler beim Aufruf der MsgBox: " & ErrText)
                     End If
 
                 Case Code.Opcodes.opDoEvents
@@ -1252,9 +1298,10 @@ Friend Class Code
                     On Error Resume Next
                     m_scopes.Push(InputBox(CStr(d1), CStr(m_tmp), CStr(d2), CInt(xPos), CInt(yPos)))
                     If Err.Number Then
+                        ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
                         m_running = False
-                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Inputbox: " & Err.Number & " (" & Err.Description & ")")
+                        m_error.Raise(vbObjectError + 61, "Programmlauf", "Fehler Inputbox: " & ErrText)
                     End If
 
                 Case Code.Opcodes.opJump

@@ -8,6 +8,7 @@ Imports System.Globalization
 Friend Class LexicalAnalyser
     Private m_source As _IInputStream
     Private m_error As InterpreterError
+    Private m_editor As RichTextBox
 
     Private Shared ReadOnly s_keywords As Dictionary(Of String, Symbol.Tokens) = CreateKeywords()
 
@@ -115,10 +116,12 @@ Friend Class LexicalAnalyser
     End Function
 
     ''' <summary>
-    ''' Must not raise: the error object is attached only afterwards, through Error_Renamed.
+    ''' Must not raise: the error object is attached only afterwards, through Error_Renamed. A script
+    ''' given as text is the active editor's, and its keywords and comments are coloured there.
     ''' </summary>
     Public Sub Connect(ByVal source As _IInputStream)
         m_source = source
+        If Not TypeOf source Is TextfileInputStream Then m_editor = TryCast(My.Forms.mdiObrivoMain.ActiveMdiChild?.ActiveControl, RichTextBox)
     End Sub
 
     ''' <summary>
@@ -160,6 +163,7 @@ Friend Class LexicalAnalyser
                 sym.Token = Symbol.Tokens.tokStatementDelimiter
             Case "'"
                 m_source.SkipComment()
+                Colour(sym, m_source.Col - sym.Col, CommentColor)
                 Return GetNextSymbol()
             Case """"
                 ReadString(sym)
@@ -248,7 +252,18 @@ Friend Class LexicalAnalyser
         If c <> "" Then m_source.GoBack()
         If Not s_keywords.TryGetValue(sym.Text, sym.Token) Then
             sym.Token = Symbol.Tokens.tokIdentifier
+        Else
+            Colour(sym, sym.Text.Length, KeyWordColor)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Colours length characters from the symbol's position in the editor, if the script is the editor's.
+    ''' </summary>
+    Private Sub Colour(ByVal sym As Symbol, ByVal length As Integer, ByVal colour As Color)
+        If m_editor Is Nothing Then Return
+        m_editor.Select(m_editor.GetFirstCharIndexFromLine(sym.Line - 1) + sym.Col - 1, length)
+        m_editor.SelectionColor = colour
     End Sub
 
     ''' <summary>

@@ -17,6 +17,8 @@ Friend Class SyntaxAnalyser
 
 	Private m_lex As LexicalAnalyser
 	Private m_sym As Symbol
+	' The symbol before m_sym, so a name that has been read past can still be reported at its place.
+	Private m_lastSym As Symbol
 	Private m_symboltable As Scopes
 	Private m_optionExplicit As Boolean
 	Private m_allowExternal As Boolean
@@ -95,6 +97,7 @@ Friend Class SyntaxAnalyser
 
 	Private Function GetNextSymbol() As Symbol
 		' Updates m_sym and also returns it, so callers can test the new token directly.
+		m_lastSym = m_sym
 		m_sym = m_lex.GetNextSymbol()
 		GetNextSymbol = m_sym
 	End Function
@@ -409,10 +412,10 @@ Friend Class SyntaxAnalyser
 						' Constants cannot be assignment targets, not even through compound
 						' operators.
 						If m_symboltable(ident, False, 1) Then
-							m_error.Raise(-2147221467, "Meldung", "Wertzuweisung zu einer Konstanten '" & ident & "' ist nicht erlaubt", m_sym.Line, m_sym.Col, ident)
+							m_error.Raise(-2147221467, "Meldung", "Wertzuweisung zu einer Konstanten '" & ident & "' ist nicht erlaubt", m_lastSym.Line, m_lastSym.Col, ident)
 						End If
 						If m_optionExplicit = True And Not m_symboltable(ident, False, 6) Then _
-							m_error.Raise(-2147221467, "Meldung", "Variable/Funktion '" & ident & "' nicht definiert", m_sym.Line, m_sym.Col, ident)
+							m_error.Raise(-2147221467, "Meldung", "Variable/Funktion '" & ident & "' nicht definiert", m_lastSym.Line, m_lastSym.Col, ident)
 						' For compound forms the current value goes on the stack before the
 						' right side, so the binary opcode sees the operands in source order.
 						' Example: i -= 3 emits opPushVariable i, the code for 3, opSub, opAssign i.
@@ -1608,7 +1611,7 @@ Friend Class SyntaxAnalyser
 		' Checked before the symbol is retrieved, so an undeclared name is reported before its
 		' parameter list is used.
 		If Not m_symboltable(ident, False, 12) Then
-			m_error.Raise(-2147221467, "Statement", "Function/Sub '" & ident & "' not declared", m_sym.Line, m_sym.Col, ident)
+			m_error.Raise(-2147221467, "Statement", "Function/Sub '" & ident & "' not declared", m_lastSym.Line, m_lastSym.Col, ident)
 		End If
 
 		' Does this routine have actual parameters? (Parentheses are optional if not)

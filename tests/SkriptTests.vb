@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports Obrivo
 
 Public Class SkriptTests
@@ -148,6 +149,61 @@ PRINT NOT TRUE = FALSE AND 1 < 2
                                      End Function)
         Assert.Contains("Zeile 2/ Zeichen 7", Assert.Single(Meldungen))
         Assert.Equal("#", Markiert)
+    End Sub
+
+End Class
+
+Public Class SkriptMeldungTests
+    Inherits Programmtest
+
+    <Fact>
+    Public Sub LaufzeitfehlerNenntDieUrsache()
+        Ui(Sub()
+               SkriptTests.SkriptOeffnen("DIM a" & vbLf & "a = 7 \ 0" & vbLf)
+               SkriptTests.Starten()
+           End Sub)
+        Assert.EndsWith(": 11 (Attempted to divide by zero.)", Assert.Single(Meldungen))
+    End Sub
+
+    <Fact>
+    Public Sub UnbekannteSubWirdAmNamenGemeldet()
+        Dim Markiert As String = Ui(Function()
+                                         SkriptTests.SkriptOeffnen("DIM a" & vbLf & "a = 1" & vbLf & "machwas a + 1" & vbLf)
+                                         Meldungen.Clear()
+                                         Haupt.mnuRunSyntaxCheck_Click(Nothing, EventArgs.Empty)
+                                         Return CType(Haupt.ActiveMdiChild, frmEdit).rtbEdit.SelectedText
+                                     End Function)
+        Assert.Contains("Zeile 3/ Zeichen 1:", Assert.Single(Meldungen))
+        Assert.Equal("machwas", Markiert)
+    End Sub
+
+    <Fact>
+    Public Sub GewaehlteFarbenZeigenSichNachDemPruefen()
+        Dim Farbe As Color = Color.FromArgb(255, 200, 30, 90)
+        Dim Alt As Color = Ui(Function() KeyWordColor)
+        Try
+            Dim Farben As Color() = Ui(Function()
+                                           Dim Param As frmEditParam = Formular(Of frmEditParam)()
+                                           Haupt.mnuOptionEditor_Click(Nothing, EventArgs.Empty)
+                                           Antwort("DialogForm", Sub(Dialog)
+                                                                     Param.CommonDialog1Color.Color = Farbe
+                                                                     Dialog.DialogResult = DialogResult.OK
+                                                                 End Sub)
+                                           Param.Command2.PerformClick()
+                                           Param.Command1_0.PerformClick()
+                                           SkriptTests.SkriptOeffnen("DIM a ' Notiz" & vbLf & "a = 1" & vbLf)
+                                           Haupt.mnuRunSyntaxCheck_Click(Nothing, EventArgs.Empty)
+                                           Dim Box As RichTextBox = CType(Haupt.ActiveMdiChild, frmEdit).rtbEdit
+                                           Return {0, 6, 14}.Select(Function(Stelle)
+                                                                        Box.Select(Stelle, 1)
+                                                                        Return Box.SelectionColor
+                                                                    End Function).ToArray()
+                                       End Function)
+            Assert.Empty(Meldungen)
+            Assert.Equal({Farbe.ToArgb(), CommentColor.ToArgb(), Color.Black.ToArgb()}, Farben.Select(Function(F) F.ToArgb()))
+        Finally
+            Ui(Sub() KeyWordColor = Alt)
+        End Try
     End Sub
 
 End Class
