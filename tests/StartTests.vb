@@ -45,25 +45,21 @@ Public Class StartTests
         Dim Alt As String = File.ReadAllText(IniDatei)
         File.WriteAllText(Path.Combine(Ordner, "Obrivo.ini"), System.Text.RegularExpressions.Regex.Replace(Alt.Replace("TabWidth= 2", "TabWidth=7"), "BackColor=[-0-9]*", "BackColor=" & Color.Teal.ToArgb()))
         Dim Vorher As String = Ui(Function() Haupt.IniPath)
+        ' Parameter / Ordner für Einstellungen, answered with the folder.
+        Dim OrdnerWaehlen As Action(Of String) = Sub(Pfad) Ui(Sub()
+                                                                  Antwort("IniOrdner", Sub(Fenster)
+                                                                                           CType(Fenster, IniOrdner).TextBox1.Text = Pfad
+                                                                                           CType(Fenster, IniOrdner).Ok.PerformClick()
+                                                                                       End Sub)
+                                                                  Haupt.IniOrdnerToolStripMenuItem.PerformClick()
+                                                              End Sub)
         Try
-            Ui(Sub()
-                   Antwort("IniOrdner", Sub(Fenster)
-                                            CType(Fenster, IniOrdner).TextBox1.Text = Ordner
-                                            CType(Fenster, IniOrdner).Ok.PerformClick()
-                                        End Sub)
-                   Haupt.IniOrdnerToolStripMenuItem.PerformClick()
-               End Sub)
+            OrdnerWaehlen(Ordner)
             Assert.Equal(7, Ui(Function() CInt(TabStepWidth)))
             Assert.Equal(Color.Teal.ToArgb(), Ui(Function() Haupt.picInterface.BackColor.ToArgb()))
             Assert.Equal(Alt, File.ReadAllText(IniDatei))
         Finally
-            Ui(Sub()
-                   Antwort("IniOrdner", Sub(Fenster)
-                                            CType(Fenster, IniOrdner).TextBox1.Text = Vorher
-                                            CType(Fenster, IniOrdner).Ok.PerformClick()
-                                        End Sub)
-                   Haupt.IniOrdnerToolStripMenuItem.PerformClick()
-               End Sub)
+            OrdnerWaehlen(Vorher)
         End Try
     End Sub
 
