@@ -70,6 +70,12 @@ Friend Class frmEdit
 		If keycode = System.Windows.Forms.Keys.Tab And eventArgs.Shift Then
 			TabShift = True
 		End If
+		' Tab and Shift+Tab do only what rtbEdit_KeyPress does; the text box gets neither the key nor
+		' its KeyPress (Mono's would insert a tab on KeyDown, and it sends no KeyPress for Shift+Tab).
+		If keycode = System.Windows.Forms.Keys.Tab Then
+			eventArgs.SuppressKeyPress = True
+			rtbEdit_KeyPress(rtbEdit, New KeyPressEventArgs(ControlChars.Tab))
+		End If
 		mdiObrivoMain.TastaturKommando(keycode, eventArgs.Shift)
 		'pass the keycode to the Resize procedure for TooTiny Editing Window message
 		KeyPressedOnFrm = keycode
@@ -124,8 +130,8 @@ Friend Class frmEdit
             Else
                 TabBlock(Not TabShift)
             End If
-            ' KeyPreview is set on the form, so this runs before the RichTextBox sees the key.
-            ' Marking it handled keeps a real tab character out of the text.
+            ' A Tab no longer gets here: frmEdit_KeyDown suppresses its KeyPress and hands it to
+            ' rtbEdit_KeyPress.
             eventArgs.Handled = True
         End If
 	End Sub
@@ -372,7 +378,7 @@ Friend Class frmEdit
 							For i = linestart To lineend
 								If Mid(rtbEdit.Text, i, 1) > " " Then
 									rtbEdit.SelectionStart = i - 1
-									keycode = 0
+									eventArgs.Handled = True
 									Exit For
 								End If
 							Next i

@@ -63,9 +63,10 @@ Partial Friend Class mdiObrivoMain
                 PrintStatus("Programm wird gepüft und übersetzt")
             End If
             ' The editor text is replaced by the RTF the compiler returns, which marks the error
-            ' position at its end.
+            ' position at its end; not when that is the editor's own RTF, as Mono's RichTextBox adds a
+            ' line feed on each assignment.
             AusgabeString = m_code.Compile(CType(ActiveMdiChild.ActiveControl, RichTextBox).Text, True, True)
-            CType(ActiveMdiChild.ActiveControl, RichTextBox).Rtf = AusgabeString
+            If AusgabeString <> CType(ActiveMdiChild.ActiveControl, RichTextBox).Rtf Then CType(ActiveMdiChild.ActiveControl, RichTextBox).Rtf = AusgabeString
             CType(ActiveMdiChild.ActiveControl, RichTextBox).SelectionStart = CType(ActiveMdiChild.ActiveControl, RichTextBox).TextLength ' will auf Ende des Geschriebenen springen, dort wo Fehler angezeigt wird
             Err.Clear()
             ' CompileFlag is ByRef, so setting it to 0 tells the caller that the text compiled

@@ -2093,8 +2093,8 @@ ChkScheiss:
 	End Sub
 
 	''' <summary>
-	''' Inserts NeueZeile at the caret, replacing any selection. The line-break check looks at the
-	''' end of the whole text, not at the caret.
+	''' Inserts NeueZeile at the caret, replacing any selection, after a line break unless the
+	''' text is empty.
 	''' </summary>
 	Public Sub TeachInOnPos(ByRef NeueZeile As String)
 		If LastActiveChildWindow <= 0 Then Exit Sub
@@ -2105,9 +2105,7 @@ ChkScheiss:
 		Dim AddText As String = NeueZeile
 
 		If Len(OldText) <> 0 Then
-			If Right(OldText, 2) <> CrLf Then
-				AddText = CrLf & AddText
-			End If
+			AddText = CrLf & AddText
 		End If
 		CType(mdiObrivoMain.ActiveMdiChild.ActiveControl, RichTextBox).SelectedText = AddText
 	End Sub

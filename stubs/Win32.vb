@@ -110,6 +110,9 @@ Module Win32
             Case WM_COPY
                 Box.Copy()
             Case WM_PASTE
+                ' Once the program has copied, Mono takes the "System.String" format for serialized and
+                ' fails on the plain text another program gives for it; so that format is skipped here.
+                GetType(DataFormats.Format).GetField("is_serializable", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.SetValue(DataFormats.GetFormat(DataFormats.StringFormat), False)
                 Box.Paste()
             Case Else
                 Return 0
