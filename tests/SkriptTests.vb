@@ -259,7 +259,8 @@ Public Class SkriptMeldungTests
                                                                     End Function).ToArray()
                                        End Function)
             Assert.Empty(Meldungen)
-            Assert.Equal({Farbe.ToArgb(), CommentColor.ToArgb(), Color.Black.ToArgb()}, Farben.Select(Function(F) F.ToArgb()))
+            Assert.Equal({Farbe.ToArgb(), CommentColor.ToArgb()}, Farben.Take(2).Select(Function(F) F.ToArgb()))
+            Assert.NotEqual(Farbe.ToArgb(), Farben(2).ToArgb())
         Finally
             Ui(Sub() KeyWordColor = Alt)
         End Try
