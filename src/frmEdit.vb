@@ -80,61 +80,6 @@ Friend Class frmEdit
 		KeyPressedOnFrm = keycode
 	End Sub
 	
-	Private Sub frmEdit_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
-		Dim i, j, L, startpos As Long
-		If eventArgs.KeyChar = ControlChars.Tab Then
-            'handle any tabs here
-            If rtbEdit.SelectionLength = 0 Then
-                startpos = rtbEdit.SelectionStart
-                ' EM_LINEINDEX with -1 gives the index of the first character of the caret's line,
-                ' so L is the caret's 0-based offset in that line.
-                j = SendMessage(rtbEdit.Handle, EM_LINEINDEX, CType(- 1, IntPtr), CType(0, IntPtr))
-                L = startpos - j
-                If Not TabShift Then
-                    ' Pads to the next tab stop with spaces, always 1 to TabStepWidth of them.
-                    ' With TabStepWidth 4 and the caret at offset 6, 4 - (6 Mod 4) = 2 spaces are
-                    ' inserted, reaching offset 8.
-                    j = TabStepWidth - (L Mod TabStepWidth)
-                    rtbEdit.SelectedText = Space(j)
-                ElseIf L > 0 Then
-                    ' Shift+Tab removes at most TabStepWidth characters, and never more than the
-                    ' caret's offset in the line.
-                    L = MinLong(L, TabStepWidth)
-                    j = startpos - L + 1
-                    i = 0
-                    ' Mid is 1-based and SelectionStart 0-based, so Mid(text, startpos, 1) is the
-                    ' character just left of the caret. The loop walks back over at most L
-                    ' characters, counting spaces and stopping at anything else.
-                    For L = startpos To j Step - 1
-                        Select Case Mid(rtbEdit.Text, L, 1)
-                            Case " "
-                                i = i + 1
-                            Case vbTab
-                                ' A tab directly left of the caret counts as one character to
-                                ' remove. A tab after some spaces only ends the count.
-                                If i = 0 Then i = i + 1
-                                Exit For
-                            Case Else
-                                Exit For
-                        End Select
-                    Next L
-
-                    If i > 0 Then
-                        j = startpos - i
-                        rtbEdit.SelectionStart = j
-                        rtbEdit.SelectionLength = i
-                        rtbEdit.SelectedText = ""
-                    End If
-                End If
-            Else
-                TabBlock(Not TabShift)
-            End If
-            ' A Tab no longer gets here: frmEdit_KeyDown suppresses its KeyPress and hands it to
-            ' rtbEdit_KeyPress.
-            eventArgs.Handled = True
-        End If
-	End Sub
-	
 	Private Sub frmEdit_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Dim RightMarginPixels As Integer
 		'set line wrap RightMargin
