@@ -332,7 +332,7 @@ Friend Class frmEdit
 							linestart = linestart + 1
 							For i = linestart To lineend
 								If Mid(rtbEdit.Text, i, 1) > " " Then
-									rtbEdit.SelectionStart = i - 1
+									rtbEdit.Select(i - 1, 0)
 									eventArgs.Handled = True
 									Exit For
 								End If
@@ -423,7 +423,7 @@ Friend Class frmEdit
                         Next
                         ' A line without leading whitespace leaves Enter to the RichTextBox.
                         If Len(s) Then
-                            rtbEdit.SelectionStart = linestart
+                            rtbEdit.Select(linestart, 0)
                             rtbEdit.SelectedText = vbCrLf & s
                             keyascii = 0
                         End If

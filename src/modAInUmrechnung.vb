@@ -456,7 +456,7 @@ Dim LineIndex2 As Integer
     ' Nothing usable was found, so the slot appended above is dropped again and 1 is returned; 0
     ' means success.
     If iLineCount < 1 Then
-        ReDim Preserve AInLoadedTables(UBoundOld - 1)
+        If UBoundOld = 0 Then Erase AInLoadedTables Else ReDim Preserve AInLoadedTables(UBoundOld - 1)
         If ShowMessages = True Then MsgBox("Hinweis: es wurden keine sinnvollen Tabelleneinträge gefunden (keine Textdatei?), Tabelle konnte nicht angelegt werden!", MsgBoxStyle.Critical, "obrivo - Fehler")
         ImportTextFile = 1
     End If

@@ -196,4 +196,18 @@ Public Class EditorTextTests
         Assert.Equal("DIM a" & vbLf, Text)
     End Sub
 
+    <Fact>
+    Public Sub EnterNachProgrammPruefenBehaeltDieNaechsteZeile()
+        Dim Zeilen As String() = Ui(Function()
+                                        Dim Editor As frmEdit = NeuesSkript("DIM a" & vbLf & "IF a = 1 THEN" & vbLf & "    a = 2" & vbLf & "ENDIF")
+                                        Haupt.mnuRunSyntaxCheck_Click(Nothing, EventArgs.Empty)
+                                        ' The caret goes to the end of "    a = 2" by keys, as the user moves it.
+                                        Taste(Editor.rtbEdit, Keys.Up)
+                                        Taste(Editor.rtbEdit, Keys.End)
+                                        Taste(Editor.rtbEdit, Keys.Enter, 13)
+                                        Return Editor.rtbEdit.Lines
+                                    End Function)
+        Assert.Equal({"DIM a", "IF a = 1 THEN", "    a = 2", "    ", "ENDIF"}, Zeilen)
+    End Sub
+
 End Class

@@ -210,6 +210,33 @@ Public Class UmrechnungsTabellenTests
         Assert.Equal({"Hinweis: es wurden keine sinnvollen Tabelleneinträge gefunden (keine Textdatei?), Tabelle konnte nicht angelegt werden!"}, Meldungen)
     End Sub
 
+    ''' <summary>
+    ''' Closes the import dialog with Abbrechen, then ticks the input in Analoge Eingänge; Wahl answers its table choice.
+    ''' </summary>
+    Private Shared Sub NachImportAnkreuzen(ByVal Eingang As Integer, ByVal Wahl As Action(Of Form))
+        Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command3.PerformClick())
+        Haupt.mnuTabelleImportieren_Click(Nothing, EventArgs.Empty)
+        Klick(Haupt.picInterface, 20, 350)
+        Dim AnaIn As frmAnaIn = Formular(Of frmAnaIn)()
+        Antwort("frmUmrechnung", Wahl)
+        Klick(AnaIn.CheckBox(Eingang))
+        AnaIn.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NachFehlgeschlagenemErstenImportBietetEinEingangNeuAn()
+        Dim Neu As Boolean = Ui(Function()
+                                    Durchsuchen(Datei("leer.txt", "Grad;AIn" & vbLf & "kein Wert" & vbLf))
+                                    Dim Angeboten As Boolean
+                                    NachImportAnkreuzen(0, Sub(Fenster)
+                                                               Angeboten = CType(Fenster, frmUmrechnung).Command4.Visible
+                                                               CType(Fenster, frmUmrechnung).Command3.PerformClick()
+                                                           End Sub)
+                                    Return Angeboten
+                                End Function)
+        Assert.True(Neu)
+    End Sub
+
     <Fact>
     Public Sub AbwaehlenSchaltetNurDieUmrechnungDiesesEingangsAb()
         Dim Ein As Boolean() = Ui(Function()
@@ -234,17 +261,11 @@ Public Class UmrechnungsTabellenTests
         Dim Ergebnis As Object() = Ui(Function()
                                           Dim Fehler As Short
                                           OBRIVOBefehlAInLoadTable(Tabellendatei("Erste"), Fehler)
-                                          Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command3.PerformClick())
-                                          Haupt.mnuTabelleImportieren_Click(Nothing, EventArgs.Empty)
-                                          Klick(Haupt.picInterface, 20, 350)
-                                          Dim AnaIn As frmAnaIn = Formular(Of frmAnaIn)()
                                           Dim Angeboten As Boolean
-                                          Antwort("frmUmrechnung", Sub(Fenster)
-                                                                       Angeboten = CType(Fenster, frmUmrechnung).Command1.Visible
-                                                                       If Angeboten Then CType(Fenster, frmUmrechnung).Command1.PerformClick() Else Fenster.Close()
-                                                                   End Sub)
-                                          Klick(AnaIn.CheckBox(2))
-                                          AnaIn.Close()
+                                          NachImportAnkreuzen(2, Sub(Fenster)
+                                                                     Angeboten = CType(Fenster, frmUmrechnung).Command1.Visible
+                                                                     If Angeboten Then CType(Fenster, frmUmrechnung).Command1.PerformClick() Else Fenster.Close()
+                                                                 End Sub)
                                           Return {Angeboten, AInUseUmrechnung(2), AInUmrechnungsTabelle(2).TabellenName}
                                       End Function)
         Assert.Equal({True, True, "Erste"}, Ergebnis)
