@@ -59,9 +59,8 @@ Friend Class frmBefehlTool
 	End Sub
 	
 	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
-		' Opens the contents topic of the help file. The help file name and the topic name are
-		' passed as relative names.
-		Help.ShowHelp(Me, "OBRIVO4.chm", HelpNavigator.Topic, "OBRIVO_Inhalt.htm")
+		' Opens the contents topic of the help file, which lies next to the program.
+		Help.ShowHelp(Me, System.IO.Path.Combine(Application.StartupPath, "OBRIVO4.chm"), HelpNavigator.Topic, "OBRIVO_Inhalt.htm")
 	End Sub
 	
 	
@@ -371,7 +370,7 @@ Friend Class frmBefehlTool
         OBRIVOBefehlsVorgabe(Zaehler).BefehlsTyp_Renamed = 10
 		OBRIVOBefehlsVorgabe(Zaehler).BefehlsName = "SMot"
 		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeAlternativ = "SMot <MotorNr. 1..2>,<Bezug (Relativ/Absolut)>,<Posit. 0..2 Mio>,<Geschwindigkeit 1..1000>" & vbCrLf
-		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeGross = "SMOT<MotorNr. 1..2>,<Bezug (Relativ/Absolut)>,<Posit. 0..2 Mio>,<Geschwindigkeit 1..1000>" & vbCrLf
+		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeGross = "SMOT <MotorNr. 1..2>,<Bezug (Relativ/Absolut)>,<Posit. 0..2 Mio>,<Geschwindigkeit 1..1000>" & vbCrLf
 		Zaehler = Zaehler + 1
 		
 		ReDim Preserve OBRIVOBefehlsVorgabe(Zaehler)
@@ -384,8 +383,8 @@ Friend Class frmBefehlTool
 		ReDim Preserve OBRIVOBefehlsVorgabe(Zaehler)
         OBRIVOBefehlsVorgabe(Zaehler).BefehlsTyp_Renamed = 10
 		OBRIVOBefehlsVorgabe(Zaehler).BefehlsName = "SMotHome"
-		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeAlternativ = "SMotHome <MotorNr. 1..2>"
-		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeGross = "SMOTHOME <MotorNr. 1..2>"
+		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeAlternativ = "SMotHome <MotorNr. 1..2>" & vbCrLf
+		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeGross = "SMOTHOME <MotorNr. 1..2>" & vbCrLf
 		Zaehler = Zaehler + 1
 		
 		ReDim Preserve OBRIVOBefehlsVorgabe(Zaehler)
@@ -625,7 +624,7 @@ Friend Class frmBefehlTool
         OBRIVOBefehlsVorgabe(Zaehler).BefehlsTyp_Renamed = 9
 		OBRIVOBefehlsVorgabe(Zaehler).BefehlsName = "DInsC ( )"
 		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeAlternativ = "<True/False> = DInsC (<16 Bit-Folge 0/1/x>)" & vbCrLf
-		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeGross = "DINSC (<16 Bit-Folge 0/1/x>)" & vbCrLf
+		OBRIVOBefehlsVorgabe(Zaehler).BefehlsVorgabeGross = "<True/False> = DINSC (<16 Bit-Folge 0/1/x>)" & vbCrLf
 		Zaehler = Zaehler + 1
 		
 		ReDim Preserve OBRIVOBefehlsVorgabe(Zaehler)

@@ -149,6 +149,7 @@ Friend Class frmEdit
                 'yes - save the file
                 If UCase(ChildEditInfo(UnloadChildNumber).FileTitle) <> UCase("KeinName.cbp") Then
                     FileSave(ChildEditInfo(UnloadChildNumber).FileName)
+                    If ChangeFlag Then CancelUnload = -1 : eventArgs.Cancel = True : Exit Sub
                 Else
 
                     'file has no name yet, so give it one ...
@@ -526,11 +527,11 @@ Friend Class frmEdit
         'If drop is a file then pass to mdiObrivoMain drop handler
         'otherwise do our own drop logic.
         If e.Data.GetDataPresent(DataFormats.Text) Then
-            Dim index As Short
+            Dim index As Integer
             Dim tmpStr As String
             ' Inserts at the current caret position, not at the mouse point. Each Text assignment
             ' raises TextChanged.
-            index = CType(rtbEdit.SelectionStart, Short)
+            index = rtbEdit.SelectionStart
             tmpStr = rtbEdit.Text.Substring(index) 'save portion of body after target
             rtbEdit.Text = rtbEdit.Text.Substring(0, index) ' delete up to, but not including the insertion point
             rtbEdit.Text = rtbEdit.Text + e.Data.GetData(DataFormats.Text).ToString 'insert block at start

@@ -43,7 +43,7 @@ Partial Friend Class mdiObrivoMain
     ''' <param name="SyntaxCheckOnly">If true, only compile; if false, run as well.</param>
     Private Sub Run(ByVal SyntaxCheckOnly As Boolean, ByRef CompileFlag As Short)
         Dim i As Short
-        Dim oldcursorPosition As Short
+        Dim oldcursorPosition As Integer
         Dim AuszugCharacter As String
         Dim AusgabeString As String
         Dim ErrStr As String
@@ -518,7 +518,7 @@ InterpreterError:
         ActiveChildWindow = LastActiveChildWindow 'aktuelles Fenster wird freigegeben
 
         'Quelltextdatei einladen
-        ReDim ChildEditor(LastActiveChildWindow)
+        ReDim Preserve ChildEditor(LastActiveChildWindow)
         ChildEditor(LastActiveChildWindow) = New frmEdit
         ' "KeinName.cbp" marks an unsaved file. Save compares against it to decide whether to ask
         ' for a name.
@@ -580,6 +580,7 @@ InterpreterError:
 
 
             LoadFile(RecentFilePath, RecentFileName, Cancel)
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Datei-Fehler") : Exit Sub
             If mnuWinProgHelp.Checked Then Call ProgrammierFenster(2)
             ChangeRecentFiles(RecentFilePath)
         End If
@@ -601,7 +602,7 @@ InterpreterError:
         ' The comparison ignores case. A file still named KeinName.cbp goes through Save As.
         If UCase(ChildEditInfo(ActiveChildWindow).FileTitle) <> UCase("KeinName.cbp") Then
             FileSave(ChildEditInfo(ActiveChildWindow).FileName)
-            SetFileSaveFlag(ActiveChildWindow, False)
+            If Not ChangeFlag Then SetFileSaveFlag(ActiveChildWindow, False)
         Else
             mnuFileSaveAs_Click(mnuFileSaveAs, New System.EventArgs())
         End If
@@ -1089,7 +1090,7 @@ InterpreterError:
     End Sub
 
     Private Sub mnuInfoHelp_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoHelp.Click
-        Help.ShowHelp(Me, "OBRIVO.chm", HelpNavigator.Topic, "OBRIVO_Inhalt.htm")
+        Help.ShowHelp(Me, System.IO.Path.Combine(Application.StartupPath, "OBRIVO.chm"), HelpNavigator.Topic, "OBRIVO_Inhalt.htm")
     End Sub
 
     Public Sub FillRecentFiles()

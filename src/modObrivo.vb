@@ -1125,9 +1125,7 @@ UScheiss:
 
 		ActiveChildWindow = LastActiveChildWindow
 
-		' ReDim without Preserve clears the earlier slots, so only the new editor is held in
-		' ChildEditor after this.
-		ReDim ChildEditor(LastActiveChildWindow)
+		ReDim Preserve ChildEditor(LastActiveChildWindow)
 		ChildEditor(LastActiveChildWindow) = New frmEdit()
 		ChildEditor(LastActiveChildWindow).Show()
 
@@ -1350,7 +1348,7 @@ UScheiss:
 			StrInstr = Index + ResVar(RestStr).Length
 		Next
 
-		If StrInstr < TextLen Then ReplaceResVarString = ReplaceResVarString & Mid(Buffer, StrInstr)
+		If StrInstr <= TextLen Then ReplaceResVarString = ReplaceResVarString & Mid(Buffer, StrInstr)
 	End Function
 
 	Public Function RtfLineCount(ByVal hwnd As Integer) As Integer
@@ -2447,7 +2445,7 @@ DateiScheiss:
 	End Function
 
 	''' <summary>
-	''' Cancel is 0 after saving and 3 when the dialog is cancelled.
+	''' Cancel is 0 after saving and 3 when the dialog is cancelled or the file could not be written.
 	''' </summary>
 	Public Sub FileSaveAs(ByRef Cancel As Short)
 		On Error Resume Next
@@ -2466,13 +2464,14 @@ DateiScheiss:
 		mdiObrivoMain.CommonDialog1Save.FilterIndex = 1
 		If Not (mdiObrivoMain.CommonDialog1Save.ShowDialog = Windows.Forms.DialogResult.Cancel) Then
 			TempNewFileName = mdiObrivoMain.CommonDialog1Save.FileName
-			TempNewFileTitle = mdiObrivoMain.CommonDialog1Save.FileName
+			TempNewFileTitle = System.IO.Path.GetFileName(mdiObrivoMain.CommonDialog1Save.FileName)
 			LenC = CInt(Len(TempNewFileName) - Len(TempNewFileTitle))
 			TempPath = ""
 			If LenC > 0 Then TempPath = Microsoft.VisualBasic.Left(TempNewFileName, LenC)
 
 			' The file is written before the stored name and the title are changed.
 			FileSave(TempNewFileName)
+			If ChangeFlag Then Cancel = 3 : Exit Sub
 			ChildEditInfo(ActiveChildWindow).FileName = TempNewFileName
 			ChildEditInfo(ActiveChildWindow).FileTitle = TempNewFileTitle
 			mdiObrivoMain.ActiveMdiChild.Text = "[" & Trim(Str(ActiveChildWindow)) & "] " & TempNewFileName
@@ -2501,11 +2500,12 @@ DateiScheiss:
 			FileOpen(DateiNummer, FileName, OpenMode.Binary, OpenAccess.Write, OpenShare.LockReadWrite)
 			FilePut(DateiNummer, EditTextOut)
 			FileClose(DateiNummer)
-			' ChangeFlag is reset only after a successful write. When access is denied, only a
-			' message box is shown.
+			' ChangeFlag is False after a successful write and True when the file could not be
+			' written, so the callers keep the window's name and change mark.
 			ChangeFlag = False
-		Catch ex As UnauthorizedAccessException
+		Catch ex As Exception
 			MsgBox("Kein Schreibzugriff auf diese Datei")
+			ChangeFlag = True
 		End Try
 	End Sub
 

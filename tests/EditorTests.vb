@@ -108,6 +108,45 @@ Public Class EditorTests
         Assert.Equal({"1 3 True", "3 1 True", "3 3 True"}, Lagen)
     End Sub
 
+    <Fact>
+    Public Sub SpeichernDasNichtGehtBehaeltDieAenderungsmarke()
+        Dim Ordner As String = Path.Combine(EinstellungsOrdner, "weg")
+        Directory.CreateDirectory(Ordner)
+        File.WriteAllText(Path.Combine(Ordner, "fuenf.cbp"), "DIM a")
+        Dim Titel As String = Ui(Function()
+                                     Dim Fehler As Short
+                                     LoadFile(Path.Combine(Ordner, "fuenf.cbp"), "fuenf.cbp", Fehler)
+                                     Dim Editor As frmEdit = CType(Haupt.ActiveMdiChild, frmEdit)
+                                     Try
+                                         Editor.rtbEdit.SelectedText = "REM "
+                                         ' The file's folder is gone, a file stands in its place.
+                                         Directory.Delete(Ordner, True)
+                                         File.WriteAllText(Ordner, "")
+                                         Haupt.mnuFileSave_Click(Nothing, EventArgs.Empty)
+                                         Return Editor.Text.Substring(0, 2)
+                                     Finally
+                                         SetFileSaveFlag(Editor.WindowNumber, False)
+                                         Editor.Close()
+                                     End Try
+                                 End Function)
+        Assert.Equal({"Kein Schreibzugriff auf diese Datei"}, Meldungen)
+        Assert.Equal("[!", Titel)
+    End Sub
+
+    <Fact>
+    Public Sub LangerTextMarkiertFehlerUndNimmtAbgelegtenTextAn()
+        Dim Ergebnis As String() = Ui(Function()
+                                          Dim Editor As frmEdit = NeuesSkript("DIM a" & vbLf & String.Concat(Enumerable.Repeat(Space(11) & vbLf, 2800)) & "a = (1 + 2" & vbLf)
+                                          Haupt.mnuRunSyntaxCheck_Click(Nothing, EventArgs.Empty)
+                                          Dim Markiert As Integer = Editor.rtbEdit.SelectionStart
+                                          Editor.rtbEdit.Select(Editor.rtbEdit.TextLength, 0)
+                                          GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Editor.rtbEdit, {New DragEventArgs(New DataObject(DataFormats.Text, "PRINT a"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                                          Return {CStr(Markiert), Editor.rtbEdit.Lines.Last()}
+                                      End Function)
+        Assert.Contains("Zeile 2802/ Zeichen 11", Assert.Single(Meldungen))
+        Assert.Equal({CStr(6 + 2800 * 12 + 10), "PRINT a"}, Ergebnis)
+    End Sub
+
 End Class
 
 Public Class EditorTextTests
