@@ -660,7 +660,7 @@ Public MustInherit Class AbstraktKommunikation
             ObrivoBusy = False
             PrintStatus("obrivo führt im Moment keinen Befehl aus")
         End If
-        Wait.Hide()
+        Wait.Close()
     End Function
 
     ''' <summary>
@@ -803,9 +803,9 @@ Public MustInherit Class AbstraktKommunikation
             Else
                 ErrorCode = 3S
             End If
-            If Value > 0S Then
+            If Value > 0S And Value <= 255S Then
                 PinAA(Number - 1) = True
-            Else
+            ElseIf Value = 0S Then
                 PinAA(Number - 1) = False
             End If
 
@@ -904,12 +904,12 @@ Public MustInherit Class AbstraktKommunikation
         If Number < 5S And Number > 0S Then
             GetAIN(Number - 1S, Wert, ErrorCode)
             Ergebnis = Wert
-        End If
 
-        If Wert < 2S Then
-            PinAE(Number - 1) = False
-        Else
-            PinAE(Number - 1) = True
+            If Wert < 2S Then
+                PinAE(Number - 1) = False
+            Else
+                PinAE(Number - 1) = True
+            End If
         End If
 
         PinsZeichnen(8S)
@@ -1965,7 +1965,7 @@ Public MustInherit Class AbstraktKommunikation
             If Len(Meldung) Then
                 ps = 1
                 Do
-                    ps = InStr(FF, Meldung, "|") ' Zeichen austauschen
+                    ps = InStr(ps, Meldung, "|") ' Zeichen austauschen
                     If ps = 0 Then
                         Exit Do
                     End If
@@ -2031,7 +2031,7 @@ Public MustInherit Class AbstraktKommunikation
             If Len(Meldung) Then
                 ps = 1
                 Do
-                    ps = InStr(FF, Meldung, "|") ' Zeichen austauschen
+                    ps = InStr(ps, Meldung, "|") ' Zeichen austauschen
                     If ps = 0 Then
                         Exit Do
                     End If
@@ -2138,9 +2138,9 @@ Public MustInherit Class AbstraktKommunikation
             If DrehSinn = 0 Then
                 Achsen = 2
             Else
+                Achsen = 3
             End If
 
-            Achsen = 3
             If DrehWinkel > 9999 Then
                 DrehWinkel = 9999
             End If
@@ -2286,6 +2286,9 @@ Public MustInherit Class AbstraktKommunikation
             SendByte(&HE1)
             WaitByte(RetCode, ErrorCode)
             checkSYN(RetCode, ErrorCode)
+            If ErrorCode <> 0 Then
+                Exit Sub
+            End If
 
             SendByte(CmdWord) 'CodeID
             SendByte(Achsen) 'DriveID
@@ -2315,18 +2318,15 @@ Public MustInherit Class AbstraktKommunikation
             SendByte(CByte((YMittel And &HFF00) / 256))
             SendByte(CByte(YMittel And &HFF))
             WaitByte(RetCode, ErrorCode)
-            HandleStep(ErrorCode)
+            If ErrorCode = 0 Then
+                HandleStep(ErrorCode)
+            End If
         End If
     End Sub
 
-    Public Sub checkSYN(ByVal RetCode As Integer, ByVal ErrorCode As Integer)
+    Public Sub checkSYN(ByVal RetCode As Integer, ByRef ErrorCode As Integer)
         If ErrorCode = 0 Then
             If RetCode <> &H16 Then
-                ErrorCode = 2
-            End If
-            If RetCode = &H6 Then
-                HandleStep(ErrorCode)
-            Else
                 ErrorCode = 2
             End If
         End If

@@ -1369,9 +1369,10 @@ Friend Class Code
 
     ''' <summary>
     ''' Recursive, with one call per unit of n: 5 gives 5*4*3*2*1*1 = 120. Results beyond the
-    ''' Integer range throw an overflow exception.
+    ''' Integer range throw an overflow exception, and a negative n raises error 5.
     ''' </summary>
     Private Function Factorial(ByVal n As Integer) As Integer
+        If n < 0 Then Err.Raise(5)
         If n = 0 Then
             Factorial = 1
         Else

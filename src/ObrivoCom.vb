@@ -98,8 +98,8 @@ Partial Public Class ObrivoCom
     ''' </summary>
     Private Sub SafeClose()
         GC.SuppressFinalize(port)
-        GC.SuppressFinalize(port.BaseStream)
         Try
+            GC.SuppressFinalize(port.BaseStream)
             port.BaseStream.Close()
         Catch ex As Exception
         End Try

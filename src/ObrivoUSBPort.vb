@@ -120,6 +120,7 @@ EndSub:
 
             If Result = True Then
                 ' Get a handle.
+                hidHandle.Close()
                 hidHandle = CreateFile(myDevicePath, GENERIC_READ Or GENERIC_WRITE, FILE_SHARE_READ Or FILE_SHARE_WRITE, _
                                        IntPtr.Zero, OPEN_EXISTING, 0, 0)
                 If hidHandle.IsInvalid Then
@@ -150,12 +151,12 @@ EndSub:
 
     Public Overrides Sub CloseObrivoCom()
         If Not IsNothing(fileStreamdeviceData) Then fileStreamdeviceData.Dispose()
-        hidHandle = Nothing
         If Not IsNothing(hidHandle) Then
            If Not hidHandle.IsInvalid Then
                 hidHandle.Close()
            End If
         End If
+        hidHandle = Nothing
         If Not IsNothing(MyDeviceManagement) Then
             MyDeviceManagement.StopReceivingDeviceNotifications(deviceNotificationHandle)
         End If
@@ -338,6 +339,7 @@ EndSub:
                 KommunikationsParameter.ObrivoStop = False
                 ComPortOK = True
             Catch ex As Exception
+                transferInProgress = False
                 ComPortOK = False
                 Me.ShowError(21)
             End Try

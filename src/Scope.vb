@@ -76,8 +76,8 @@ Friend Class Scope
         If Index < 0 Then
             If Not m_variables.Item(m_variables.Count) Is Nothing Then
                 Pop = m_variables.Item(m_variables.Count)
-                m_variables.Remove(m_variables.Count)
             End If
+            m_variables.Remove(m_variables.Count)
         Else
             If Not m_variables.Item(m_variables.Count - Index) Is Nothing Then
                 Pop = m_variables.Item(m_variables.Count - Index)
@@ -87,7 +87,7 @@ Friend Class Scope
     Public Sub Dump()
         Dim x As Short
         For x = 1 To m_variables.Count
-            If Not m_variables.Item(x) Is Nothing Then
+            If TypeOf m_variables.Item(x) Is Identifier Then
                 With m_variables.Item(x)
                     Debug.Print(.name & " | " & .Value & " | " & .idType)
                 End With

@@ -624,10 +624,12 @@ Friend Class SyntaxAnalyser
 
 			' Finished with the function body
 			If m_sym.Token = Symbol.Tokens.tokENDFUNCTION Or m_sym.Token = Symbol.Tokens.tokENDSUB Then
-				' A sub must close with ENDSUB. The END SUB spelling is handled in the branch
-				' below.
+				' A sub must close with ENDSUB and a function with ENDFUNCTION. The END SUB and
+				' END FUNCTION spellings are handled in the branch below.
 				If subs And Not m_sym.Token = Symbol.Tokens.tokENDSUB Then
 					m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END SUB' or 'ENDSUB' at end of sub body", m_sym.Line, m_sym.Col, m_sym.Text)
+				ElseIf Not subs And m_sym.Token = Symbol.Tokens.tokENDSUB Then
+					m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END FUNCTION' or 'ENDFUNCTION' at end of function body", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 				GetNextSymbol()
 				GenerateEndFunctionCode(Code.Opcodes.opReturn, skipFunctionPC, m_code.EndOfCodePC)
@@ -847,10 +849,15 @@ Friend Class SyntaxAnalyser
 			End Select
 
 		Else ' no "Loop" symbol
-			' A missing LOOP is accepted only for a single-line DO that starts with WHILE.
+			' A missing LOOP is accepted only for a single-line DO that starts with WHILE, which
+			' then ends as with a plain LOOP.
 			If Not (testAtBottom And singleLineDo) Then
 				m_error.Raise(-2147221468, "SyntaxAnalyser.DoStatement", "'LOOP' is missing at end of DO-statement", m_sym.Line, m_sym.Col, "")
 			End If
+			m_code.Add(Code.Opcodes.opJump, backjumpPC)
+			m_code.FixUp(jumpOutPC, m_code.EndOfCodePC + 1)
+			m_code.Add(Code.Opcodes.opPop)
+			m_code.FixUp(repeatPC, m_code.EndOfCodePC + 1)
 		End If
 	End Sub
 
@@ -1627,8 +1634,9 @@ Friend Class SyntaxAnalyser
 		' The scope of a function is local
 		m_code.Add(Code.Opcodes.opPushScope)
 
-		' Now analyse and "store" each actual parameter (if any)
-		If m_sym.Token = Symbol.Tokens.tokStatementDelimiter Or m_sym.Token = Symbol.Tokens.tokEOF Then
+		' Now analyse and "store" each actual parameter (if any). Without parentheses a routine
+		' with no parameters takes none, so an operator or ELSE after it ends the call.
+		If m_sym.Token = Symbol.Tokens.tokStatementDelimiter Or m_sym.Token = Symbol.Tokens.tokEOF Or m_sym.Token = Symbol.Tokens.tokRightParent Or (function_id.formalParameters.Count = 0 And Not RightParentExists) Then
 			actparam = 0
 		Else
 			Do

@@ -416,10 +416,9 @@ Module modObrivo
 			EndWertLng = BufferWertLng
 		End If
 		VBMath.Randomize()
-		' CInt rounds to the nearest integer, so the top of the range can round past EndWertLng
-		' and is pulled back by one. Example for 1..6: Rnd 0.95 gives 6 * 0.95 + 1 = 6.7, CInt
-		' makes 7, and the check below returns 6.
-		OBRIVOBefehlRandomInteger = CInt((((EndWertLng - StartWertLng) + 1) * VBMath.Rnd()) + StartWertLng)
+		' Int cuts off the fraction, so each value of the range is equally likely. Example for
+		' 1..6: Rnd 0.95 gives Int(6 * 0.95) + 1 = 6.
+		OBRIVOBefehlRandomInteger = CInt(Int(((EndWertLng - StartWertLng) + 1) * VBMath.Rnd()) + StartWertLng)
 
 		If OBRIVOBefehlRandomInteger > EndWertLng Then
 			OBRIVOBefehlRandomInteger = OBRIVOBefehlRandomInteger - 1

@@ -84,6 +84,19 @@ Public Class GeraetTests
     End Sub
 
     <Fact>
+    Public Sub AinAusserhalbDerKanaeleLiefertMinusEins()
+        Assert.Equal({"-1", "-1"}, Ausfuehren("PRINT AIN(0)" & vbLf & "PRINT AIN(5)" & vbLf))
+    End Sub
+
+    <Fact>
+    Public Sub SmotcircleSendetDenDrehsinn()
+        ' Drehsinn 0 turns left (CodeID 27, DriveID 2), any other value right (18, 3).
+        Ausfuehren("SMOTCIRCLE 100, 0, 0, 90, 100" & vbLf & "SMOTCIRCLE 100, 0, 1, 90, 100" & vbLf)
+        Dim Kreise As String() = File.ReadAllLines(Geraet.Ausgabe).Where(Function(z) z.StartsWith("KREIS=")).ToArray()
+        Assert.Equal({"KREIS=27 2", "KREIS=18 3"}, Kreise.Skip(Kreise.Length - 2))
+    End Sub
+
+    <Fact>
     Public Sub SmotBewegtDiePositionDieSmotposLiefert()
         Dim Vorher As String = Ui(Function() CStr(KommunikationsParameter.IstSchritteX))
         Dim Zeilen As String() = Ausfuehren("SMOT 1, RELATIV, 300, 100" & vbLf & "PRINT SMOTPOS(1)" & vbLf)

@@ -151,6 +151,57 @@ PRINT NOT TRUE = FALSE AND 1 < 2
         Assert.Equal("#", Markiert)
     End Sub
 
+    <Fact>
+    Public Sub FunktionOhneParameterInAusdruckBedingungUndVorElse()
+        Dim Zeilen As String() = Ui(Function()
+                                        SkriptTests.SkriptOeffnen(
+"DIM x
+FUNCTION Eins()
+  Eins = 1
+ENDFUNCTION
+SUB Leer
+  PRINT ""leer""
+ENDSUB
+x = Eins + 1
+PRINT x
+IF Eins = 1 THEN PRINT ""ja""
+Leer()
+PRINT Eins() * 3
+IF x = 2 THEN Leer ELSE PRINT ""nein""
+")
+                                        Return SkriptTests.Starten()
+                                    End Function)
+        Assert.Empty(Meldungen)
+        Assert.Equal({"2", "ja", "leer", "3", "leer"}, Zeilen)
+    End Sub
+
+    <Fact>
+    Public Sub EinzeiligesDoWhileOhneLoop()
+        Dim Zeilen As String() = Ui(Function()
+                                        SkriptTests.SkriptOeffnen("DIM n" & vbLf & "n = 0" & vbLf & "DO WHILE n < 3 : n = n + 1" & vbLf & "PRINT n" & vbLf)
+                                        Return SkriptTests.Starten()
+                                    End Function)
+        Assert.Empty(Meldungen)
+        Assert.Equal({"3"}, Zeilen)
+    End Sub
+
+    <Fact>
+    Public Sub RandomIntegerTrifftBeideEndenGleichOft()
+        Dim Zeilen As String() = Ui(Function()
+                                        SkriptTests.SkriptOeffnen(
+"DIM i, n
+n = 0
+FOR i = 1 TO 400
+  IF RANDOMINTEGER(1, 2) = 1 THEN n = n + 1
+NEXT
+PRINT n
+")
+                                        Return SkriptTests.Starten()
+                                    End Function)
+        Assert.Empty(Meldungen)
+        Assert.InRange(CInt(Assert.Single(Zeilen)), 150, 250)
+    End Sub
+
 End Class
 
 Public Class DateiUndFensterBefehlTests
@@ -222,6 +273,15 @@ Public Class SkriptMeldungTests
                SkriptTests.Starten()
            End Sub)
         Assert.EndsWith(": 11 (Attempted to divide by zero.)", Assert.Single(Meldungen))
+    End Sub
+
+    <Fact>
+    Public Sub FakultaetEinerNegativenZahlIstEinRechenfehler()
+        Ui(Sub()
+               SkriptTests.SkriptOeffnen("DIM a" & vbLf & "a = (0 - 3)!" & vbLf)
+               SkriptTests.Starten()
+           End Sub)
+        Assert.EndsWith(": 5 (Procedure call or argument is not valid.)", Assert.Single(Meldungen))
     End Sub
 
     <Fact>

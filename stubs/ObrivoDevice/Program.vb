@@ -11,6 +11,7 @@
 '   DOUT=0000000000000001  (left = DOUT 16 ... right = DOUT 1)
 '   AOUT=0 0 0 0           (AOUT 1..4)
 '   X=1300 Y=880
+'   KREIS=18 3             (circle: CodeID and DriveID of its frame; 27 2 = left turn)
 
 Imports System.Collections.Concurrent
 Imports System.IO
@@ -142,8 +143,10 @@ Module Program
                 SendPosition()
             Case &HE1 ' circle: 25 bytes; the position stays where it is
                 Send(&H16)
-                NextBytes(25)
+                Dim frame() As Byte = NextBytes(25)
                 Send(6)
+                Console.WriteLine("KREIS=" & frame(0) & " " & frame(1))
+                Console.Out.Flush()
                 SendPosition()
             Case &HE5, &HE6 ' home X / Y (one byte speed)
                 Send(&H16)
