@@ -268,20 +268,14 @@ Public Class SkriptMeldungTests
 
     <Fact>
     Public Sub LaufzeitfehlerNenntDieUrsache()
-        Ui(Sub()
-               SkriptTests.SkriptOeffnen("DIM a" & vbLf & "a = 7 \ 0" & vbLf)
-               SkriptTests.Starten()
-           End Sub)
-        Assert.EndsWith(": 11 (Attempted to divide by zero.)", Assert.Single(Meldungen))
-    End Sub
-
-    <Fact>
-    Public Sub FakultaetEinerNegativenZahlIstEinRechenfehler()
-        Ui(Sub()
-               SkriptTests.SkriptOeffnen("DIM a" & vbLf & "a = (0 - 3)!" & vbLf)
-               SkriptTests.Starten()
-           End Sub)
-        Assert.EndsWith(": 5 (Procedure call or argument is not valid.)", Assert.Single(Meldungen))
+        ' Division by zero, and the factorial of a negative number, which never reaches zero.
+        Dim Gemeldet As String() = {"a = 7 \ 0", "a = (0 - 3)!"}.Select(Function(Zeile) Ui(Function()
+                                                                                                   SkriptTests.SkriptOeffnen("DIM a" & vbLf & Zeile & vbLf)
+                                                                                                   SkriptTests.Starten()
+                                                                                                   Return Assert.Single(Meldungen)
+                                                                                               End Function)).ToArray()
+        Assert.EndsWith(": 11 (Attempted to divide by zero.)", Gemeldet(0))
+        Assert.EndsWith(": 5 (Procedure call or argument is not valid.)", Gemeldet(1))
     End Sub
 
     <Fact>
