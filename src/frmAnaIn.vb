@@ -12,6 +12,7 @@ Friend Class frmAnaIn
 	Public CheckBox(3) As CheckBox
 	Public Buttons(3) As Button
 	Public Labels(3) As Label
+	Private Geladen As Boolean ' set at the end of Load
 
 	''' <summary>
 	''' Finds the sender's index by reference. A sender that is not in CheckBox() is ignored.
@@ -29,10 +30,10 @@ Friend Class frmAnaIn
             End If
 		Next ctlIndex
 		If Index = -1 Then Exit Sub
-		If Me.Visible Then CheckBox(Index).BackColor = System.Drawing.SystemColors.ControlDark
-		' The Visible test keeps the table dialog from opening when CheckState is set in code
-		' while the form is hidden, as Load does.
-		If CheckBox(Index).CheckState = System.Windows.Forms.CheckState.Checked And CheckBox(Index).Visible Then
+		If Geladen Then CheckBox(Index).BackColor = System.Drawing.SystemColors.ControlDark
+		' The Geladen test keeps the table dialog from opening when Load sets CheckState; Mono
+		' already reads Visible as True during Load.
+		If CheckBox(Index).CheckState = System.Windows.Forms.CheckState.Checked And Geladen Then
 			AInUmrechnungZuweisungMode = 0
 			Textboxes2(Index).Enabled = True
 			Labels(Index).Enabled = True
@@ -84,8 +85,8 @@ Friend Class frmAnaIn
                         Exit For
                     End If
                     Textboxes1(Index + 4).Text = Str(Value)
-                    ' ReadAValue is Byte, so a Value outside 0..255 throws here. Entries after an
-                    ' early Exit For stay 0 and are converted as 0 below.
+                    ' ReadAValue is Byte, so a Value outside 0..255 throws here. Inputs not read
+                    ' keep their shown value, and the shown values are converted below.
                     ReadAValue(Index) = Value
                     ' Readings below 2 count as a low pin. The timer applies the same threshold.
                     If Value < 2 Then
@@ -110,7 +111,7 @@ Friend Class frmAnaIn
         PinsZeichnen(8)
         For Index = 0 To 3
             If CheckBox(Index).CheckState = System.Windows.Forms.CheckState.Checked Then
-                Textboxes2(Index).Text = Trim(Str(CalcNewAIn(ReadAValue(Index), AInUmrechnungsTabelle(Index))))
+                Textboxes2(Index).Text = Trim(Str(CalcNewAIn(Val(Textboxes1(Index + 4).Text), AInUmrechnungsTabelle(Index))))
             End If
         Next Index
     End Sub
@@ -239,10 +240,10 @@ Friend Class frmAnaIn
 				If Combo1.SelectedIndex = 0 Then
 				ElseIf Combo1.SelectedIndex = 1 Then 
 					ObrivoCommunication.GetAIN(AInRememberLastAIn - 4, Wert, Aktiv)
-					X = MsgBox(Trim(Str(Wert)), MsgBoxStyle.OkCancel, "Wert am Eingang AIn " & Trim(Str(AInRememberLastAIn - 4 + 1)))
+					If Aktiv = 0 Then X = MsgBox(Trim(Str(Wert)), MsgBoxStyle.OkCancel, "Wert am Eingang AIn " & Trim(Str(AInRememberLastAIn - 4 + 1))) Else ObrivoCommunication.ShowError(Aktiv)
 				ElseIf Combo1.SelectedIndex = 2 Then 
 					ObrivoCommunication.GetAIN(AInRememberLastAIn - 4, Wert, Aktiv)
-					frmDebug.DebugPrint(Trim(Str(Wert)))
+					If Aktiv = 0 Then frmDebug.DebugPrint(Trim(Str(Wert))) Else ObrivoCommunication.ShowError(Aktiv)
 				End If
 			End If
 		End If
@@ -377,9 +378,8 @@ Friend Class frmAnaIn
                 AInUseUmrechnung(ii) = False
             End If
 			If AInUseUmrechnung(ii) Then
-                ' Load attaches Check_CheckStateChanged before this, so the handler runs here. The
-                ' form is not shown yet, so CheckBox.Visible reads False and neither branch runs:
-                ' no dialog opens during Load.
+                ' Load attaches Check_CheckStateChanged before this, so the handler runs here.
+                ' Geladen is still False, so no dialog opens during Load.
                 CheckBox(ii).CheckState = System.Windows.Forms.CheckState.Checked
                 ' With Option Strict Off, 1 converts to True.
                 Buttons(ii).Enabled = 1
@@ -393,6 +393,7 @@ Friend Class frmAnaIn
                 Textboxes2(4).Text = "<...Befehl> AINLOADTABLE(""" & AInUmrechnungsTabelle(ii).TabellenDatei & """)"
                 '2.Zeile
                 Textboxes2(5).Text = "AINUSETABLE(""" & AInUmrechnungsTabelle(ii).TabellenName & """, " & Str(ii + 1) & ")"
+                AInRememberLastAIn = ii
             Else
                 Textboxes2(ii).Text = ""
                 CheckBox(ii).CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -414,6 +415,7 @@ Friend Class frmAnaIn
             Textboxes1(ii).Text = AnalogEin(ii)
             A(0) = Trim(Str(ii + 1))
         Next ii
+		Geladen = True
 	End Sub
 	
 	Private Sub frmAnaIn_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

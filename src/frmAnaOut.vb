@@ -5,7 +5,8 @@ Friend Class frmAnaOut
 	Inherits System.Windows.Forms.Form
     Public Text1(7) As System.Windows.Forms.TextBox
     ''' <summary>
-    ''' Nummer is always Number - 1, and both are set together by the sliders and Enter.
+    ''' Nummer is Number - 1 as the sliders and Enter set them together. A command typed into
+    ''' Text2 sets only Number.
     ''' </summary>
     Private Nummer As Short 'Pointer auf die Spur des Textfeldes
     Private Number As Short 'Nummer des Ausgangs
@@ -39,12 +40,14 @@ Friend Class frmAnaOut
 						Kommando = Text2.Text
 						' Position des Trennzeichens (,) aufsuchen
 						Position = InStr(1, Kommando, ",")
-						' If there is no comma, or the comma is the last character, Value keeps
-						' whatever the last slider or Enter left. Number always comes from that
-						' last edit.
+						' If there is no comma, or the comma is the last character, Number and
+						' Value keep whatever the last slider or Enter left.
 						If Position > 0 And Position < Len(Kommando) Then
+							' The output number follows "AOUT". Numbers outside 1..4 become 0 or 5,
+							' which SubAnalogOutput rejects; both reads are bounded before the Short.
+							Number = Math.Max(0, Math.Min(5, Int(Val(Mid(Kommando, 5)))))
 							'Wert aus dem Kommando lesen
-							Value = Int(Val(Mid(Kommando, Position + 1)))
+							Value = Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Int(Val(Mid(Kommando, Position + 1)))))
 							' Wert innerhalb Grenzen halten
 							Value = MaxInt(0, MinInt(255, Value))
 						End If

@@ -9,9 +9,9 @@ Friend Class frmParameter
 
         tempObrivoComPort = ObrivoComPort
 
-        If Combo1.Items(Combo1.SelectedIndex).Equals(ObrivoComPort) Then
+        If Combo1.Text.Equals(ObrivoComPort) Then
         Else
-            ObrivoComPort = CStr(Combo1.SelectedItem)
+            ObrivoComPort = Combo1.Text
             ' On failure the dialog stays open with its buttons enabled again.
             If Not ChangeSettings(tempObrivoComPort) Then Exit Sub
             'Solange der OnlineModus nicht beendet ist wird der Comport nicht geschlossen.
@@ -79,16 +79,16 @@ Friend Class frmParameter
         Dim tempObrivoComPort As String
         tempObrivoComPort = ObrivoComPort
 
-        If Combo1.Items(Combo1.SelectedIndex).Equals(ObrivoComPort) Then
+        If Combo1.Text.Equals(ObrivoComPort) Then
         Else
-            ObrivoComPort = CStr(Combo1.SelectedItem)
+            ObrivoComPort = Combo1.Text
             If Not ChangeSettings(tempObrivoComPort) Then Exit Sub
         End If
         Me.Close()
     End Sub
     Private Sub frmParameter_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
-        Dim PortNames(20) As String
+        Dim PortNames(My.Computer.Ports.SerialPortNames.Count - 1) As String
 
         OpenWindows = OpenWindows Or &H40
 

@@ -11,6 +11,10 @@ Friend Class frmUmrechnung
 		Dim U, I As Integer
         On Error Resume Next
 		If Not EditModus And Not ImportModus And Not EntfernModus Then
+			If Combo1.SelectedIndex = -1 Then
+				l = MsgBox("Bitte wählen Sie eine Tabelle aus oder klicken Sie auf 'Abbrechen!", MsgBoxStyle.Critical, "obrivo - Fehler")
+				Exit Sub
+			End If
 			Dim Tmp As Byte
 			Dim tmp2 As Byte
 			' Modes 0 and 2 assign the table the same way. Any other mode skips the assignment but

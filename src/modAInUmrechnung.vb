@@ -309,6 +309,7 @@ Dim ColData() As Object
         End If
         frmUmrechnungsTabelle.DataGridView1.Rows.Add(ColData)
     Next i
+    frmUmrechnungsTabelle.DataGridView1.FirstDisplayedScrollingRowIndex = Math.Max(0, StartIndex)
 End Sub
 
 Public Sub HideAllTableFrames()

@@ -55,6 +55,58 @@ Public Class FormularTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub EingetippteSchnittstelleWirdUebernommen()
+        Dim Alt As String = Ui(Function() ObrivoComPort)
+        Try
+            Dim Ports As String() = Ui(Function()
+                                           Dim Gewaehlt As New List(Of String)
+                                           For Each Schritt As String In {"Speichern", "OK"}
+                                               Haupt.mnuOptionPort_Click(Nothing, EventArgs.Empty)
+                                               Dim Schnittstelle As frmParameter = Formular(Of frmParameter)()
+                                               Schnittstelle.Combo1.Text = If(Schritt = "OK", "COM8", "COM7")
+                                               If Schritt = "OK" Then Schnittstelle.Command0.PerformClick() Else Schnittstelle.Command1.PerformClick()
+                                               Gewaehlt.Add(ObrivoComPort)
+                                           Next
+                                           Return Gewaehlt.ToArray()
+                                       End Function)
+            Assert.Equal({"COM7", "COM8"}, Ports)
+            Assert.Contains("COM=COM7", File.ReadAllText(IniDatei))
+        Finally
+            Ui(Sub()
+                   ObrivoComPort = Alt
+                   InitObrivoComPort = Alt
+                   ObrivoCommunication = KommunikationsFactory.GenerateComClass(Alt)
+                   SaveIniFile()
+               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AbbrechenImFarbdialogUebernimmtKeineFarbe()
+        Dim Farben As Color() = Ui(Function()
+                                       Dim Param As frmEditParam = Formular(Of frmEditParam)()
+                                       Haupt.mnuOptionEditor_Click(Nothing, EventArgs.Empty)
+                                       ' A comment colour chosen with OK, then each colour dialog cancelled.
+                                       Antwort("DialogForm", Sub(Dialog)
+                                                                 Param.CommonDialog1Color.Color = Color.Orange
+                                                                 Dialog.DialogResult = DialogResult.OK
+                                                             End Sub)
+                                       Param.Command3.PerformClick()
+                                       For Each Knopf As Button In {Param.Command2, Param.Command3}
+                                           Antwort("DialogForm", Sub(Dialog)
+                                                                     Param.CommonDialog1Color.Color = Color.Teal
+                                                                     Dialog.DialogResult = DialogResult.Cancel
+                                                                 End Sub)
+                                           Knopf.PerformClick()
+                                       Next
+                                       Dim Gezeigt As Color() = {Param.Picture1.BackColor, Param.Picture2.BackColor}
+                                       Param.Command1_2.PerformClick()
+                                       Return Gezeigt
+                                   End Function)
+        Assert.Equal({Ui(Function() KeyWordColor).ToArgb(), Color.Orange.ToArgb()}, Farben.Select(Function(F) F.ToArgb()))
+    End Sub
+
 End Class
 
 Public Class PinFeldTests
@@ -110,6 +162,25 @@ Public Class PinFeldTests
                                       Return SMot.Visible OrElse (OpenWindows And &H80) <> 0
                                   End Function)
         Assert.False(Offen)
+    End Sub
+
+    <Fact>
+    Public Sub ZuGrosserWertImBefehlGibtDasMaximum()
+        Dim Zustand As Object() = Ui(Function()
+                                         Klick(Haupt.picInterface, 20, 160)
+                                         Dim AnaOut As frmAnaOut = Formular(Of frmAnaOut)()
+                                         ' A value entered for AOUT 2 with Enter, then raised in the command.
+                                         AnaOut.Text1(5).Text = "50"
+                                         GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(AnaOut.Text1(5), {New KeyEventArgs(Keys.Enter)})
+                                         AnaOut.Text2.Text = "AOUT 2 , 40000"
+                                         AnaOut.Command2.PerformClick()
+                                         Dim Nach As Object() = {PinAA(1), AnaOut.Enabled, ObrivoBusy}
+                                         AnaOut.Command4.PerformClick()
+                                         AnaOut.Close()
+                                         Return Nach
+                                     End Function)
+        Assert.Equal({True, True, False}, Zustand)
+        Assert.Empty(Meldungen)
     End Sub
 
 End Class
@@ -301,6 +372,118 @@ Public Class UmrechnungsTabellenTests
                    AInUseUmrechnung(0) = False
                End Sub)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens a new table with "neu" in the import dialog; Schritt works in the table form, which then
+    ''' closes with Command10, and the import dialog with Abbrechen.
+    ''' </summary>
+    Private Shared Sub NeueTabelleImImport(ByVal Schritt As Action(Of frmUmrechnungsTabelle))
+        Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command4.PerformClick())
+        Antwort("frmUmrechnungsTabelle", Sub(Fenster)
+                                             Schritt(CType(Fenster, frmUmrechnungsTabelle))
+                                             CType(Fenster, frmUmrechnungsTabelle).Command10.PerformClick()
+                                             Antwort("frmUmrechnung", Sub(Umrechnung) CType(Umrechnung, frmUmrechnung).Command3.PerformClick())
+                                         End Sub)
+        Haupt.mnuTabelleImportieren_Click(Nothing, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub TabelleOhneEintragWirdNichtAngelegt()
+        Dim Geladen As Boolean = Ui(Function()
+                                        NeueTabelleImImport(Sub(Tabelle)
+                                                                Tabelle.Text1.Text = "Leer"
+                                                                Tabelle.Command8.PerformClick()
+                                                            End Sub)
+                                        Return AInLoadedTables IsNot Nothing
+                                    End Function)
+        Assert.False(Geladen)
+        Assert.Equal({"Die Tabelle hat keinen Eintrag, bitte mindestens einen Wert eingeben!"}, Meldungen)
+    End Sub
+
+    <Fact>
+    Public Sub EintragAktivierenZeigtIhnVierZeilenUnterDerErsten()
+        Dim Erste As Integer = Ui(Function()
+                                      Dim Zeile As Integer = -1
+                                      NeueTabelleImImport(Sub(Tabelle)
+                                                              AInActivateTableEntry(100)
+                                                              TableDown()
+                                                              Zeile = Tabelle.DataGridView1.FirstDisplayedScrollingRowIndex
+                                                          End Sub)
+                                      Return Zeile
+                                  End Function)
+        Assert.Equal(97, Erste)
+    End Sub
+
+    <Fact>
+    Public Sub UeberschreibenSetztDieDateiDerUeberschriebenenTabelle()
+        Dim Dateien As String() = Ui(Function()
+                                         Durchsuchen(Tabellendatei("Erste"))
+                                         Durchsuchen(Tabellendatei("Zweite"))
+                                         Dim Neu As String = Path.Combine(EinstellungsOrdner, "neu.ctb")
+                                         File.Copy(Tabellendatei("Erste"), Neu, True)
+                                         Durchsuchen(Neu)
+                                         Antwort("MessageBoxForm", Sub(Frage) Frage.DialogResult = DialogResult.Yes)
+                                         Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command3.PerformClick())
+                                         Haupt.mnuTabelleImportieren_Click(Nothing, EventArgs.Empty)
+                                         Return AInLoadedTables.Select(Function(Tabelle) Path.GetFileName(Tabelle.TabellenDatei)).ToArray()
+                                     End Function)
+        Assert.Equal({"neu.ctb", "Zweite.ctb"}, Dateien)
+    End Sub
+
+    <Fact>
+    Public Sub OKOhneGewaehlteTabelleVerlangtEineWahl()
+        Dim Offen As Boolean = Ui(Function()
+                                          Dim Fehler As Short
+                                          OBRIVOBefehlAInLoadTable(Tabellendatei("Erste"), Fehler)
+                                          OBRIVOBefehlAInLoadTable(Tabellendatei("Zweite"), Fehler)
+                                          Klick(Haupt.picInterface, 20, 350)
+                                          Dim AnaIn As frmAnaIn = Formular(Of frmAnaIn)()
+                                          Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command1.PerformClick())
+                                          Klick(AnaIn.CheckBox(0))
+                                          ' "Erste", the table of AIn 1, is removed, so its table button opens the choice with none chosen.
+                                          Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command1.PerformClick())
+                                          Haupt.mnuTabelleEntfernen_Click(Nothing, EventArgs.Empty)
+                                          Dim Geblieben As Boolean
+                                          Antwort("frmUmrechnung", Sub(Fenster)
+                                                                       Dim Umrechnung As frmUmrechnung = CType(Fenster, frmUmrechnung)
+                                                                       Umrechnung.Command1.PerformClick()
+                                                                       Geblieben = Umrechnung.Visible
+                                                                       Umrechnung.Command3.PerformClick()
+                                                                   End Sub)
+                                          Klick(AnaIn.Buttons(0))
+                                          AnaIn.Close()
+                                          Return Geblieben
+                                      End Function)
+        Assert.True(Offen)
+        Assert.Equal({"Bitte wählen Sie eine Tabelle aus oder klicken Sie auf 'Abbrechen!"}, Meldungen)
+    End Sub
+
+    <Fact>
+    Public Sub WiederOeffnenMitTabelleFragtNichtNachDerTabelle()
+        Dim Gefragt As String = Ui(Function()
+                                       Dim Fehler As Short
+                                       OBRIVOBefehlAInLoadTable(Tabellendatei("Erste"), Fehler)
+                                       Klick(Haupt.picInterface, 20, 350)
+                                       Dim AnaIn As frmAnaIn = Formular(Of frmAnaIn)()
+                                       Antwort("frmUmrechnung", Sub(Fenster) CType(Fenster, frmUmrechnung).Command1.PerformClick())
+                                       Klick(AnaIn.CheckBox(0))
+                                       AnaIn.Command3.PerformClick()
+                                       ' The table choice is answered once: while opening, or else after its button.
+                                       Dim Schritt As String = "Öffnen"
+                                       Dim Bei As String = Nothing
+                                       Antwort("frmUmrechnung", Sub(Fenster)
+                                                                    Bei = Schritt
+                                                                    CType(Fenster, frmUmrechnung).Command3.PerformClick()
+                                                                End Sub)
+                                       Klick(Haupt.picInterface, 20, 350)
+                                       AnaIn = Formular(Of frmAnaIn)()
+                                       Schritt = "Knopf"
+                                       If Bei Is Nothing Then Klick(AnaIn.Buttons(0))
+                                       AnaIn.Close()
+                                       Return Bei
+                                   End Function)
+        Assert.Equal("Knopf", Gefragt)
     End Sub
 
 End Class

@@ -97,6 +97,42 @@ Public Class GeraetTests
     End Sub
 
     <Fact>
+    Public Sub FehlgeschlagenesLesenUeberschreibtKeinenUmgerechnetenWert()
+        Dim Eingaben As String = Path.Combine(EinstellungsOrdner, "eingaben.txt")
+        Dim Vorher As String = File.ReadAllText(Eingaben)
+        Dim Tabelle As String = Path.Combine(EinstellungsOrdner, "geraet.ctb")
+        File.WriteAllText(Tabelle, "<OBRIVO-Tabelle, ZenveRix>" & vbCrLf & "Geraet" & vbCrLf & "V" & vbCrLf & "0" & vbCrLf & "0;0" & vbCrLf & "255;10" & vbCrLf)
+        Try
+            Dim Gezeigt As String() = Ui(Function()
+                                             Dim Fehler As Short
+                                             OBRIVOBefehlAInLoadTable(Tabelle, Fehler)
+                                             Klick(Haupt.picInterface, 20, 350)
+                                             Dim AnaIn As frmAnaIn = Formular(Of frmAnaIn)()
+                                             Antwort("frmUmrechnung", Sub(Fenster)
+                                                                          CType(Fenster, frmUmrechnung).Combo1.SelectedItem = "Geraet"
+                                                                          CType(Fenster, frmUmrechnung).Command1.PerformClick()
+                                                                      End Sub)
+                                             Klick(AnaIn.CheckBox(1))
+                                             Dim Umgerechnet As String = AnaIn.Textboxes2(1).Text
+                                             ' From here the controller answers a read of AIN 1 wrongly.
+                                             File.WriteAllText(Eingaben, "AIN=0 128 255 17" & vbLf & "AINFEHLER=1" & vbLf)
+                                             AnaIn.Command1.PerformClick()
+                                             AnaIn.Close()
+                                             Return {Umgerechnet, AnaIn.Textboxes2(1).Text}
+                                         End Function)
+            Assert.Equal({Gezeigt(0), Gezeigt(0)}, Gezeigt)
+            Assert.NotEqual("0", Gezeigt(0))
+            Assert.Equal({"Unerwartete Antwort von obrivo."}, Meldungen)
+        Finally
+            File.WriteAllText(Eingaben, Vorher)
+            Ui(Sub()
+                   Erase AInLoadedTables
+                   AInUseUmrechnung(1) = False
+               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SmotBewegtDiePositionDieSmotposLiefert()
         Dim Vorher As String = Ui(Function() CStr(KommunikationsParameter.IstSchritteX))
         Dim Zeilen As String() = Ausfuehren("SMOT 1, RELATIV, 300, 100" & vbLf & "PRINT SMOTPOS(1)" & vbLf)

@@ -7,6 +7,7 @@
 '   DIN=0000 0000 0000 0101   (left = DIN 16 ... right = DIN 1)
 '   AIN=0 128 255 17          (AIN 1..4, 0..255)
 '   TIMER=1500                (result of the timer / counter commands A9..AC)
+'   AINFEHLER=1               (a read of AIN 1 ends with 15 instead of 05, a failed read)
 ' Each change of the outputs and the position is printed as one line:
 '   DOUT=0000000000000001  (left = DOUT 16 ... right = DOUT 1)
 '   AOUT=0 0 0 0           (AOUT 1..4)
@@ -37,6 +38,7 @@ Module Program
     Private din As Integer
     Private ain(3) As Byte
     Private timerValue As Integer
+    Private ainError As Integer
 
     Function Main(args As String()) As Integer
         If args.Length < 1 Then
@@ -105,7 +107,7 @@ Module Program
                 Send(&H16)
                 Dim channel As Byte = NextByte()
                 ReadInputs()
-                Send(ain(channel And 3)) : Expect(6) : Send(5)
+                Send(ain(channel And 3)) : Expect(6) : Send(If((channel And 3) + 1 = ainError, CByte(&H15), CByte(5)))
             Case &HA1 ' digital inputs
                 Expect(&H16)
                 ReadInputs()
@@ -210,7 +212,7 @@ Module Program
 
     ' Lines KEY=value; a key that is missing or unreadable gives 0.
     Sub ReadInputs()
-        din = 0 : Array.Clear(ain, 0, 4) : timerValue = 0
+        din = 0 : Array.Clear(ain, 0, 4) : timerValue = 0 : ainError = 0
         If Not File.Exists(inputsPath) Then Return
         For Each line As String In File.ReadAllLines(inputsPath)
             Dim hash As Integer = line.IndexOf("#"c)
@@ -230,6 +232,8 @@ Module Program
                         Next
                     Case "TIMER"
                         timerValue = Integer.Parse(value) And &HFFFFFF
+                    Case "AINFEHLER"
+                        ainError = Integer.Parse(value)
                 End Select
             Catch ex As FormatException
                 Console.Error.WriteLine("inputs: cannot read " & line)
