@@ -57,7 +57,7 @@ Public Class FormularTests
 
     <Fact>
     Public Sub EingetippteSchnittstelleWirdUebernommen()
-        Dim Alt As String = Ui(Function() ObrivoComPort)
+        Dim Alt As String() = Ui(Function() {ObrivoComPort, InitObrivoComPort})
         Try
             Dim Ports As String() = Ui(Function()
                                            Dim Gewaehlt As New List(Of String)
@@ -74,9 +74,9 @@ Public Class FormularTests
             Assert.Contains("COM=COM7", File.ReadAllText(IniDatei))
         Finally
             Ui(Sub()
-                   ObrivoComPort = Alt
-                   InitObrivoComPort = Alt
-                   ObrivoCommunication = KommunikationsFactory.GenerateComClass(Alt)
+                   ObrivoComPort = Alt(0)
+                   InitObrivoComPort = Alt(1)
+                   ObrivoCommunication = KommunikationsFactory.GenerateComClass(Alt(0))
                    SaveIniFile()
                End Sub)
         End Try
