@@ -108,23 +108,23 @@ Public MustInherit Class AbstraktKommunikation
 
         CalcNewRampSteps(B)
 
-        SendByte(&HE9S)
+        SendByte(MoveSendRamp)
         WaitByte(A, ErrorCode)
 
         If ErrorCode = 0 Then
 
-            If A = &H16S Then
+            If A = SYN Then
                 SendByte(B)
                 WaitByte(A, ErrorCode)
 
                 If ErrorCode = 0 Then
 
-                    If A = &H6S Then
+                    If A = ACK Then
 
                         WaitByte(A, ErrorCode)
 
                         If ErrorCode = 0 Then
-                            If A <> &H5S Then
+                            If A <> ENQ Then
                                 ErrorCode = 2S
                             End If
                         End If
@@ -686,15 +686,15 @@ Public MustInherit Class AbstraktKommunikation
             RAM = -1S
             ret = False
             'Welcome
-            SendByte(&H11S)
+            SendByte(XON)
             WaitByte(Ver2, ErrorCode)
             If ErrorCode = 0S Then
-                If Ver2 = &H1BS Then
+                If Ver2 = ESC Then
                     WaitByte(RAM, ErrorCode)
                     If ErrorCode = 0S Then
                         WaitByte(Ver2, ErrorCode)
                         If ErrorCode = 0S Then
-                            If Ver2 = &H5S Then
+                            If Ver2 = ENQ Then
                                 ret = True
                                 ObrivoVersion = GetObrivoVersion()
                                 If ObrivoVersion < 0S Then
@@ -722,10 +722,10 @@ Public MustInherit Class AbstraktKommunikation
                             End If
                         End If
                     End If
-                ElseIf Ver2 = &H6S Then
+                ElseIf Ver2 = ACK Then
                     WaitByte(Ver2, ErrorCode)
                     If ErrorCode = 0S Then
-                        If Ver2 = &H5S Then
+                        If Ver2 = ENQ Then
                             ret = True
                             ObrivoVersion = GetObrivoVersion()
                             If ObrivoVersion < 0S Then
@@ -770,14 +770,14 @@ Public MustInherit Class AbstraktKommunikation
         ErrorCode = 0S
         If OnlineModus = -1 Then
 
-            SendByte(&HE6S)
+            SendByte(MoveHomeY)
             WaitByte(RetCode, ErrorCode)
             If ErrorCode = 0 Then
-                If RetCode = &H16S Then
+                If RetCode = SYN Then
                     SendByte(Speed)
                     WaitByte(RetCode, ErrorCode)
                     If ErrorCode = 0 Then
-                        If RetCode = &H6S Then
+                        If RetCode = ACK Then
                             HandleStep(ErrorCode)
                         Else
                             ErrorCode = 2S
@@ -1002,14 +1002,14 @@ Public MustInherit Class AbstraktKommunikation
         Dim Code As Short
         ErrorCode = 0S
         If OnlineModus = -1 Then
-            SendByte(&HE5S)
+            SendByte(MoveHomeX)
             WaitByte(Code, ErrorCode)
             If ErrorCode = 0S Then
-                If Code = &H16S Then
+                If Code = SYN Then
                     SendByte(Speed)
                     WaitByte(Code, ErrorCode)
                     If ErrorCode = 0S Then
-                        If Code = &H6S Then
+                        If Code = ACK Then
                             HandleStep(ErrorCode)
                         Else
                             ErrorCode = 2S
@@ -1031,10 +1031,10 @@ Public MustInherit Class AbstraktKommunikation
         ' Only the low output byte is mirrored; SetDOUTH sends its byte as it is.
         Wert = ReverseByte(Wert)
         If OnlineModus = -1 Then
-            SendByte(&HA5S)
+            SendByte(SendDOUTL)
             WaitByte(Code, ErrorCode)
             If ErrorCode = 0S Then
-                If Code = &H16S Then
+                If Code = SYN Then
 
                     SendByte(Wert)
 
@@ -1042,10 +1042,10 @@ Public MustInherit Class AbstraktKommunikation
 
                     If ErrorCode = 0S Then
 
-                        If Code = &H6S Then
+                        If Code = ACK Then
                             WaitByte(Code, ErrorCode)
                             If ErrorCode = 0S Then
-                                If Code <> &H5S Then
+                                If Code <> ENQ Then
                                     ErrorCode = 2S
                                 End If
                             End If
@@ -1068,24 +1068,24 @@ Public MustInherit Class AbstraktKommunikation
         ErrorCode = 0S
         If OnlineModus = -1 Then
 
-            SendByte(&HA4S)
+            SendByte(SendDOUTH)
 
             WaitByte(Code, ErrorCode)
 
             If ErrorCode = 0S Then
-                If Code = &H16S Then
+                If Code = SYN Then
 
                     SendByte(Wert)
 
                     WaitByte(Code, ErrorCode)
 
                     If ErrorCode = 0S Then
-                        If Code = &H6S Then
+                        If Code = ACK Then
 
                             WaitByte(Code, ErrorCode)
 
                             If ErrorCode = 0S Then
-                                If Code <> &H5S Then
+                                If Code <> ENQ Then
                                     ErrorCode = 2S
                                 End If
                             End If
@@ -1117,11 +1117,11 @@ Public MustInherit Class AbstraktKommunikation
 
         If OnlineModus = -1 Then
 
-            SendByte(&HA3S)
+            SendByte(SendDOUT)
             WaitByte(Code, ErrorCode)
 
             If ErrorCode = 0S Then
-                If Code = &H16S Then
+                If Code = SYN Then
 
                     SendByte(Hi)
                     SendByte(Lo)
@@ -1130,10 +1130,10 @@ Public MustInherit Class AbstraktKommunikation
 
                     If ErrorCode = 0S Then
 
-                        If Code = &H6S Then
+                        If Code = ACK Then
                             WaitByte(Code, ErrorCode)
                             If ErrorCode = 0S Then
-                                If Code <> &H5S Then
+                                If Code <> ENQ Then
                                     ErrorCode = 2S
                                 End If
                             End If
@@ -1157,12 +1157,12 @@ Public MustInherit Class AbstraktKommunikation
         ErrorCode = 0S
 
         If OnlineModus = -1 Then
-            SendByte(&HA2S)
+            SendByte(SendAOUT)
 
             WaitByte(Code, ErrorCode)
 
             If ErrorCode = 0S Then
-                If Code = &H16S Then
+                If Code = SYN Then
 
                     SendByte(Kanal)
                     SendByte(SollWert)
@@ -1170,12 +1170,12 @@ Public MustInherit Class AbstraktKommunikation
                     WaitByte(Code, ErrorCode)
 
                     If ErrorCode = 0S Then
-                        If Code = &H6S Then
+                        If Code = ACK Then
 
                             WaitByte(Code, ErrorCode)
 
                             If ErrorCode = 0S Then
-                                If Code <> &H5S Then
+                                If Code <> ENQ Then
                                     ErrorCode = 2S
                                 End If
                             End If
@@ -1241,15 +1241,15 @@ Public MustInherit Class AbstraktKommunikation
         If OnlineModus = -1 Then
             WaitResponse(Resp)
             Select Case Resp
-                Case &H20S
+                Case ObrivoSendKoord
                     ReceiveKoordinaten(ErrorCode)
-                Case &H1BS
+                Case ESC
                     WaitByte(Zaehler, ErrorCode)
                     If ErrorCode = 0S Then
                         WaitByte(Resp, ErrorCode)
                         If ErrorCode = 0S Then
                             Select Case Resp
-                                Case &H20S
+                                Case ObrivoSendKoord
                                     ReceiveKoordinaten(ErrorCode)
                                 Case Else
                                     ErrorCode = 2S
@@ -1277,20 +1277,20 @@ Public MustInherit Class AbstraktKommunikation
         ErrorCode = 0S
 
         If OnlineModus = -1 Then
-            SendByte(&HA6S)
-            SendByte(&H16S)
+            SendByte(ReceiveDOUT)
+            SendByte(SYN)
             WaitByte(Hi, ErrorCode)
             If ErrorCode = 0S Then
 
                 WaitByte(Lo, ErrorCode)
                 If ErrorCode = 0S Then
 
-                    SendByte(&H6S)
+                    SendByte(ACK)
 
                     WaitByte(Code, ErrorCode)
 
                     If ErrorCode = 0S Then
-                        If Code = &H5S Then
+                        If Code = ENQ Then
                             DOUTHigh = Hi
                             ' The low byte travels bit-reversed, the same way SetDOUT sends it, so
                             ' DOUTLow keeps output 1 in bit 0.
@@ -1312,20 +1312,20 @@ Public MustInherit Class AbstraktKommunikation
         ErrorCode = 0S
 
         If OnlineModus = -1 Then
-            SendByte(&HA1S)
-            SendByte(&H16S)
+            SendByte(ReceiveDIN)
+            SendByte(SYN)
             WaitByte(Hi, ErrorCode)
             If ErrorCode = 0S Then
 
                 WaitByte(Lo, ErrorCode)
                 If ErrorCode = 0S Then
 
-                    SendByte(&H6S)
+                    SendByte(ACK)
 
                     WaitByte(Code, ErrorCode)
 
                     If ErrorCode = 0S Then
-                        If Code = &H5S Then
+                        If Code = ENQ Then
                             DINHigh = Hi
                             ' Unlike the output low byte, the input low byte is stored without
                             ' reversal.
@@ -1348,12 +1348,12 @@ Public MustInherit Class AbstraktKommunikation
 
         If OnlineModus = -1 Then
 
-            SendByte(&HA0S)
+            SendByte(ReceiveAIN)
 
             WaitByte(Code, ErrorCode)
 
             If ErrorCode = 0 Then
-                If Code = &H16S Then
+                If Code = SYN Then
 
                     SendByte(Kanal)
 
@@ -1361,11 +1361,11 @@ Public MustInherit Class AbstraktKommunikation
 
                     If ErrorCode = 0S Then
 
-                        SendByte(&H6S)
+                        SendByte(ACK)
                         WaitByte(Code, ErrorCode)
 
                         If ErrorCode = 0S Then
-                            If Code = &H5S Then
+                            If Code = ENQ Then
                                 AInWert = Wert
                             Else
                                 ErrorCode = 2S
@@ -1495,17 +1495,17 @@ Public MustInherit Class AbstraktKommunikation
             PinsZeichnen(32S)
 
 
-            ' The longer distance leads. Cmd is &HC when Y is longer and &H9 when X is longer or
-            ' the two are equal. tLength takes the longer distance and lMot the shorter. Example:
-            ' tX 300 with tY 120 gives Cmd &H9, tLength 300 and lMot 120.
+            ' The longer distance leads. Cmd is LineSubCodeY when Y is longer and LineSubCodeX when X
+            ' is longer or the two are equal. tLength takes the longer distance and lMot the shorter.
+            ' Example: tX 300 with tY 120 gives Cmd LineSubCodeX, tLength 300 and lMot 120.
             If ds < dd Then
                 tLength = dd
                 lMot = ds
-                Cmd = &HCS
+                Cmd = LineSubCodeY
             Else
                 tLength = ds
                 lMot = dd
-                Cmd = &H9S
+                Cmd = LineSubCodeX
             End If
 
             ' MaxV is capped at 1000 and at FGMax1Achs for one axis or FGMax2Achs for two. This
@@ -1545,11 +1545,11 @@ Public MustInherit Class AbstraktKommunikation
             'pc:     [Befehl] [statuscode] [ramppte] 
 
 
-            SendByte(&HE0S)
+            SendByte(MoveLine)
             WaitByte(RetCode, ErrorCode)
 
             If ErrorCode = 0S Then
-                If RetCode = &H16S Then
+                If RetCode = SYN Then
                     ' After &H16 comes the frame: Cmd, FgMot, smot, StartSp and MaxV as two bytes
                     ' each (high byte first), AbsMotor, then tLength and lMot as three bytes each.
                     ' That is 14 bytes in all.
@@ -1567,9 +1567,9 @@ Public MustInherit Class AbstraktKommunikation
                     If ErrorCode = 0S Then
                         ' Both &H06 and &H1B lead to HandleStep, which reads the controller's
                         ' completion and coordinate report.
-                        If RetCode = &H6S Then
+                        If RetCode = ACK Then
                             HandleStep(ErrorCode)
-                        ElseIf RetCode = &H1BS Then
+                        ElseIf RetCode = ESC Then
                             HandleStep(ErrorCode)
                         Else
                             ErrorCode = 2S
@@ -1675,11 +1675,11 @@ Public MustInherit Class AbstraktKommunikation
             If ds < dd Then
                 tLength = dd
                 lMot = ds
-                Cmd = &HCS
+                Cmd = LineSubCodeY
             Else
                 tLength = ds
                 lMot = dd
-                Cmd = &H9S
+                Cmd = LineSubCodeX
             End If
 
             ' Offline, every move takes the same 500 ms busy wait, whatever its distance or speed.
@@ -1723,19 +1723,19 @@ Public MustInherit Class AbstraktKommunikation
             Code(4S) = Int(HomeWertY / &H100) And &HFFS
             Code(5S) = HomeWertY And &HFFS
 
-            SendByte(&HE8S)
+            SendByte(MoveSendLimit)
             WaitByte(RetCode, ErrorCode)
             If ErrorCode = 0S Then
-                If RetCode = &H16S Then
+                If RetCode = SYN Then
                     For Zaehler = 0S To 5S
                         SendByte(Code(Zaehler))
                     Next
                     WaitByte(RetCode, ErrorCode)
                     If ErrorCode = 0S Then
-                        If RetCode = &H6S Then
+                        If RetCode = ACK Then
                             WaitByte(RetCode, ErrorCode)
                             If ErrorCode = 0S Then
-                                If RetCode <> &H5S Then
+                                If RetCode <> ENQ Then
                                     ErrorCode = 2S
                                 End If
                             End If
@@ -1773,19 +1773,19 @@ Public MustInherit Class AbstraktKommunikation
             Code(5S) = IstSchritteY And &HFFS
 
 
-            SendByte(&HE7S)
+            SendByte(MoveSendKoord)
             WaitByte(RetCode, ErrorCode)
             If ErrorCode = 0S Then
-                If RetCode = &H16S Then
+                If RetCode = SYN Then
                     For Zaehler = 0S To 5S
                         SendByte(Code(Zaehler))
                     Next
                     WaitByte(RetCode, ErrorCode)
                     If ErrorCode = 0S Then
-                        If RetCode = &H6S Then
+                        If RetCode = ACK Then
                             WaitByte(RetCode, ErrorCode)
                             If ErrorCode = 0S Then
-                                If RetCode <> &H5S Then
+                                If RetCode <> ENQ Then
                                     ErrorCode = 2S
                                 End If
                             End If
@@ -1831,7 +1831,7 @@ Public MustInherit Class AbstraktKommunikation
 
         If OnlineModus = -1 Then
 
-            SendByte(&H16S)
+            SendByte(SYN)
 
             ' All seven bytes are read before the &H06 so the exchange stays aligned. A failed
             ' byte ends the loop and skips the acknowledgement.
@@ -1845,10 +1845,10 @@ Public MustInherit Class AbstraktKommunikation
             Next
 
             If ErrorCode = 0S Then
-                SendByte(&H6S)
+                SendByte(ACK)
                 WaitByte(RetCode, ErrorCode)
                 If ErrorCode = 0S Then
-                    If RetCode = &H5S Then
+                    If RetCode = ENQ Then
                         IstSchritteX = Code(0S) * &H10000 + Code(1S) * &H100 + Code(2S)
                         IstSchritteY = Code(3S) * &H10000 + Code(4S) * &H100 + Code(5S)
                     Else
@@ -1874,27 +1874,27 @@ Public MustInherit Class AbstraktKommunikation
         tmpType = 0S
 
         If OnlineModus = -1 Then
-            SendByte(&HDFS)
+            SendByte(GetVersion)
 
             WaitByte(tmpType, ErrorCode)
 
             If ErrorCode = 0S Then
-                If tmpType = &H6S Then
+                If tmpType = ACK Then
                     Dim v2 As Short
                     Dim v1 As Short
 
-                    SendByte(&H16S)
+                    SendByte(SYN)
                     WaitByte(v2, ErrorCode)
                     If ErrorCode = 0S Then
 
                         WaitByte(v1, ErrorCode)
                         If ErrorCode = 0S Then
-                            SendByte(&H6S)
+                            SendByte(ACK)
 
                             WaitByte(tmpType, ErrorCode)
 
                             If ErrorCode = 0S Then
-                                If tmpType = &H5S Then
+                                If tmpType = ENQ Then
                                     ObrivoVer = v2 * 100S + v1
                                 Else
                                     ErrorCode = 2S
@@ -2283,7 +2283,7 @@ Public MustInherit Class AbstraktKommunikation
             Y = EndY
             ' Example: Radius 5, X 4 and Y 2 give 5 + Int(2 * 2 * (5 - 1.5) - 16) - 1 = 2.
             ArcX = Radius + Int(2 * Y * (Radius - (Y + 1) / 2) - X * X) - 1
-            SendByte(&HE1)
+            SendByte(MoveCircle)
             WaitByte(RetCode, ErrorCode)
             checkSYN(RetCode, ErrorCode)
             If ErrorCode <> 0 Then
@@ -2326,7 +2326,7 @@ Public MustInherit Class AbstraktKommunikation
 
     Public Sub checkSYN(ByVal RetCode As Integer, ByRef ErrorCode As Integer)
         If ErrorCode = 0 Then
-            If RetCode <> &H16 Then
+            If RetCode <> SYN Then
                 ErrorCode = 2
             End If
         End If
