@@ -19,8 +19,8 @@ Partial Public Class ObrivoCom
                 While port.BytesToRead = 0
                     Application.DoEvents()
                     If KommunikationsParameter.ObrivoStop = True Then
-                        ' On cancel the device is sent byte 27 and Code stays 0.
-                        Call SendByte(27)
+                        ' On cancel the device is sent ESC and Code stays 0.
+                        Call SendByte(ESC)
                         KommunikationsParameter.ObrivoStop = False
                         Exit Sub
                     End If

@@ -320,7 +320,7 @@ EndSub:
                                 transferInProgress = False
                                 CloseObrivoCom()
                                 ' With the stream set to Nothing, EndRead after the loop throws a
-                                ' NullReferenceException. That handler sends byte 27, clears
+                                ' NullReferenceException. That handler sends ESC, clears
                                 ' ObrivoStop and leaves ComPortOK True. CloseObrivoCom has cleared
                                 ' myDeviceFound, so that SendByte searches for the device again
                                 ' first.
@@ -335,7 +335,7 @@ EndSub:
                     transferInProgress = False
                 End If
             Catch ex As NullReferenceException
-                SendByte(27)
+                SendByte(ESC)
                 KommunikationsParameter.ObrivoStop = False
                 ComPortOK = True
             Catch ex As Exception
