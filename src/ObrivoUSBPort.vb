@@ -131,7 +131,7 @@ EndSub:
                     ' Later reads and writes on it then fail with a NullReferenceException.
                     If (myHid.Capabilities.InputReportByteLength > 0) Then
                         ' Set the size of the Input report buffer. 
-                        Array.Resize(inputBuffer, CInt(myHid.Capabilities.InputReportByteLength))
+                        Array.Resize(inputBuffer, myHid.Capabilities.InputReportByteLength)
                         fileStreamdeviceData = New FileStream(hidHandle, FileAccess.ReadWrite,
                                                               inputBuffer.Length, False)
                     End If
@@ -200,7 +200,7 @@ EndSub:
                     If (myHid.Capabilities.OutputReportByteLength > 0) Then
 
                         ' Set the size of the Output report buffer.
-                        Array.Resize(outputBuffer, CInt(myHid.Capabilities.OutputReportByteLength))
+                        Array.Resize(outputBuffer, myHid.Capabilities.OutputReportByteLength)
                         ' Byte 0 is the HID report ID, which is 0 when the device uses no numbered
                         ' reports. Only byte 1 carries the command, and the rest of the report
                         ' stays zero. With a 65-byte output report, 63 bytes are zero.
@@ -209,10 +209,7 @@ EndSub:
                         ' general handler then reports error 21.
                         outputBuffer(1) = Convert.ToByte(Code)
                         ' Write a report to the device.
-                        Dim writeready As Boolean
-                        writeready = fileStreamdeviceData.CanWrite
                         If (fileStreamdeviceData.CanWrite) Then
-                            Dim iar As IAsyncResult = Nothing
                             fileStreamdeviceData.Write(outputBuffer, 0, outputBuffer.Length)
                         End If
                     End If
@@ -241,7 +238,7 @@ EndSub:
                 If myDeviceFound = True And myHid.Capabilities.InputReportByteLength > 0 Then
 
                     ' Set the size of the Input report buffer.
-                    Array.Resize(inputBuffer, CInt(myHid.Capabilities.InputReportByteLength))
+                    Array.Resize(inputBuffer, myHid.Capabilities.InputReportByteLength)
 
                     Dim iar As IAsyncResult = Nothing
                     transferInProgress = True
@@ -266,7 +263,7 @@ EndSub:
                         End If
                         ' Byte 1 holds the reply code because byte 0 of an input report is the
                         ' report ID.
-                        Code = Convert.ToInt16(inputBuffer(1))
+                        Code = inputBuffer(1)
                         fileStreamdeviceData.EndRead(iar)
                         ErrorCode = 0
                     Else
@@ -301,12 +298,11 @@ EndSub:
                 If myDeviceFound = True And myHid.Capabilities.InputReportByteLength > 0 Then
 
                     ' Set the size of the Input report buffer.
-                    Array.Resize(inputBuffer, CInt(myHid.Capabilities.InputReportByteLength))
+                    Array.Resize(inputBuffer, myHid.Capabilities.InputReportByteLength)
 
                     Dim iar As IAsyncResult = Nothing
                     transferInProgress = True
                     If (fileStreamdeviceData.CanRead) Then
-                        Dim myCounter As Integer = -1
                         ' A BeginRead is necessary in order to cancel it later with CancelIo.
                         iar = fileStreamdeviceData.BeginRead(inputBuffer, 0, inputBuffer.Length, _
                                                              AddressOf GetInputReportData, _
@@ -330,7 +326,7 @@ EndSub:
                         Loop
 
                         fileStreamdeviceData.EndRead(iar)
-                        Code = Convert.ToInt16(inputBuffer(1))
+                        Code = inputBuffer(1)
                     End If
                     transferInProgress = False
                 End If
@@ -364,7 +360,6 @@ EndSub:
 
   Public Overrides Sub OnDeviceChange(ByVal m As System.Windows.Forms.Message)
     Try
-            Dim myEventId As Integer = CInt(m.WParam.ToInt32)
             If m.WParam.ToInt32 = DBT_DEVICEARRIVAL Then
                 ' Find out if the device matches the one we're looking for.
                 If MyDeviceManagement.DeviceNameMatch(m, myDevicePath) = True And myDeviceFound = False Then
