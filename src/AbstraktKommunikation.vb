@@ -80,51 +80,51 @@ Public MustInherit Class AbstraktKommunikation
     ''' </summary>
     Public Sub SetRampe(ByVal Flag As Short, ByRef ErrorCode As Short)
 
-        Dim A As Short
-        Dim B As Short
+        Dim RetCode As Short
+        Dim RampWert As Short
 
         ErrorCode = 0
         ' Bis wohin hochfahren ?
         Select Case Flag
             Case 0
-                B = &HFFS
+                RampWert = &HFFS
             Case 1
-                B = &HFES
+                RampWert = &HFES
             Case 2
-                B = &HFCS
+                RampWert = &HFCS
             Case 3
-                B = &HF8S
+                RampWert = &HF8S
             Case 4
-                B = &HF0S
+                RampWert = &HF0S
             Case 5
-                B = &HE0S
+                RampWert = &HE0S
             Case 6
-                B = &HC0S
+                RampWert = &HC0S
             Case 7
-                B = &H80S
+                RampWert = &H80S
             Case Else
-                B = 0
+                RampWert = 0
         End Select
 
-        CalcNewRampSteps(B)
+        CalcNewRampSteps(RampWert)
 
         SendByte(MoveSendRamp)
-        WaitByte(A, ErrorCode)
+        WaitByte(RetCode, ErrorCode)
 
         If ErrorCode = 0 Then
 
-            If A = SYN Then
-                SendByte(B)
-                WaitByte(A, ErrorCode)
+            If RetCode = SYN Then
+                SendByte(RampWert)
+                WaitByte(RetCode, ErrorCode)
 
                 If ErrorCode = 0 Then
 
-                    If A = ACK Then
+                    If RetCode = ACK Then
 
-                        WaitByte(A, ErrorCode)
+                        WaitByte(RetCode, ErrorCode)
 
                         If ErrorCode = 0 Then
-                            If A <> ENQ Then
+                            If RetCode <> ENQ Then
                                 ErrorCode = 2S
                             End If
                         End If
@@ -175,23 +175,23 @@ Public MustInherit Class AbstraktKommunikation
     Public Sub CalcSpeed(ByRef SIndex As Short, ByRef EIndex As Short, ByVal MaxStep As Integer)
         'MaxStep in Halbschritten
 
-        Dim inst As Boolean
+        Dim NoneFits As Boolean
         Dim Step_Renamed As Integer
 
         Step_Renamed = (KommunikationsParameter.Rampe(EIndex).Total - KommunikationsParameter.Rampe(SIndex).Total)
 
         If Step_Renamed > MaxStep Then
-            inst = True
+            NoneFits = True
             EIndex = EIndex - 1S
             While EIndex > SIndex
                 Step_Renamed = (KommunikationsParameter.Rampe(EIndex).Total - KommunikationsParameter.Rampe(SIndex).Total)
                 If Step_Renamed <= MaxStep Then
-                    inst = False
+                    NoneFits = False
                     Exit While
                 End If
                 EIndex = EIndex - 1S
             End While
-            If inst = True Then
+            If NoneFits = True Then
                 EIndex = SIndex
             End If
         End If
@@ -266,8 +266,8 @@ Public MustInherit Class AbstraktKommunikation
     ''' </summary>
     Public Sub DirektInterpreter(ByRef Text As String)
         Dim ErrorCode As Short
-        Dim BefText As String
-        Dim dummy As String
+        Dim Sprungmarke As String
+        Dim Befehl As String
         Dim X As Integer
         Dim Y As Integer
         Dim Femt As Short
@@ -281,8 +281,8 @@ Public MustInherit Class AbstraktKommunikation
         Dim Wert As Double
         Dim TempStr As String
 
-        BefText = ""
-        dummy = ""
+        Sprungmarke = ""
+        Befehl = ""
         ObrivoStop = False
 
         If Not ObrivoBusy Then
@@ -295,8 +295,8 @@ Public MustInherit Class AbstraktKommunikation
                 If InitObrivo2() Then
                     ReDim Par(10)
                     TempStr = UCase(NormZeile(Text))
-                    ZeileZerlegen(TempStr, BefText, dummy, Par, ParCnt)
-                    Select Case GetBefCode(UCase(dummy))
+                    ZeileZerlegen(TempStr, Sprungmarke, Befehl, Par, ParCnt)
+                    Select Case GetBefCode(UCase(Befehl))
                         'DOUTLow
                         Case 0S
                             If ParCnt = 3S Then
@@ -673,7 +673,7 @@ Public MustInherit Class AbstraktKommunikation
     Public Function InitObrivo2() As Boolean
         Dim ErrorCode As Short
         Dim ret As Boolean
-        Dim Ver2 As Short
+        Dim RetCode As Short
         Dim RAM As Short
 
         If OnlineModus = -1 Then
@@ -687,14 +687,14 @@ Public MustInherit Class AbstraktKommunikation
             ret = False
             'Welcome
             SendByte(XON)
-            WaitByte(Ver2, ErrorCode)
+            WaitByte(RetCode, ErrorCode)
             If ErrorCode = 0S Then
-                If Ver2 = ESC Then
+                If RetCode = ESC Then
                     WaitByte(RAM, ErrorCode)
                     If ErrorCode = 0S Then
-                        WaitByte(Ver2, ErrorCode)
+                        WaitByte(RetCode, ErrorCode)
                         If ErrorCode = 0S Then
-                            If Ver2 = ENQ Then
+                            If RetCode = ENQ Then
                                 ret = True
                                 ObrivoVersion = GetObrivoVersion()
                                 If ObrivoVersion < 0S Then
@@ -722,10 +722,10 @@ Public MustInherit Class AbstraktKommunikation
                             End If
                         End If
                     End If
-                ElseIf Ver2 = ACK Then
-                    WaitByte(Ver2, ErrorCode)
+                ElseIf RetCode = ACK Then
+                    WaitByte(RetCode, ErrorCode)
                     If ErrorCode = 0S Then
-                        If Ver2 = ENQ Then
+                        If RetCode = ENQ Then
                             ret = True
                             ObrivoVersion = GetObrivoVersion()
                             If ObrivoVersion < 0S Then
@@ -1867,35 +1867,35 @@ Public MustInherit Class AbstraktKommunikation
     Protected Function GetObrivoVersion() As Short
         Dim ErrorCode As Short
         Dim ObrivoVer As Short
-        Dim tmpType As Short
+        Dim RetCode As Short
 
         ErrorCode = 0S
         ObrivoVer = 0S
-        tmpType = 0S
+        RetCode = 0S
 
         If OnlineModus = -1 Then
             SendByte(GetVersion)
 
-            WaitByte(tmpType, ErrorCode)
+            WaitByte(RetCode, ErrorCode)
 
             If ErrorCode = 0S Then
-                If tmpType = ACK Then
-                    Dim v2 As Short
-                    Dim v1 As Short
+                If RetCode = ACK Then
+                    Dim Major As Short
+                    Dim Minor As Short
 
                     SendByte(SYN)
-                    WaitByte(v2, ErrorCode)
+                    WaitByte(Major, ErrorCode)
                     If ErrorCode = 0S Then
 
-                        WaitByte(v1, ErrorCode)
+                        WaitByte(Minor, ErrorCode)
                         If ErrorCode = 0S Then
                             SendByte(ACK)
 
-                            WaitByte(tmpType, ErrorCode)
+                            WaitByte(RetCode, ErrorCode)
 
                             If ErrorCode = 0S Then
-                                If tmpType = ENQ Then
-                                    ObrivoVer = v2 * 100S + v1
+                                If RetCode = ENQ Then
+                                    ObrivoVer = Major * 100S + Minor
                                 Else
                                     ErrorCode = 2S
                                 End If
