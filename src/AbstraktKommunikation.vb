@@ -1259,7 +1259,6 @@ Public MustInherit Class AbstraktKommunikation
                 Case Else
                     ErrorCode = 2S
             End Select
-            Zaehler = Zaehler
         End If
     End Sub
 
