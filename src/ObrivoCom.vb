@@ -124,23 +124,23 @@ Partial Public Class ObrivoCom
                 runner = field.GetValue(BaseStream)
                 runnertype = runner.GetType
 
-                Dim endloop As Reflection.FieldInfo
-                endloop = runnertype.GetField("endEventLoop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Dim looped As Reflection.FieldInfo
-                looped = runnertype.GetField("eventLoopEndedSignal", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Dim gotsomething As Reflection.FieldInfo
-                gotsomething = runnertype.GetField("waitCommEventWaitHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim endLoopField As Reflection.FieldInfo
+                endLoopField = runnertype.GetField("endEventLoop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim loopEndedField As Reflection.FieldInfo
+                loopEndedField = runnertype.GetField("eventLoopEndedSignal", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim waitHandleField As Reflection.FieldInfo
+                waitHandleField = runnertype.GetField("waitCommEventWaitHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 
-                If Not (IsNothing(endloop)) And Not (IsNothing(looped)) And Not (IsNothing(gotsomething)) Then
-                    Dim looped1 As Threading.WaitHandle
-                    looped1 = CType(looped.GetValue(runner), Threading.WaitHandle)
-                    Dim gotsomething1 As Threading.ManualResetEvent
-                    gotsomething1 = CType(gotsomething.GetValue(runner), Threading.ManualResetEvent)
+                If Not (IsNothing(endLoopField)) And Not (IsNothing(loopEndedField)) And Not (IsNothing(waitHandleField)) Then
+                    Dim loopEndedSignal As Threading.WaitHandle
+                    loopEndedSignal = CType(loopEndedField.GetValue(runner), Threading.WaitHandle)
+                    Dim commEventHandle As Threading.ManualResetEvent
+                    commEventHandle = CType(waitHandleField.GetValue(runner), Threading.ManualResetEvent)
 
-                    endloop.SetValue(runner, True)
+                    endLoopField.SetValue(runner, True)
                     Do
-                        gotsomething1.Set()
-                    Loop Until looped1.WaitOne(2000)
+                        commEventHandle.Set()
+                    Loop Until loopEndedSignal.WaitOne(2000)
                 End If
             End If
 
