@@ -204,56 +204,56 @@ Public MustInherit Class AbstraktKommunikation
 
         ReDim Befehle(22)
         For Zaehler = 0S To 22S
-            Befehle(Zaehler).Code_Renamed = &H7FFFS
+            Befehle(Zaehler).Code_Renamed = CodeNOP
         Next
 
         ' The Case values in DirektInterpreter match Code_Renamed, not the array index:
         ' ANALOGAUSGANG sits at index 5 with code 6.
-        Befehle(0S).Code_Renamed = 0S
+        Befehle(0S).Code_Renamed = CodeSchalteAusgang
         Befehle(0S).name = "DIGITALAUSGANG "
-        Befehle(1S).Code_Renamed = 1S
+        Befehle(1S).Code_Renamed = CodeSchalteAusgaenge
         Befehle(1S).name = "DIGITALAUSGÄNGE "
-        Befehle(2S).Code_Renamed = 2S
+        Befehle(2S).Code_Renamed = CodeWarteEingang
         Befehle(2S).name = "BEENDE PAUSE "
-        Befehle(3S).Code_Renamed = 3S
+        Befehle(3S).Code_Renamed = CodeWarteEingaenge
         Befehle(3S).name = "PAUSE BIS DIGITALEINGÄNGE "
-        Befehle(4S).Code_Renamed = 4S
+        Befehle(4S).Code_Renamed = CodePause
         Befehle(4S).name = "WARTE "
-        Befehle(5S).Code_Renamed = 6S
+        Befehle(5S).Code_Renamed = CodeSetzeAnalogAus
         Befehle(5S).name = "ANALOGAUSGANG "
-        Befehle(6S).Code_Renamed = 10S
+        Befehle(6S).Code_Renamed = CodeWiederholeVon
         Befehle(6S).name = "WIEDERHOLE VON "
-        Befehle(7S).Code_Renamed = 13S
+        Befehle(7S).Code_Renamed = CodeWiederHole
         Befehle(7S).name = "WIEDERHOLE"
-        Befehle(8S).Code_Renamed = 12S
+        Befehle(8S).Code_Renamed = CodeWiederholeBis
         Befehle(8S).name = "BIS DIGITALEINGANG "
-        Befehle(9S).Code_Renamed = 14S
+        Befehle(9S).Code_Renamed = CodeWiederholeSolange
         Befehle(9S).name = "SOLANGE DIGITALEINGANG "
-        Befehle(10S).Code_Renamed = 15S
+        Befehle(10S).Code_Renamed = CodeWiederholeEndlos
         Befehle(10S).name = "ENDLOS"
-        Befehle(11S).Code_Renamed = 5S
+        Befehle(11S).Code_Renamed = CodeSpringeZu
         Befehle(11S).name = "SPRINGE ZU "
-        Befehle(12S).Code_Renamed = 16S
+        Befehle(12S).Code_Renamed = CodeSMot
         Befehle(12S).name = "SMOT "
-        Befehle(13S).Code_Renamed = 17S
+        Befehle(13S).Code_Renamed = CodeSMotDrehen
         Befehle(13S).name = "SMOT_DREHEN "
-        Befehle(14S).Code_Renamed = 18S
+        Befehle(14S).Code_Renamed = CodeSMotGerade
         Befehle(14S).name = "SMOT_GERADE "
-        Befehle(15S).Code_Renamed = 19S
+        Befehle(15S).Code_Renamed = CodeSMotKreis
         Befehle(15S).name = "SMOT_KREIS"
-        Befehle(16S).Code_Renamed = 20S
+        Befehle(16S).Code_Renamed = CodeWennEingang
         Befehle(16S).name = "WENN DIGITALEINGANG "
-        Befehle(17S).Code_Renamed = 21S
+        Befehle(17S).Code_Renamed = CodeWennEingaenge
         Befehle(17S).name = "WENN DIGITALEINGÄNGE "
-        Befehle(18S).Code_Renamed = 22S
+        Befehle(18S).Code_Renamed = CodeSonst
         Befehle(18S).name = "SONST"
-        Befehle(19S).Code_Renamed = 23S
+        Befehle(19S).Code_Renamed = CodeWeiter
         Befehle(19S).name = "WEITER"
-        Befehle(20S).Code_Renamed = 25S
+        Befehle(20S).Code_Renamed = CodeWiederholeBisEingaenge
         Befehle(20S).name = "BIS DIGITALEINGÄNGE "
-        Befehle(21S).Code_Renamed = 24S
+        Befehle(21S).Code_Renamed = CodeWiederholeSolangeEingaenge
         Befehle(21S).name = "SOLANGE DIGITALEINGÄNGE "
-        Befehle(22S).Code_Renamed = 12S 'muss gleich BIS DIGITALEINGANG sein
+        Befehle(22S).Code_Renamed = CodeWiederholeBis 'muss gleich BIS DIGITALEINGANG sein
         Befehle(22S).name = "BIS "
     End Sub
 
@@ -298,7 +298,7 @@ Public MustInherit Class AbstraktKommunikation
                     ZeileZerlegen(TempStr, Sprungmarke, Befehl, Par, ParCnt)
                     Select Case GetBefCode(UCase(Befehl))
                         'DOUTLow
-                        Case 0S
+                        Case CodeSchalteAusgang
                             If ParCnt = 3S Then
                                 If CheckUnsignedInt(Par(0S)) Then
                                     Zaehler = Val(Par(0S))
@@ -342,7 +342,7 @@ Public MustInherit Class AbstraktKommunikation
                             End If
                             '--------------------------------------------------
                             'DOUT
-                        Case 1S
+                        Case CodeSchalteAusgaenge
                             ' All tokens are joined into Par(0), so a mask split into several
                             ' tokens is checked as one string.
                             If ParCnt > 0S Then
@@ -384,7 +384,7 @@ Public MustInherit Class AbstraktKommunikation
                             End If
                             '--------------------------------------------------
                             'AOUT
-                        Case 6S
+                        Case CodeSetzeAnalogAus
                             If ParCnt = 3S Then
                                 If CheckUnsignedInt(Par(0S)) Then
                                     Zaehler = Val(Par(0S))
@@ -417,15 +417,15 @@ Public MustInherit Class AbstraktKommunikation
                             End If
                             '--------------------------------------------------
                             'HOMEM1
-                        Case 7S
+                        Case CodeXHome
                             XHome(FGMax1Achs, ErrorCode)
                             '--------------------------------------------------
                             'HOMEM2
-                        Case 8S
+                        Case CodeYHome
                             YHome(FGMax1Achs, ErrorCode)
                             '--------------------------------------------------
                             'LINEAR
-                        Case 9S
+                        Case CodeGerade
                             ' No count or format check here. Val gives 0 for non-numeric text, and
                             ' the move is relative on both axes at speed 1.
                             X = Val(Par(0S))
@@ -433,7 +433,7 @@ Public MustInherit Class AbstraktKommunikation
                             Gerade(0S, 3S, X, Y, 1S, ErrorCode)
                             '--------------------------------------------------
                             'SMOT
-                        Case 16S
+                        Case CodeSMot
                             If ParCnt < 7S Then
                                 ErrorCode = 5S
                             Else
@@ -510,7 +510,7 @@ Public MustInherit Class AbstraktKommunikation
                             End If
                             '--------------------------------------------------
                             'SMOT_DREHEN
-                        Case 17S
+                        Case CodeSMotDrehen
 
                             If ParCnt < 5S Then
                                 ErrorCode = 5S
@@ -562,7 +562,7 @@ Public MustInherit Class AbstraktKommunikation
                             End If
                             '--------------------------------------------------
                             'SMOT_GERADE
-                        Case 18S
+                        Case CodeSMotGerade
                             If ParCnt < 7S Then
                                 ErrorCode = 5S
                             Else
@@ -620,7 +620,7 @@ Public MustInherit Class AbstraktKommunikation
                             End If
                             '--------------------------------------------------
                             'SMOT_KREIS
-                        Case 19S
+                        Case CodeSMotKreis
 
                             '--------------------------------------------------
                     End Select
