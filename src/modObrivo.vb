@@ -1325,7 +1325,7 @@ UScheiss:
 
 			' Length counts the "%" and its digits, so "%12" gives Length 3 and Value 12.
 			ResVar(VaraCount).Length = CShort(Index - StrInstr + 1)
-			ResVar(VaraCount).Value = CShort(Val(Mid(Buffer, CInt(StrInstr + 1), CInt(ResVar(VaraCount).Length - 1))))
+			ResVar(VaraCount).Value = CShort(Val(Mid(Buffer, StrInstr + 1, ResVar(VaraCount).Length - 1)))
 		Next
 
 		'####### Bearbeiten des Originalstrings #######
@@ -1359,11 +1359,11 @@ UScheiss:
 	''' the line break.
 	''' </summary>
 	Public Function RtfLineLength(ByVal CharIndex As Integer, ByVal hwnd As Integer) As Integer
-		RtfLineLength = SendMessage(CType(hwnd, IntPtr), EM_LINELENGTH, CInt(CharIndex), 0)
+		RtfLineLength = SendMessage(CType(hwnd, IntPtr), EM_LINELENGTH, CharIndex, 0)
 	End Function
 
 	Public Function RtfFirstCharLine(ByVal LineIndex As Integer, ByVal hwnd As Integer) As Integer
-		RtfFirstCharLine = SendMessage(CType(hwnd, IntPtr), EM_LINEINDEX, CInt(LineIndex), 0)
+		RtfFirstCharLine = SendMessage(CType(hwnd, IntPtr), EM_LINEINDEX, LineIndex, 0)
 	End Function
 
 	Public Sub RtfUndo()
@@ -1415,7 +1415,7 @@ UScheiss:
 		Dim DateiNummer As Integer
 		DateiNummer = FreeFile()
 		FileOpen(DateiNummer, "BugPrint.txt", OpenMode.Append, OpenAccess.Write, OpenShare.LockReadWrite)
-		PrintLine(DateiNummer, CType(Text, Object))
+		PrintLine(DateiNummer, Text)
 		FileClose(DateiNummer)
 	End Sub
 
@@ -2464,7 +2464,7 @@ DateiScheiss:
 		If Not (mdiObrivoMain.CommonDialog1Save.ShowDialog = Windows.Forms.DialogResult.Cancel) Then
 			TempNewFileName = mdiObrivoMain.CommonDialog1Save.FileName
 			TempNewFileTitle = System.IO.Path.GetFileName(mdiObrivoMain.CommonDialog1Save.FileName)
-			LenC = CInt(Len(TempNewFileName) - Len(TempNewFileTitle))
+			LenC = Len(TempNewFileName) - Len(TempNewFileTitle)
 			TempPath = ""
 			If LenC > 0 Then TempPath = Microsoft.VisualBasic.Left(TempNewFileName, LenC)
 
@@ -2591,9 +2591,9 @@ DateiScheiss:
 		Abteilung = "Colors"	'  Displaycolors-Information
 		' Colors are stored as signed ARGB integers. Grau, Rot and Schwarz all have alpha &HFF, so
 		' they are negative Integer values.
-		InitHintergrundFarbe = System.Drawing.Color.FromArgb(CType(Grau, Integer))
-		InitPinFarbe = System.Drawing.Color.FromArgb(CType(Rot, Integer))
-		InitZeichenFarbe = System.Drawing.Color.FromArgb(CType(Schwarz, Integer))
+		InitHintergrundFarbe = System.Drawing.Color.FromArgb(Grau)
+		InitPinFarbe = System.Drawing.Color.FromArgb(Rot)
+		InitZeichenFarbe = System.Drawing.Color.FromArgb(Schwarz)
 		InitKeyWordColor = Color.Blue
 		InitCommentColor = Color.Lime
 		wert = CStr(InitHintergrundFarbe.ToArgb)
@@ -2765,7 +2765,7 @@ DateiScheiss:
 			RTB.SelectionStart = 0
 			RTB.SelectionLength = Len(CType(mdiObrivoMain.ActiveMdiChild.ActiveControl, RichTextBox).Text)
 			RTB.SelectionFont = New Font("Courier New", 10, FontStyle.Regular)
-			RTB.SelectionColor = Color.FromArgb(CType(Schwarz, Integer))
+			RTB.SelectionColor = Color.FromArgb(Schwarz)
 
 			RTB.SelectionStart = 0
 			RTB.SelectionLength = 0
