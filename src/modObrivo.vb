@@ -1431,7 +1431,7 @@ UScheiss:
 		'Returns BefehlsCode (short)
 		'*******************************************************
 		GetBefCode = -1
-		For Index = 0 To 22
+		For Index = 0 To MaxBefehl
 			If Befehl = Befehle(Index).name Then
 				GetBefCode = Befehle(Index).Code_Renamed
 				Exit For
@@ -1490,9 +1490,9 @@ UScheiss:
 
 		If (DotNr And 1) = 0 Then
 			KoordX = StartX
-			KoordY = CShort(10 + (DotY * AbstY))
+			KoordY = CShort(StartY + (DotY * AbstY))
 		Else
-			KoordX = CShort(StartX + AbstY)
+			KoordX = CShort(StartX + DistX)
 			KoordY = CShort(18 + (DotY * AbstY))
 		End If
 
@@ -1793,7 +1793,7 @@ UScheiss:
 		Dim TmpPen As New Pen(mdiObrivoMain.picInterface.ForeColor, 1.0F)	  'Dummy für Rund
 		'y-Koordinate um y-Offset erhöhen
 
-		Ynull = 10 + YOffset
+		Ynull = StartY + YOffset
 		'**************************************************
 		'* Pins untereinander, maximal 8, aufzeichnen
 		'* n   Pins, (x = n x AbstY)
@@ -1831,7 +1831,7 @@ UScheiss:
 		Dim TmpPen As New Pen(Color, 1.0F)	  'Dummy für Rund
 		'y-Koordinate um y-Offset erhöhen
 
-		Ynull = 10 + YOffset
+		Ynull = StartY + YOffset
 		'**************************************************
 		'* Pins untereinander, maximal 8, aufzeichnen
 		'* n   Pins, (x = n x AbstY)
@@ -2212,7 +2212,7 @@ ToScheiss:
 			' The line is upper-cased while the names are not, so names in Befehle must be upper
 			' case. The first entry that is a prefix of the line wins, so the table order decides
 			' between names that share a beginning.
-			For Index = 0 To 22
+			For Index = 0 To MaxBefehl
 				If InStr(1, BufferUpper, Befehle(Index).name) = 1 Then
 					Befehl = Befehle(Index).name
 					If Right(Befehl, 1) = " " Then
@@ -2830,7 +2830,7 @@ DateiScheiss:
 				If (OpenWindows And &H100) = &H100 Then frmSonderFunk.Close()
 				If (OpenWindows And &H200) = &H200 Then frmTest.Close()
 				If (OpenWindows And &H400) = &H400 Then frmDebug.Close()
-				If (OpenWindows And &H800) = &H800 Then
+				If (OpenWindows And ProParam.ProgrammierFenster) = ProParam.ProgrammierFenster Then
 				End If
 				'Ende: schliesst alle offenen Dialoge
 			End If
