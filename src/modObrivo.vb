@@ -674,12 +674,12 @@ UScheiss:
 	End Function
 
 	''' <summary>
-	''' StartEingangDIn must be 1..8. Dummy starts at 0 like every local, so it holds only that one
-	''' bit. Example for input 3: Dummy and DINPin are &amp;H04, DINNext is &amp;H00, and byte 4 is
+	''' StartEingangDIn must be 1..8. PinConfig starts at 0 like every local, so it holds only that one
+	''' bit. Example for input 3: PinConfig and DINPin are &amp;H04, DINNext is &amp;H00, and byte 4 is
 	''' 1 for HiAktiv and 0 otherwise.
 	''' </summary>
 	Public Function OBRIVOBefehlCountEdges(ByRef StartEingangDIn As Integer, ByRef HiAktiv As Boolean, ByRef ErrorCode As Short) As Integer
-		Dim Dummy As Byte
+		Dim PinConfig As Byte
 		Dim BitState As Byte
 		Dim DINPin As Byte
 		Dim DINNext As Byte
@@ -697,10 +697,10 @@ UScheiss:
 		'Pin-Configurations vornehmen 
 		'intern von 0 bis 15 durchzählen
 
-		SetBit(Dummy, CByte(StartEingangDIn - 1))
+		SetBit(PinConfig, CByte(StartEingangDIn - 1))
 
-		DINPin = Dummy
-		DINNext = Dummy
+		DINPin = PinConfig
+		DINNext = PinConfig
 		ClrBit(DINNext, CByte(StartEingangDIn - 1))
 
 		'********************************************
@@ -719,7 +719,7 @@ UScheiss:
 			ObrivoCommunication.WaitByte(WaitVariable, ErrorCode) '2.Byte: Synchronmeldung
 			If ErrorCode <> 0 Then GoTo UScheiss
 			If WaitVariable <> SYN Then GoTo UScheiss
-			ObrivoCommunication.SendByte(Dummy)	 ' 3. Byte: Pin Configuration
+			ObrivoCommunication.SendByte(PinConfig)	 ' 3. Byte: Pin Configuration
 			ObrivoCommunication.SendByte(BitState) '4. Byte: Flanke (1 = High aktiv)
 			ObrivoCommunication.SendByte(DINPin) ' 5. Byte: Pin Configuration (1 to 16) Digital In
 			ObrivoCommunication.SendByte(DINNext) '6. Byte: Pin Configuration (9-....) Digital In
@@ -955,7 +955,7 @@ UScheiss:
 	''' text box of frmTemp, and the result is put back as one SelectedText replacement.
 	''' </summary>
 	Public Sub TabBlock(ByVal AddTab As Boolean)
-		Dim CompType As String
+		Dim Zeichen As String
 		Dim SpaceCount As Integer
 		Dim Counter As Integer
 		Dim Line As Integer
@@ -1005,8 +1005,8 @@ UScheiss:
 				' blank, only that one tab is removed. Blanks followed by a tab lose only the
 				' blanks.
 				For PosSpace = Position To SelLength
-					CompType = Mid(frmBuffer.rtbComment.Text, PosSpace + 1, 1)
-					Select Case CompType
+					Zeichen = Mid(frmBuffer.rtbComment.Text, PosSpace + 1, 1)
+					Select Case Zeichen
 						Case " "
 							SpaceCount = SpaceCount + 1
 						Case TabChar
@@ -1044,9 +1044,9 @@ UScheiss:
 	Public Sub SetChildNumber(ByVal NewNumber As Short, ByRef Text As String)
 		Dim StrOpenBra As Integer
 		Dim StrCloseBra As Integer
-		Dim DummyStr As String
+		Dim NumberText As String
 
-		DummyStr = Trim(Str(NewNumber))
+		NumberText = Trim(Str(NewNumber))
 
 		StrOpenBra = InStr(1, Text, "[!")
 		If StrOpenBra = 0 Then
@@ -1061,7 +1061,7 @@ UScheiss:
 			StrCloseBra = InStr(StrOpenBra, Text, "]")
 
 			If StrCloseBra > (StrOpenBra + 1) Then
-				Mid(Text, (StrOpenBra + 1), (StrCloseBra - StrOpenBra - 1)) = DummyStr
+				Mid(Text, (StrOpenBra + 1), (StrCloseBra - StrOpenBra - 1)) = NumberText
 			End If
 		End If
 	End Sub
@@ -1071,18 +1071,18 @@ UScheiss:
 	''' down keeps the indexes valid while closed forms leave OpenForms.
 	''' </summary>
 	Public Sub CloseAllFiles(ByRef Cancel As Short)
-		Dim FormObject As Short
+		Dim Index As Short
 
 		'**************************************************************************************************
 		'* Beim Beeden sämtliche geöffneten Dateien schließen
 		'**************************************************************************************************
 
-		For FormObject = (My.Application.OpenForms.Count - 1) To 1 Step -1
-			If My.Application.OpenForms.Item(FormObject).MdiParent IsNot Nothing Then
+		For Index = (My.Application.OpenForms.Count - 1) To 1 Step -1
+			If My.Application.OpenForms.Item(Index).MdiParent IsNot Nothing Then
 				' CancelUnload is reset before each Close, so a nonzero value afterwards comes
 				' from that one close. In that case Cancel is set to True (-1) and closing stops.
 				CancelUnload = 0
-				My.Application.OpenForms.Item(FormObject).Close()
+				My.Application.OpenForms.Item(Index).Close()
 				If CancelUnload = True Then
 					Cancel = True
 					Exit For
@@ -1676,65 +1676,65 @@ UScheiss:
 	''' </summary>
 	Public Sub SaveIniFile()
 		Dim Abteilung As String
-		Dim Beginn As String
+		Dim IniName As String
 
-		Beginn = CompletePathName(mdiObrivoMain.IniPath) + "Obrivo.ini"
+		IniName = CompletePathName(mdiObrivoMain.IniPath) + "Obrivo.ini"
 		Abteilung = "SerialPort"	 ' Com-Port der Obrivo-Elektronik
-		WritePrivateProfileString(Abteilung, "COM", InitObrivoComPort, Beginn)
+		WritePrivateProfileString(Abteilung, "COM", InitObrivoComPort, IniName)
 
 		Abteilung = "SMot"	 ' Getrennter Abschnitt mit Schrittmotorparametern
 		' Str puts a leading blank before non-negative numbers. GetPrivateIniString trims it, and
 		' Val ignores it when the value is read back.
-		WritePrivateProfileString(Abteilung, "MaxSMot1", Str(KommunikationsParameter.HomeWertX), Beginn)
-		WritePrivateProfileString(Abteilung, "MaxSMot2", Str(KommunikationsParameter.HomeWertY), Beginn)
-		WritePrivateProfileString(Abteilung, "PosSMot1", Str(KommunikationsParameter.IstSchritteX), Beginn)
-		WritePrivateProfileString(Abteilung, "PosSMot2", Str(KommunikationsParameter.IstSchritteY), Beginn)
-		WritePrivateProfileString(Abteilung, "NulPosSMot1", Str(KommunikationsParameter.NullPunktX), Beginn)
-		WritePrivateProfileString(Abteilung, "NullPosSMot2", Str(KommunikationsParameter.NullPunktY), Beginn)
-		WritePrivateProfileString(Abteilung, "FaktorSMot1", Str(KommunikationsParameter.AchsFaktorX), Beginn)
-		WritePrivateProfileString(Abteilung, "FaktorSMot2", Str(KommunikationsParameter.AchsFaktorY), Beginn)
-		WritePrivateProfileString(Abteilung, "FMin", Str(KommunikationsParameter.RampeStart), Beginn)
-		WritePrivateProfileString(Abteilung, "FDMin", Str(KommunikationsParameter.DrehRampeStart), Beginn)
-		WritePrivateProfileString(Abteilung, "FGMax1", Str(KommunikationsParameter.FGMax1Achs), Beginn)
-		WritePrivateProfileString(Abteilung, "FGMax2", Str(KommunikationsParameter.FGMax2Achs), Beginn)
-		WritePrivateProfileString(Abteilung, "FKMax", Str(KommunikationsParameter.FKMax), Beginn)
-		WritePrivateProfileString(Abteilung, "Rampe1", Str(KommunikationsParameter.RampeNr), Beginn)
-		WritePrivateProfileString(Abteilung, "Rampe2", Str(KommunikationsParameter.DrehRampeNr), Beginn)
+		WritePrivateProfileString(Abteilung, "MaxSMot1", Str(KommunikationsParameter.HomeWertX), IniName)
+		WritePrivateProfileString(Abteilung, "MaxSMot2", Str(KommunikationsParameter.HomeWertY), IniName)
+		WritePrivateProfileString(Abteilung, "PosSMot1", Str(KommunikationsParameter.IstSchritteX), IniName)
+		WritePrivateProfileString(Abteilung, "PosSMot2", Str(KommunikationsParameter.IstSchritteY), IniName)
+		WritePrivateProfileString(Abteilung, "NulPosSMot1", Str(KommunikationsParameter.NullPunktX), IniName)
+		WritePrivateProfileString(Abteilung, "NullPosSMot2", Str(KommunikationsParameter.NullPunktY), IniName)
+		WritePrivateProfileString(Abteilung, "FaktorSMot1", Str(KommunikationsParameter.AchsFaktorX), IniName)
+		WritePrivateProfileString(Abteilung, "FaktorSMot2", Str(KommunikationsParameter.AchsFaktorY), IniName)
+		WritePrivateProfileString(Abteilung, "FMin", Str(KommunikationsParameter.RampeStart), IniName)
+		WritePrivateProfileString(Abteilung, "FDMin", Str(KommunikationsParameter.DrehRampeStart), IniName)
+		WritePrivateProfileString(Abteilung, "FGMax1", Str(KommunikationsParameter.FGMax1Achs), IniName)
+		WritePrivateProfileString(Abteilung, "FGMax2", Str(KommunikationsParameter.FGMax2Achs), IniName)
+		WritePrivateProfileString(Abteilung, "FKMax", Str(KommunikationsParameter.FKMax), IniName)
+		WritePrivateProfileString(Abteilung, "Rampe1", Str(KommunikationsParameter.RampeNr), IniName)
+		WritePrivateProfileString(Abteilung, "Rampe2", Str(KommunikationsParameter.DrehRampeNr), IniName)
 
 		Abteilung = "Colors"	 '  Displaycolors-Information
-		WritePrivateProfileString(Abteilung, "BackColor", CStr(InitHintergrundFarbe.ToArgb), Beginn)
-		WritePrivateProfileString(Abteilung, "PinColor", CStr(InitPinFarbe.ToArgb), Beginn)
-		WritePrivateProfileString(Abteilung, "TextColor", CStr(InitZeichenFarbe.ToArgb), Beginn)
-		WritePrivateProfileString(Abteilung, "KeyWordColor", CStr(InitKeyWordColor.ToArgb), Beginn)
-		WritePrivateProfileString(Abteilung, "CommentColor", CStr(InitCommentColor.ToArgb), Beginn)
+		WritePrivateProfileString(Abteilung, "BackColor", CStr(InitHintergrundFarbe.ToArgb), IniName)
+		WritePrivateProfileString(Abteilung, "PinColor", CStr(InitPinFarbe.ToArgb), IniName)
+		WritePrivateProfileString(Abteilung, "TextColor", CStr(InitZeichenFarbe.ToArgb), IniName)
+		WritePrivateProfileString(Abteilung, "KeyWordColor", CStr(InitKeyWordColor.ToArgb), IniName)
+		WritePrivateProfileString(Abteilung, "CommentColor", CStr(InitCommentColor.ToArgb), IniName)
 
 		Abteilung = "Test"	 '  Testbedingungen
-		WritePrivateProfileString(Abteilung, "OnlineMode", Str(InitOnlineModus), Beginn)
+		WritePrivateProfileString(Abteilung, "OnlineMode", Str(InitOnlineModus), IniName)
 
 		Abteilung = "Editor"	 '  Editor-Information
-		WritePrivateProfileString(Abteilung, "IdentifierCase", Str(InitIdentifierCase), Beginn)
-		WritePrivateProfileString(Abteilung, "TabWidth", Str(InitTabStepWidth), Beginn)
-		WritePrivateProfileString(Abteilung, "AutoIndent", Str(InitUseAutoIndent), Beginn)
+		WritePrivateProfileString(Abteilung, "IdentifierCase", Str(InitIdentifierCase), IniName)
+		WritePrivateProfileString(Abteilung, "TabWidth", Str(InitTabStepWidth), IniName)
+		WritePrivateProfileString(Abteilung, "AutoIndent", Str(InitUseAutoIndent), IniName)
 
-		Dim DummyBoolValue As Short
+		Dim HelpWindowValue As Short
 		If mdiObrivoMain.mnuWinProgHelp.Checked = True Then
-			DummyBoolValue = 1
+			HelpWindowValue = 1
 		Else
-			DummyBoolValue = 0
+			HelpWindowValue = 0
 		End If
 		' The help window state is stored as 1 or 0, and LoadIniFile checks only for 1.
-		WritePrivateProfileString(Abteilung, "ProgrammierHilfeFenster", Str(DummyBoolValue), Beginn)
+		WritePrivateProfileString(Abteilung, "ProgrammierHilfeFenster", Str(HelpWindowValue), IniName)
 
 		Abteilung = "RecentFiles"	 '  letzte geöffnete Dateien
 		Dim Counter As Integer
 		For Counter = 0 To (RecentFiles.Length - 1)
-			WritePrivateProfileString(Abteilung, "RecentFile" & Counter, RecentFiles(Counter), Beginn)
+			WritePrivateProfileString(Abteilung, "RecentFile" & Counter, RecentFiles(Counter), IniName)
 		Next
 
 		Abteilung = "PageSettings"	 '  Druckeinstellungen
-		WritePrivateProfileString(Abteilung, "Header", Str(InitHeader), Beginn)
-		WritePrivateProfileString(Abteilung, "Footer", Str(InitFooter), Beginn)
-		WritePrivateProfileString(Abteilung, "Author", InitAuthor, Beginn)
+		WritePrivateProfileString(Abteilung, "Header", Str(InitHeader), IniName)
+		WritePrivateProfileString(Abteilung, "Footer", Str(InitFooter), IniName)
+		WritePrivateProfileString(Abteilung, "Author", InitAuthor, IniName)
 	End Sub
 
 	''' <summary>
@@ -1744,11 +1744,11 @@ UScheiss:
 	''' </summary>
 	Public Sub GetPrivateIniString(ByRef IniName As String, ByRef Abschnitt As String, ByRef Bezeichner As String, ByRef Default_Renamed As String, ByRef Soll As String)
 		Dim Zeichen As String = Space(513)
-		Dim lngStrLength As Short
+		Dim StrLength As Short
 
-		lngStrLength = CShort(GetPrivateProfileString(Abschnitt, Bezeichner, Default_Renamed, Zeichen, 512, IniName))
-		If lngStrLength <> 0 Then
-			Zeichen = Trim(Left(Zeichen, lngStrLength))
+		StrLength = CShort(GetPrivateProfileString(Abschnitt, Bezeichner, Default_Renamed, Zeichen, 512, IniName))
+		If StrLength <> 0 Then
+			Zeichen = Trim(Left(Zeichen, StrLength))
 		Else
 			Zeichen = ""
 		End If
@@ -1758,7 +1758,7 @@ UScheiss:
 		If Zeichen <> Default_Renamed Then
 			Soll = Zeichen
 		Else
-			lngStrLength = CShort(WritePrivateProfileString(Abschnitt, Bezeichner, Soll, IniName))
+			StrLength = CShort(WritePrivateProfileString(Abschnitt, Bezeichner, Soll, IniName))
 		End If
 	End Sub
 
@@ -2514,16 +2514,16 @@ DateiScheiss:
 	''' what SaveIniFile later stores.
 	''' </summary>
 	Public Sub LoadIniFile()
-		Dim dummy As Integer
+		Dim Counter As Integer
 		Dim wert As String
 		Dim Abteilung As String
-		Dim Beginn As String
-		Dim DummyValue As Short
+		Dim IniName As String
+		Dim HelpWindowValue As Short
 
-		Beginn = CompletePathName(mdiObrivoMain.IniPath) + "Obrivo.ini"
+		IniName = CompletePathName(mdiObrivoMain.IniPath) + "Obrivo.ini"
 		InitObrivoComPort = "COM1"
 		Abteilung = "SerialPort"	' Com-Port der Obrivo-Elektronik
-		GetPrivateIniString(Beginn, Abteilung, "COM", "", InitObrivoComPort)
+		GetPrivateIniString(IniName, Abteilung, "COM", "", InitObrivoComPort)
 
 		KommunikationsParameter.HomeWertX = 30000
 		KommunikationsParameter.HomeWertY = 30000
@@ -2543,49 +2543,49 @@ DateiScheiss:
 
 		Abteilung = "SMot"	 '  Getrennter Abschnitt mit Schrittmotorparametern
 		wert = Str(KommunikationsParameter.HomeWertX)
-		GetPrivateIniString(Beginn, Abteilung, "MaxSMot1", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "MaxSMot1", "", wert)
 		KommunikationsParameter.HomeWertX = CInt(Val(wert))
 		wert = Str(KommunikationsParameter.HomeWertY)
-		GetPrivateIniString(Beginn, Abteilung, "MaxSMot2", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "MaxSMot2", "", wert)
 		KommunikationsParameter.HomeWertY = CInt(Val(wert))
 		wert = Str(KommunikationsParameter.IstSchritteX)
-		GetPrivateIniString(Beginn, Abteilung, "PosSMot1", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "PosSMot1", "", wert)
 		KommunikationsParameter.IstSchritteX = CInt(Val(wert))
 		wert = Str(KommunikationsParameter.IstSchritteY)
-		GetPrivateIniString(Beginn, Abteilung, "PosSMot2", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "PosSMot2", "", wert)
 		KommunikationsParameter.IstSchritteY = CInt(Val(wert))
 		wert = Str(KommunikationsParameter.NullPunktX)
-		GetPrivateIniString(Beginn, Abteilung, "NulPosSMot1", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "NulPosSMot1", "", wert)
 		KommunikationsParameter.NullPunktX = CInt(Val(wert))
 		wert = Str(KommunikationsParameter.NullPunktY)
-		GetPrivateIniString(Beginn, Abteilung, "NullPosSMot2", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "NullPosSMot2", "", wert)
 		KommunikationsParameter.NullPunktY = CInt(Val(wert))
 		wert = Str(KommunikationsParameter.AchsFaktorX)
-		GetPrivateIniString(Beginn, Abteilung, "FaktorSMot1", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "FaktorSMot1", "", wert)
 		KommunikationsParameter.AchsFaktorX = CSng(Val(wert))
 		wert = Str(KommunikationsParameter.AchsFaktorY)
-		GetPrivateIniString(Beginn, Abteilung, "FaktorSMot2", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "FaktorSMot2", "", wert)
 		KommunikationsParameter.AchsFaktorY = CSng(Val(wert))
 		wert = Str(KommunikationsParameter.RampeStart)
-		GetPrivateIniString(Beginn, Abteilung, "FMin", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "FMin", "", wert)
 		KommunikationsParameter.RampeStart = CShort(Val(wert))
 		wert = Str(KommunikationsParameter.DrehRampeStart)
-		GetPrivateIniString(Beginn, Abteilung, "FDMin", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "FDMin", "", wert)
 		KommunikationsParameter.DrehRampeStart = CShort(Val(wert))
 		wert = Str(KommunikationsParameter.FGMax1Achs)
-		GetPrivateIniString(Beginn, Abteilung, "FGMax1", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "FGMax1", "", wert)
 		KommunikationsParameter.FGMax1Achs = CShort(Val(wert))
 		wert = Str(KommunikationsParameter.FGMax2Achs)
-		GetPrivateIniString(Beginn, Abteilung, "FGMax2", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "FGMax2", "", wert)
 		KommunikationsParameter.FGMax2Achs = CShort(Val(wert))
 		wert = Str(KommunikationsParameter.FKMax)
-		GetPrivateIniString(Beginn, Abteilung, "FKMax", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "FKMax", "", wert)
 		KommunikationsParameter.FKMax = CShort(Val(wert))
 		wert = Str(KommunikationsParameter.RampeNr)
-		GetPrivateIniString(Beginn, Abteilung, "Rampe1", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "Rampe1", "", wert)
 		KommunikationsParameter.RampeNr = CShort(Val(wert))
 		wert = Str(KommunikationsParameter.DrehRampeNr)
-		GetPrivateIniString(Beginn, Abteilung, "Rampe2", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "Rampe2", "", wert)
 		KommunikationsParameter.DrehRampeNr = CShort(Val(wert))
 
 		Abteilung = "Colors"	'  Displaycolors-Information
@@ -2597,19 +2597,19 @@ DateiScheiss:
 		InitKeyWordColor = Color.Blue
 		InitCommentColor = Color.Lime
 		wert = CStr(InitHintergrundFarbe.ToArgb)
-		GetPrivateIniString(Beginn, Abteilung, "BackColor", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "BackColor", "", wert)
 		InitHintergrundFarbe = System.Drawing.Color.FromArgb(CInt(Val(wert)))
 		wert = CStr(InitPinFarbe.ToArgb)
-		GetPrivateIniString(Beginn, Abteilung, "PinColor", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "PinColor", "", wert)
 		InitPinFarbe = System.Drawing.Color.FromArgb(CInt(Val(wert)))
 		wert = CStr(InitZeichenFarbe.ToArgb)
-		GetPrivateIniString(Beginn, Abteilung, "TextColor", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "TextColor", "", wert)
 		InitZeichenFarbe = System.Drawing.Color.FromArgb(CInt(Val(wert)))
 		wert = CStr(InitKeyWordColor.ToArgb)
-		GetPrivateIniString(Beginn, Abteilung, "KeyWordColor", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "KeyWordColor", "", wert)
 		InitKeyWordColor = Color.FromArgb(CInt(Val(wert)))
 		wert = CStr(InitCommentColor.ToArgb)
-		GetPrivateIniString(Beginn, Abteilung, "CommentColor", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "CommentColor", "", wert)
 		InitCommentColor = Color.FromArgb(CInt(Val(wert)))
 
 		HintergrundFarbe = InitHintergrundFarbe
@@ -2621,7 +2621,7 @@ DateiScheiss:
 		Abteilung = "Test"	 '  Testbedingungen
 		InitOnlineModus = 0
 		wert = Str(InitOnlineModus)
-		GetPrivateIniString(Beginn, Abteilung, "OnlineMode", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "OnlineMode", "", wert)
 		InitOnlineModus = CShort(Val(wert))
 		' Any nonzero value becomes -1 (True), which the OnlineModus = True tests elsewhere
 		' require.
@@ -2631,30 +2631,30 @@ DateiScheiss:
 		Abteilung = "Editor"	 '  Editor-Information
 		InitIdentifierCase = 0
 		wert = Str(InitIdentifierCase)
-		GetPrivateIniString(Beginn, Abteilung, "IdentifierCase", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "IdentifierCase", "", wert)
 		InitIdentifierCase = CShort(Val(wert))
 		' Clamps to 0..2. Example: 5 becomes 2, and -1 becomes 0.
 		InitIdentifierCase = MaxInt(0, MinInt(2, InitIdentifierCase))
 		IdentifierCase = InitIdentifierCase
 		InitTabStepWidth = 2
 		wert = Str(InitTabStepWidth)
-		GetPrivateIniString(Beginn, Abteilung, "TabWidth", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "TabWidth", "", wert)
 		InitTabStepWidth = CInt(Val(wert))
 		' Clamps to 1..32. Example: 0 becomes 1, and 40 becomes 32.
 		InitTabStepWidth = MaxLong(1, MinLong(32, InitTabStepWidth))
 		TabStepWidth = InitTabStepWidth
 		InitUseAutoIndent = True
 		wert = Str(InitUseAutoIndent)
-		GetPrivateIniString(Beginn, Abteilung, "AutoIndent", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "AutoIndent", "", wert)
 		InitUseAutoIndent = CShort(Int(Val(wert)))
 		' Any nonzero value becomes -1, because the field uses True/False stored in a Short.
 		If InitUseAutoIndent = 0 Then InitUseAutoIndent = False Else InitUseAutoIndent = True
 		UseAutoIndent = InitUseAutoIndent
 
 		wert = "1"
-		GetPrivateIniString(Beginn, Abteilung, "ProgrammierHilfeFenster", "", wert)
-		DummyValue = CShort(Int(Val(wert)))
-		If DummyValue = 1 Then
+		GetPrivateIniString(IniName, Abteilung, "ProgrammierHilfeFenster", "", wert)
+		HelpWindowValue = CShort(Int(Val(wert)))
+		If HelpWindowValue = 1 Then
 			mdiObrivoMain.mnuWinProgHelp.Checked = True
 		Else
 			mdiObrivoMain.mnuWinProgHelp.Checked = False
@@ -2663,13 +2663,13 @@ DateiScheiss:
 		ObrivoComPort = InitObrivoComPort
 
 		Abteilung = "RecentFiles"	 '  letzte geöffnete Dateien
-		For dummy = 0 To (RecentFiles.Length - 1)
-			RecentFiles(dummy) = "Kein Eintrag"
-			wert = RecentFiles(dummy)
-			GetPrivateIniString(Beginn, Abteilung, "RecentFile" & dummy, "", wert)
+		For Counter = 0 To (RecentFiles.Length - 1)
+			RecentFiles(Counter) = "Kein Eintrag"
+			wert = RecentFiles(Counter)
+			GetPrivateIniString(IniName, Abteilung, "RecentFile" & Counter, "", wert)
 			' An entry read as "0" or "-1" keeps the placeholder text.
 			If (wert.Equals("0") = False) And (wert.Equals("-1") = False) Then
-				RecentFiles(dummy) = wert
+				RecentFiles(Counter) = wert
 			End If
 		Next
 
@@ -2677,7 +2677,7 @@ DateiScheiss:
 		'Header enthält den Wert der Checkbox in den PageSettings
 		InitHeader = True
 		wert = Str(InitHeader)
-		GetPrivateIniString(Beginn, Abteilung, "Header", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "Header", "", wert)
 		' Convert.ToBoolean accepts only text such as "True" or "False". A numeric value in the
 		' file throws a FormatException.
 		InitHeader = Convert.ToBoolean(wert)
@@ -2690,7 +2690,7 @@ DateiScheiss:
 		'Footer enthält den Wert der Checkbox in den PageSettings
 		InitFooter = True
 		wert = Str(InitFooter)
-		GetPrivateIniString(Beginn, Abteilung, "Footer", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "Footer", "", wert)
 		InitFooter = Convert.ToBoolean(wert)
 		If InitFooter = False Then 'wenn Wert 0 , soll False sein
 			InitFooter = False
@@ -2701,7 +2701,7 @@ DateiScheiss:
 		'Author enthält den Namen des Autors in den PageSettings
 		InitAuthor = "Unbekannt"
 		wert = InitAuthor
-		GetPrivateIniString(Beginn, Abteilung, "Author", "", wert)
+		GetPrivateIniString(IniName, Abteilung, "Author", "", wert)
 		InitAuthor = wert
 		Author = InitAuthor
 	End Sub
@@ -2785,13 +2785,13 @@ DateiScheiss:
 	''' </summary>
 	Public Function ExtractFileName(ByRef FileName As String) As String
 		Dim Counter As Integer
-		Dim Dummy As String
+		Dim Zeichen As String
 
 		ExtractFileName = ""
 		For Counter = Len(FileName) To 1 Step -1
-			Dummy = Mid(FileName, Counter, 1)
-			If Dummy = "\" Then Exit For
-			ExtractFileName = Dummy + ExtractFileName
+			Zeichen = Mid(FileName, Counter, 1)
+			If Zeichen = "\" Then Exit For
+			ExtractFileName = Zeichen + ExtractFileName
 		Next Counter
 	End Function
 
