@@ -1762,7 +1762,7 @@ UScheiss:
 		End If
 	End Sub
 
-#Region "...comment..."
+#Region "*** Schaltbild ***"
 
 
 	''' <summary>
