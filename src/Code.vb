@@ -317,17 +317,17 @@ Friend Class Code
     ''' for an unknown variable.
     ''' </summary>
     Private Sub Interpret()
-        Dim d1, d2, d4 As Object
+        Dim d1, d2, title As Object
         Dim d3 As String
-        Dim r8 As Double
+        Dim endWert As Double
         Dim l_input As Integer
         Dim l_value As Integer
-        Dim b_output As Byte
+        Dim ainNummer As Byte
         Dim b_input As Boolean
         Dim accepted As Boolean
         Dim ErrNr As Int16
         Dim ErrText As String
-        Dim pow As Object = 0
+        Dim forStep As Object = 0
 
         ' Every run starts with a fresh scope stack, so script variables do not carry over between
         ' runs. Only the external scope object is shared.
@@ -342,7 +342,7 @@ Friend Class Code
         m_cancelled = False
         m_running = True
         ' Interpreten-Loop
-        Dim m_tmp As Object
+        Dim tmp As Object
         Dim Instruction As Object
         m_pc = 1
         ' The run ends normally when m_pc passes the last instruction, so a jump to EndOfCodePC +
@@ -361,10 +361,10 @@ Friend Class Code
                     ' Any error while looking up the name hands the lookup to the host through the
                     ' Retrieve event. If the host does not accept, the run stops with code 66.
                     On Error Resume Next
-                    m_tmp = m_scopes.Retrieve(CType(Instruction(1), String)).Value
+                    tmp = m_scopes.Retrieve(CType(Instruction(1), String)).Value
                     If Err.Number Then
                         accepted = False
-                        RaiseEvent Retrieve(CType(Instruction(1), String), m_tmp, accepted)
+                        RaiseEvent Retrieve(CType(Instruction(1), String), tmp, accepted)
                         If Not accepted Then
                             'Retrieving was not Accepted
                             On Error GoTo 0
@@ -375,90 +375,90 @@ Friend Class Code
                     ' opAllocVar creates variables holding Nothing, so reading a declared variable
                     ' before any assignment ends here with code 65. A host that accepts Retrieve
                     ' but leaves the value Nothing also ends here.
-                    If IsNothing(m_tmp) Then
+                    If IsNothing(tmp) Then
                         On Error GoTo 0
                         m_running = False
                         m_error.Raise(vbObjectError + 65, "Programmlauf", "Variable '" & Instruction(1) & "' es wurde noch kein Wert zugewiesen")
                     End If
-                    m_scopes.Push(m_tmp)
+                    m_scopes.Push(tmp)
 
                 Case Code.Opcodes.opPop
-                    m_tmp = m_scopes.Pop
+                    tmp = m_scopes.Pop
 
                 Case Code.Opcodes.opPopWithIndex
                     m_scopes.Push(m_scopes.Pop(CType(Instruction(1), Int16)))
 
                 Case Code.Opcodes.opPopWithIndexForNextStep
-                    ' Keeps the step value in pow for the following opCompareForNextStep. pow
+                    ' Keeps the step value in forStep for the following opCompareForNextStep. forStep
                     ' holds only the latest step read and starts at 0 on every run. A compare
                     ' without a preceding step read therefore tests with >=.
-                    pow = m_scopes.Pop(CType(Instruction(1), Int16))
-                    m_scopes.Push(pow)
+                    forStep = m_scopes.Pop(CType(Instruction(1), Int16))
+                    m_scopes.Push(forStep)
 
                 Case Code.Opcodes.opAssign
                     On Error Resume Next
-                    m_tmp = m_scopes.Pop
-                    m_scopes.Assign(CType(Instruction(1), String), m_tmp)
+                    tmp = m_scopes.Pop
+                    m_scopes.Assign(CType(Instruction(1), String), tmp)
                     ' When the assignment fails, the host gets the value through the Assign event
                     ' first. If it declines, the name is allocated as a new variable holding the
                     ' value, so assigning an undeclared name creates it rather than failing.
                     If Err.Number Then
                         accepted = False
-                        RaiseEvent Assign(CType(Instruction(1), String), m_tmp, accepted)
+                        RaiseEvent Assign(CType(Instruction(1), String), tmp, accepted)
                         If Not accepted Then
-                            m_scopes.Allocate(CType(Instruction(1), String), m_tmp, Identifier.IdentifierTypes.idVariable)
+                            m_scopes.Allocate(CType(Instruction(1), String), tmp, Identifier.IdentifierTypes.idVariable)
                         End If
                     End If
 
                 Case Code.Opcodes.opAdd, Code.Opcodes.opSub, Code.Opcodes.opMultiplication, Code.Opcodes.opDivision, Code.Opcodes.opDiv, Code.Opcodes.opMod, Code.Opcodes.opPower, Code.Opcodes.opStringConcat, Code.Opcodes.opOr, Code.Opcodes.opAnd, Code.Opcodes.opEq, Code.Opcodes.opNotEq, Code.Opcodes.oplt, Code.Opcodes.opLEq, Code.Opcodes.opGt, Code.Opcodes.opGEq, Code.Opcodes.opCompareForNextStep
-                    ' The right operand is on top, so it is popped first into m_tmp and the left
-                    ' one into d1. For a - b, b is popped first and d1 - m_tmp gives a - b.
-                    m_tmp = m_scopes.Pop
+                    ' The right operand is on top, so it is popped first into tmp and the left
+                    ' one into d1. For a - b, b is popped first and d1 - tmp gives a - b.
+                    tmp = m_scopes.Pop
                     d1 = m_scopes.Pop
                     On Error Resume Next
                     Select Case Instruction(0)
                         Case Code.Opcodes.opAdd
-                            m_scopes.Push(d1 + m_tmp)
+                            m_scopes.Push(d1 + tmp)
                         Case Code.Opcodes.opSub
-                            m_scopes.Push(d1 - m_tmp)
+                            m_scopes.Push(d1 - tmp)
                         Case Code.Opcodes.opMultiplication
-                            m_scopes.Push(d1 * m_tmp)
+                            m_scopes.Push(d1 * tmp)
                         Case Code.Opcodes.opDivision
                             ' / always divides as floating point, so 7 / 2 pushes 3.5, while \
                             ' pushes 3 and Mod pushes 1. \ by zero raises an error, which is
                             ' reported below with code 61.
-                            m_scopes.Push(d1 / m_tmp)
+                            m_scopes.Push(d1 / tmp)
                         Case Code.Opcodes.opDiv
-                            m_scopes.Push(d1 \ m_tmp)
+                            m_scopes.Push(d1 \ tmp)
                         Case Code.Opcodes.opMod
-                            m_scopes.Push(d1 Mod m_tmp)
+                            m_scopes.Push(d1 Mod tmp)
                         Case Code.Opcodes.opPower
-                            m_scopes.Push(d1 ^ m_tmp)
+                            m_scopes.Push(d1 ^ tmp)
                         Case Code.Opcodes.opStringConcat
-                            m_scopes.Push(d1 & m_tmp)
+                            m_scopes.Push(d1 & tmp)
                         Case Code.Opcodes.opOr
-                            m_scopes.Push(d1 Or m_tmp)
+                            m_scopes.Push(d1 Or tmp)
                         Case Code.Opcodes.opAnd
-                            m_scopes.Push(d1 And m_tmp)
+                            m_scopes.Push(d1 And tmp)
                         Case Code.Opcodes.opEq
-                            m_scopes.Push(d1 = m_tmp)
+                            m_scopes.Push(d1 = tmp)
                         Case Code.Opcodes.opNotEq
-                            m_scopes.Push(d1 <> m_tmp)
+                            m_scopes.Push(d1 <> tmp)
                         Case Code.Opcodes.oplt
-                            m_scopes.Push(d1 < m_tmp)
+                            m_scopes.Push(d1 < tmp)
                         Case Code.Opcodes.opLEq
-                            m_scopes.Push(d1 <= m_tmp)
+                            m_scopes.Push(d1 <= tmp)
                         Case Code.Opcodes.opGt
-                            m_scopes.Push(d1 > m_tmp)
+                            m_scopes.Push(d1 > tmp)
                         Case Code.Opcodes.opGEq
-                            m_scopes.Push(d1 >= m_tmp)
+                            m_scopes.Push(d1 >= tmp)
                         Case Code.Opcodes.opCompareForNextStep
                             ' The comparison direction follows the sign of the step. A negative
-                            ' step pushes d1 <= m_tmp; a zero or positive one pushes d1 >= m_tmp.
-                            If pow < 0 Then
-                                m_scopes.Push(d1 <= m_tmp)
+                            ' step pushes d1 <= tmp; a zero or positive one pushes d1 >= tmp.
+                            If forStep < 0 Then
+                                m_scopes.Push(d1 <= tmp)
                             Else
-                                m_scopes.Push(d1 >= m_tmp)
+                                m_scopes.Push(d1 >= tmp)
                             End If
                     End Select
                     ' All of these failures share code 61. The message carries the opcode number
@@ -612,16 +612,16 @@ Friend Class Code
                     End If
 
                 Case Code.Opcodes.opSMot
-                    m_tmp = m_scopes.Pop
+                    tmp = m_scopes.Pop
                     d1 = m_scopes.Pop
                     d2 = m_scopes.Pop
                     l_input = CType(m_scopes.Pop, Integer)
                     On Error Resume Next
                     ' Only axis 1 or 2 moves. Any other value pops the arguments, calls nothing
                     ' and raises no error. Arguments are popped last-first, so the script order is
-                    ' axis, d2, d1, m_tmp.
+                    ' axis, d2, d1, tmp.
                     If l_input < 3 And l_input > 0 Then
-                        ObrivoCommunication.Gerade(CShort(d2), CShort(l_input), CInt(d1), CInt(d1), CShort(m_tmp), ErrNr)
+                        ObrivoCommunication.Gerade(CShort(d2), CShort(l_input), CInt(d1), CInt(d1), CShort(tmp), ErrNr)
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
                         ErrText = Err.Number & " (" & Err.Description & ")"
@@ -682,12 +682,12 @@ Friend Class Code
                 Case Code.Opcodes.opSMotCircle
                     On Error Resume Next
                     l_input = CType(m_scopes.Pop, Integer)
-                    Dim rampe, deltaWinkel, punkteproumdrehung, startwinkel As Integer
-                    rampe = CType(m_scopes.Pop, Integer)
-                    deltaWinkel = CType(m_scopes.Pop, Integer)
-                    punkteproumdrehung = CType(m_scopes.Pop, Integer)
-                    startwinkel = CType(m_scopes.Pop, Integer)
-                    ObrivoCommunication.XYCircle(startwinkel, punkteproumdrehung, deltaWinkel, rampe, l_input, ErrNr)
+                    Dim drehWinkel, drehSinn, mittelpunktY, mittelpunktX As Integer
+                    drehWinkel = CType(m_scopes.Pop, Integer)
+                    drehSinn = CType(m_scopes.Pop, Integer)
+                    mittelpunktY = CType(m_scopes.Pop, Integer)
+                    mittelpunktX = CType(m_scopes.Pop, Integer)
+                    ObrivoCommunication.XYCircle(mittelpunktX, mittelpunktY, drehSinn, drehWinkel, l_input, ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
                         ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
@@ -716,9 +716,9 @@ Friend Class Code
 
                 Case Code.Opcodes.opAInUseTable
                     On Error Resume Next
-                    b_output = CType(m_scopes.Pop, Byte)
+                    ainNummer = CType(m_scopes.Pop, Byte)
                     d3 = CType(m_scopes.Pop, String)
-                    m_scopes.Push(OBRIVOBefehlAInUseTable(d3, b_output, ErrNr))
+                    m_scopes.Push(OBRIVOBefehlAInUseTable(d3, ainNummer, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
                         ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
@@ -747,10 +747,10 @@ Friend Class Code
 
                 Case Code.Opcodes.opRandBruch
                     On Error Resume Next
-                    r8 = CType(m_scopes.Pop, Double)
-                    ' r8 holds the second argument, and the first is popped inside the call.
+                    endWert = CType(m_scopes.Pop, Double)
+                    ' endWert holds the second argument, and the first is popped inside the call.
                     ' RandomInteger below uses the same order.
-                    m_scopes.Push(OBRIVOBefehlRandomDecimal(CType(m_scopes.Pop, Double), r8, ErrNr))
+                    m_scopes.Push(OBRIVOBefehlRandomDecimal(CType(m_scopes.Pop, Double), endWert, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
                         ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
@@ -1040,22 +1040,22 @@ Friend Class Code
 
                 Case Code.Opcodes.opCreateWindow
                     On Error Resume Next
-                    Dim d5 As Object
-                    Dim int1 As Int16
-                    d5 = m_scopes.Pop
-                    int1 = CType(m_scopes.Pop, Int16)
-                    d4 = m_scopes.Pop
-                    Dim int3 As Int32
-                    Dim int4 As Int32
-                    Dim int5 As Int32
-                    Dim int6 As Int32
-                    int3 = CType(m_scopes.Pop, Int32)
-                    int4 = CType(m_scopes.Pop, Int32)
-                    int5 = CType(m_scopes.Pop, Int32)
-                    int6 = CType(m_scopes.Pop, Int32)
+                    Dim content As Object
+                    Dim fontSize As Int16
+                    content = m_scopes.Pop
+                    fontSize = CType(m_scopes.Pop, Int16)
+                    title = m_scopes.Pop
+                    Dim height As Int32
+                    Dim width As Int32
+                    Dim posY As Int32
+                    Dim posX As Int32
+                    height = CType(m_scopes.Pop, Int32)
+                    width = CType(m_scopes.Pop, Int32)
+                    posY = CType(m_scopes.Pop, Int32)
+                    posX = CType(m_scopes.Pop, Int32)
                     ' The seven arguments are popped in reverse and passed in script order, with
-                    ' int6 as the script's first.
-                    m_scopes.Push(OBRIVOBefehlCreateWindow(int6, int5, int4, int3, d4, int1, d5, ErrNr))
+                    ' posX as the script's first.
+                    m_scopes.Push(OBRIVOBefehlCreateWindow(posX, posY, width, height, title, fontSize, content, ErrNr))
                     If Err.Number <> 0 And Err.Number <> 438 Then
                         ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
@@ -1069,25 +1069,25 @@ Friend Class Code
 
                 Case Code.Opcodes.opChangeWindow
                     On Error Resume Next
-                    Dim d5 As Object
-                    Dim int1 As Int16
-                    Dim int3 As Int32
-                    Dim int4 As Int32
-                    Dim int5 As Int32
-                    Dim int6 As Int32
-                    d5 = m_scopes.Pop
-                    int1 = CType(m_scopes.Pop, Int16)
-                    d4 = m_scopes.Pop
-                    int3 = CType(m_scopes.Pop, Int32)
-                    int4 = CType(m_scopes.Pop, Int32)
-                    int5 = CType(m_scopes.Pop, Int32)
-                    int6 = CType(m_scopes.Pop, Int32)
-                    Dim int7 As Int16
-                    int7 = CType(m_scopes.Pop, Int16)
-                    Dim int8 As Int16
-                    int8 = CType(m_scopes.Pop, Int16)
-                    ' Takes nine arguments: int8 is the script's first and d5 its last.
-                    OBRIVOBefehlChangeWindow(int8, int7, int6, int5, int4, int3, d4, int1, d5, ErrNr)
+                    Dim content As Object
+                    Dim fontSize As Int16
+                    Dim height As Int32
+                    Dim width As Int32
+                    Dim posY As Int32
+                    Dim posX As Int32
+                    content = m_scopes.Pop
+                    fontSize = CType(m_scopes.Pop, Int16)
+                    title = m_scopes.Pop
+                    height = CType(m_scopes.Pop, Int32)
+                    width = CType(m_scopes.Pop, Int32)
+                    posY = CType(m_scopes.Pop, Int32)
+                    posX = CType(m_scopes.Pop, Int32)
+                    Dim visible As Int16
+                    visible = CType(m_scopes.Pop, Int16)
+                    Dim handle As Int16
+                    handle = CType(m_scopes.Pop, Int16)
+                    ' Takes nine arguments: handle is the script's first and content its last.
+                    OBRIVOBefehlChangeWindow(handle, visible, posX, posY, width, height, title, fontSize, content, ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
                         ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
@@ -1128,12 +1128,12 @@ Friend Class Code
                     End If
 
                 Case Code.Opcodes.opSGerade
-                    m_tmp = m_scopes.Pop
+                    tmp = m_scopes.Pop
                     d1 = m_scopes.Pop
                     l_input = CType(m_scopes.Pop, Integer)
                     d2 = m_scopes.Pop
                     On Error Resume Next
-                    ObrivoCommunication.Gerade(CShort(d2), 3, l_input, CInt(d1), CShort(m_tmp), ErrNr)
+                    ObrivoCommunication.Gerade(CShort(d2), 3, l_input, CInt(d1), CShort(tmp), ErrNr)
                     If Err.Number <> 0 And Err.Number <> 438 Then
                         ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
@@ -1179,21 +1179,21 @@ Friend Class Code
                     End If
 
                 Case Code.Opcodes.opAMot
-                    m_tmp = m_scopes.Pop
+                    tmp = m_scopes.Pop
                     d1 = m_scopes.Pop
                     l_input = CType(m_scopes.Pop, Integer)
                     On Error Resume Next
                     ' Motor n uses analog outputs 2n-1 and 2n, and only motors 1 and 2 are
-                    ' accepted; motor 2 uses 3 and 4. Direction 1 puts the speed in m_tmp on 2n-1,
+                    ' accepted; motor 2 uses 3 and 4. Direction 1 puts the speed in tmp on 2n-1,
                     ' direction 2 puts it on 2n, and 0 sets both to 0. The other output is always
                     ' zeroed first.
                     If l_input < 3 And l_input > 0 Then
                         If d1 = 1 Then
                             ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2), CShort(0), ErrNr)
-                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2 - 1), CShort(m_tmp), ErrNr)
+                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2 - 1), CShort(tmp), ErrNr)
                         ElseIf d1 = 2 Then
                             ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2 - 1), CShort(0), ErrNr)
-                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2), CShort(m_tmp), ErrNr)
+                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2), CShort(tmp), ErrNr)
                         ElseIf d1 = 0 Then 'neutral
                             ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2 - 1), CShort(0), ErrNr)
                             ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2), CShort(0), ErrNr)
@@ -1293,10 +1293,10 @@ Friend Class Code
                     yPos = m_scopes.Pop
                     xPos = m_scopes.Pop
                     d2 = m_scopes.Pop
-                    m_tmp = m_scopes.Pop
+                    tmp = m_scopes.Pop
                     d1 = m_scopes.Pop
                     On Error Resume Next
-                    m_scopes.Push(InputBox(CStr(d1), CStr(m_tmp), CStr(d2), CInt(xPos), CInt(yPos)))
+                    m_scopes.Push(InputBox(CStr(d1), CStr(tmp), CStr(d2), CInt(xPos), CInt(yPos)))
                     If Err.Number Then
                         ErrText = Err.Number & " (" & Err.Description & ")"
                         On Error GoTo 0
