@@ -337,7 +337,6 @@ Friend Class Code
         ' during a run replaces only the field.
         m_scopes.PushScope(m_external)
         m_scopes.PushScope(Nothing)
-        Dim start As Object = GetTickCount
         ' Cancel set before Run has no effect, because it is cleared here.
         m_cancelled = False
         m_running = True
@@ -646,7 +645,7 @@ Friend Class Code
                         m_scopes.Push(IstSchritteY)
                     End If
                     If d2 > 2 Or d2 < 1 Then
-                        m_scopes.Push(CObj(0))
+                        m_scopes.Push(0)
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
                         ErrText = Err.Number & " (" & Err.Description & ")"
@@ -1157,14 +1156,14 @@ Friend Class Code
                             ' Motor n uses digital outputs 2n-1 and 2n, so motor 3 drives 5 and 6.
                             ' The output switched off is always written before the one switched
                             ' on, so the two are never both 1 between the writes.
-                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2), CShort(0), ErrNr)
-                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2 - 1), CShort(1), ErrNr)
+                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2), 0S, ErrNr)
+                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2 - 1), 1S, ErrNr)
                         ElseIf d1 = 2 Then
-                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2 - 1), CShort(0), ErrNr)
-                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2), CShort(1), ErrNr)
+                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2 - 1), 0S, ErrNr)
+                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2), 1S, ErrNr)
                         ElseIf d1 = 0 Then 'neutral
-                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2 - 1), CShort(0), ErrNr)
-                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2), CShort(0), ErrNr)
+                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2 - 1), 0S, ErrNr)
+                            ObrivoCommunication.SubDigitalOutput(CShort(l_input * 2), 0S, ErrNr)
                         End If
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
@@ -1189,14 +1188,14 @@ Friend Class Code
                     ' zeroed first.
                     If l_input < 3 And l_input > 0 Then
                         If d1 = 1 Then
-                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2), CShort(0), ErrNr)
+                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2), 0S, ErrNr)
                             ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2 - 1), CShort(tmp), ErrNr)
                         ElseIf d1 = 2 Then
-                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2 - 1), CShort(0), ErrNr)
+                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2 - 1), 0S, ErrNr)
                             ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2), CShort(tmp), ErrNr)
                         ElseIf d1 = 0 Then 'neutral
-                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2 - 1), CShort(0), ErrNr)
-                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2), CShort(0), ErrNr)
+                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2 - 1), 0S, ErrNr)
+                            ObrivoCommunication.SubAnalogOutput(CShort(l_input * 2), 0S, ErrNr)
                         End If
                     End If
                     If Err.Number <> 0 And Err.Number <> 438 Then
