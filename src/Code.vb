@@ -1380,15 +1380,15 @@ Friend Class Code
     End Function
 
 
-    Private Sub DumpInstruction(ByVal FileNum As Int32, ByVal s As Int16, ByVal i As Int16, ByRef c As Object)
+    Private Sub DumpInstruction(ByVal FileNum As Int32, ByVal digits As Int16, ByVal address As Int16, ByRef instruction As Object)
         Dim sInst As String
         Dim idx As Int16
-        ' Str puts a leading space before a positive number, and Right$ keeps the last s
-        ' characters. With s = 3, 7 becomes "  7" and 250 becomes "250".
-        sInst = Right$(Space$(s) & Str(i), s)
-        sInst &= ": " & GetOpCodeName(CType(c(0), Int16))
-        For idx = 1 To UBound(c)
-            sInst &= " '" & c(idx) & "'"
+        ' Str puts a leading space before a positive number, and Right$ keeps the last digits
+        ' characters. With digits = 3, 7 becomes "  7" and 250 becomes "250".
+        sInst = Right$(Space$(digits) & Str(address), digits)
+        sInst &= ": " & GetOpCodeName(CType(instruction(0), Int16))
+        For idx = 1 To UBound(instruction)
+            sInst &= " '" & instruction(idx) & "'"
         Next
         PrintLine(FileNum, sInst)
     End Sub
