@@ -16,14 +16,14 @@ Friend Class Scope
     End Sub
 
     Public Function Allocate(ByVal name As String, Optional ByVal Value As Object = Nothing, Optional ByVal idType As Identifier.IdentifierTypes = Identifier.IdentifierTypes.idVariable) As Identifier
-        Dim example As New Identifier
-        With example
+        Dim id As New Identifier
+        With id
             .name = name
             .Value = Value
             .idType = idType
         End With
-        Me.Variable(name) = example
-        Return example
+        Me.Variable(name) = id
+        Return id
     End Function
     Public Sub Assign(ByVal name As String, ByVal Value As Object)
         Me.Variable(name).Value = Value
