@@ -66,7 +66,7 @@ Friend Class SyntaxAnalyser
 		GetNextSymbol()
 		' At top level no EXIT is allowed, functions may be declared, and only EOF ends the
 		' list.
-		StatementList(False, True, 0, Symbol.Tokens.tokEOF)
+		StatementList(False, True, Exits.exitNone, Symbol.Tokens.tokEOF)
 		' Any token left after the top-level list is reported as unexpected.
 		If m_sym.Token <> Symbol.Tokens.tokEOF Then
 			m_error.Raise(-2147221472, "SyntaxAnalyser.Parse", "Expected: end of statement", m_sym.Line, m_sym.Col, m_sym.Text)
@@ -411,10 +411,10 @@ Friend Class SyntaxAnalyser
 						relOperation = m_sym.Token
 						' Constants cannot be assignment targets, not even through compound
 						' operators.
-						If m_symboltable(ident, False, 1) Then
+						If m_symboltable(ident, False, Identifier.IdentifierTypes.idConst) Then
 							m_error.Raise(-2147221467, "Meldung", "Wertzuweisung zu einer Konstanten '" & ident & "' ist nicht erlaubt", m_lastSym.Line, m_lastSym.Col, ident)
 						End If
-						If m_optionExplicit = True And Not m_symboltable(ident, False, 6) Then _
+						If m_optionExplicit = True And Not m_symboltable(ident, False, Identifier.IdentifierTypes.idVariable Or Identifier.IdentifierTypes.idFunction) Then _
 							m_error.Raise(-2147221467, "Meldung", "Variable/Funktion '" & ident & "' nicht definiert", m_lastSym.Line, m_lastSym.Col, ident)
 						' For compound forms the current value goes on the stack before the
 						' right side, so the binary opcode sees the operands in source order.
@@ -693,7 +693,7 @@ Friend Class SyntaxAnalyser
 		' Analyse  the  statement
 
 		If m_sym.Token = Symbol.Tokens.tokIdentifier Then
-			If m_optionExplicit = True And Not m_symboltable(m_sym.Text, False, 2) Then _
+			If m_optionExplicit = True And Not m_symboltable(m_sym.Text, False, Identifier.IdentifierTypes.idVariable) Then _
 				m_error.Raise(-2147221467, "SyntaxAnalyser.FORStatement", "Variable '" & m_sym.Text & "' not declared", m_sym.Line, m_sym.Col, m_sym.Text)
 
 			' Save for later assignment
@@ -1203,7 +1203,7 @@ Friend Class SyntaxAnalyser
 
 				' A function call yields its result. A sub has no result and is rejected in an
 				' expression.
-				If m_symboltable(m_sym.Text, False, 4) Then
+				If m_symboltable(m_sym.Text, False, Identifier.IdentifierTypes.idFunction) Then
 					' identifier is a function-call
 					storeIDName = m_sym.Text
 					GetNextSymbol()
@@ -1211,7 +1211,7 @@ Friend Class SyntaxAnalyser
 					' This is read after the opPopScope emitted by CallUserdefinedFunction.
 					' That is why the result variable must live outside the function's scope.
 					m_code.Add(Code.Opcodes.opPushVariable, storeIDName)
-				ElseIf m_symboltable(m_sym.Text, False, 8) Then
+				ElseIf m_symboltable(m_sym.Text, False, Identifier.IdentifierTypes.idSub) Then
 					' identifier is a sub-call
 					m_error.Raise(-2147221465, "SyntaxAnalyser Meldung", "Sub " & m_sym.Text & " kann nicht aufgerufen werden ", m_sym.Line, m_sym.Col, "")
 				Else
@@ -1225,7 +1225,7 @@ Friend Class SyntaxAnalyser
 				m_code.Add(Code.Opcodes.opPushValue, CType(False, Object))
 				GetNextSymbol()
 			Case Symbol.Tokens.tokPI
-				m_code.Add(Code.Opcodes.opPushValue, CType(3.141592653589793, Object))
+				m_code.Add(Code.Opcodes.opPushValue, Math.PI)
 				GetNextSymbol()
 
 			Case Symbol.Tokens.tokCrlf
@@ -1617,7 +1617,7 @@ Friend Class SyntaxAnalyser
 
 		' Checked before the symbol is retrieved, so an undeclared name is reported before its
 		' parameter list is used.
-		If Not m_symboltable(ident, False, 12) Then
+		If Not m_symboltable(ident, False, Identifier.IdentifierTypes.idFunction Or Identifier.IdentifierTypes.idSub) Then
 			m_error.Raise(-2147221467, "Statement", "Function/Sub '" & ident & "' not declared", m_lastSym.Line, m_lastSym.Col, ident)
 		End If
 
