@@ -723,7 +723,7 @@ Friend Class SyntaxAnalyser
 						Condition()
 
 					Else ' Loops default to 1 
-						m_code.Add(Code.Opcodes.opPushValue, CType(1, Object))
+						m_code.Add(Code.Opcodes.opPushValue, 1)
 					End If
 
 					' Exit address for 'EXIT FOR', fixed up at the end of the loop
@@ -744,25 +744,25 @@ Friend Class SyntaxAnalyser
 						m_error.Raise(-2147221468, "SyntaxAnalyser.FORStatement", "Expected: 'NEXT' at end of FOR-statement", m_sym.Line, m_sym.Col, m_sym.Text)
 					End If
 					' add Code to increase counter variable
-					m_code.Add(Code.Opcodes.opPopWithIndexForNextStep, CType(1, Object))
+					m_code.Add(Code.Opcodes.opPopWithIndexForNextStep, 1)
 					m_code.Add(Code.Opcodes.opPushVariable, ident)
 					m_code.Add(Code.Opcodes.opAdd)
 					m_code.Add(Code.Opcodes.opAssign, ident)
 
 					' compare the control variable with the end value
-					m_code.Add(Code.Opcodes.opPopWithIndex, CType(2, Object))
+					m_code.Add(Code.Opcodes.opPopWithIndex, 2)
 					m_code.Add(Code.Opcodes.opPushVariable, ident) ' control variable
 					m_code.Add(Code.Opcodes.opCompareForNextStep)
 
 					' iterate again: jump back to the beginning of the loop body
-					m_code.Add(Code.Opcodes.opJumpTrue, CType(backjumpPC, Object))
+					m_code.Add(Code.Opcodes.opJumpTrue, backjumpPC)
 
 					' End of FOR-statement
 					m_code.Add(Code.Opcodes.opPop)
 					' The normal exit pops the exit address with the opPop above. EXIT FOR,
 					' via opJumpPop, lands just after that pop. Both paths then drop the end
 					' value and the step below.
-					m_code.FixUp(forExitPC, CType(m_code.EndOfCodePC + 1, Object))
+					m_code.FixUp(forExitPC, m_code.EndOfCodePC + 1)
 
 					' The end value
 					m_code.Add(Code.Opcodes.opPop)
@@ -901,7 +901,7 @@ Friend Class SyntaxAnalyser
 				StatementList(singleLineOnly, False, exitsAllowed, Symbol.Tokens.tokEOF, Symbol.Tokens.tokELSE, Symbol.Tokens.tokELSEIF, Symbol.Tokens.tokEND, Symbol.Tokens.tokENDIF)
 
 				While m_sym.Token = Symbol.Tokens.tokELSEIF ' elseif-clauses
-					elseifCount = CType(elseifCount + 1, Short)
+					elseifCount = elseifCount + 1
 					' elseifCount starts at -1 and the array has 128 slots (0 to 127). The
 					' 128th ELSEIF uses slot 127, and the 129th raises.
 					If elseifCount > 127 Then
@@ -962,14 +962,14 @@ Friend Class SyntaxAnalyser
 		' the local code in a nested conditional statement - these will have been set up in the recursive call)
 
 		For i = 0 To elseifCount
-			m_code.FixUp(CType(elseifPC(i), Short), CType(m_code.EndOfCodePC + 1, Object))  ' Address of end of Condition
+			m_code.FixUp(elseifPC(i), m_code.EndOfCodePC + 1)  ' Address of end of Condition
 		Next i
 		' elsePC stays 0 when there is no ELSE. An ELSE jump can never be at PC 0, because the
 		' condition and the opJumpFalse at ifPC are emitted before it.
 		If elsePC = 0 Then
-			m_code.FixUp(ifPC, CType(m_code.EndOfCodePC + 1, Object))
+			m_code.FixUp(ifPC, m_code.EndOfCodePC + 1)
 		Else
-			m_code.FixUp(elsePC, CType(m_code.EndOfCodePC + 1, Object))
+			m_code.FixUp(elsePC, m_code.EndOfCodePC + 1)
 		End If
 	End Sub
 
@@ -1018,13 +1018,13 @@ Friend Class SyntaxAnalyser
 
 		If exitpatch.Count > 0 Then
 			exitpatch.Add(m_code.Add(Code.Opcodes.opJumpFalse)) ' The last False value
-			m_code.Add(Code.Opcodes.opPushValue, CType(True, Object))
+			m_code.Add(Code.Opcodes.opPushValue, True)
 			patch = m_code.Add(Code.Opcodes.opJump)
-			For i = 1 To CType(exitpatch.Count, Short)
-				m_code.FixUp(CType(exitpatch(i), Short), CType(m_code.EndOfCodePC + 1, Object))
+			For i = 1 To exitpatch.Count
+				m_code.FixUp(CType(exitpatch(i), Short), m_code.EndOfCodePC + 1)
 			Next i
-			m_code.Add(Code.Opcodes.opPushValue, CType(False, Object))
-			m_code.FixUp(patch, CType(m_code.EndOfCodePC + 1, Object))
+			m_code.Add(Code.Opcodes.opPushValue, False)
+			m_code.FixUp(patch, m_code.EndOfCodePC + 1)
 		End If
 
 	End Sub
@@ -1219,49 +1219,49 @@ Friend Class SyntaxAnalyser
 					GetNextSymbol()
 				End If
 			Case Symbol.Tokens.tokTrue
-				m_code.Add(Code.Opcodes.opPushValue, CType(True, Object))
+				m_code.Add(Code.Opcodes.opPushValue, True)
 				GetNextSymbol()
 			Case Symbol.Tokens.tokFalse
-				m_code.Add(Code.Opcodes.opPushValue, CType(False, Object))
+				m_code.Add(Code.Opcodes.opPushValue, False)
 				GetNextSymbol()
 			Case Symbol.Tokens.tokPI
 				m_code.Add(Code.Opcodes.opPushValue, Math.PI)
 				GetNextSymbol()
 
 			Case Symbol.Tokens.tokCrlf
-				m_code.Add(Code.Opcodes.opPushValue, CType(ControlChars.CrLf, Object))
+				m_code.Add(Code.Opcodes.opPushValue, ControlChars.CrLf)
 				GetNextSymbol()
 
 			Case Symbol.Tokens.tokTab
-				m_code.Add(Code.Opcodes.opPushValue, CType(ControlChars.Tab, Object))
+				m_code.Add(Code.Opcodes.opPushValue, ControlChars.Tab)
 				GetNextSymbol()
 
 			Case Symbol.Tokens.tokCr
-				m_code.Add(Code.Opcodes.opPushValue, CType(ControlChars.Cr, Object))
+				m_code.Add(Code.Opcodes.opPushValue, ControlChars.Cr)
 				GetNextSymbol()
 
 			Case Symbol.Tokens.tokLf
-				m_code.Add(Code.Opcodes.opPushValue, CType(ControlChars.Lf, Object))
+				m_code.Add(Code.Opcodes.opPushValue, ControlChars.Lf)
 				GetNextSymbol()
 			Case Symbol.Tokens.tokAbsolut
 				' These keywords compile to plain numbers, so at runtime Relativ and Off both
 				' push 0, and Left and On both push 1.
-				m_code.Add(Code.Opcodes.opPushValue, CType(-1, Object))
+				m_code.Add(Code.Opcodes.opPushValue, -1)
 				GetNextSymbol()
 			Case Symbol.Tokens.tokRelativ
-				m_code.Add(Code.Opcodes.opPushValue, CType(0, Object))
+				m_code.Add(Code.Opcodes.opPushValue, 0)
 				GetNextSymbol()
 			Case Symbol.Tokens.tokLeft
-				m_code.Add(Code.Opcodes.opPushValue, CType(1, Object))
+				m_code.Add(Code.Opcodes.opPushValue, 1)
 				GetNextSymbol()
 			Case Symbol.Tokens.tokRight
-				m_code.Add(Code.Opcodes.opPushValue, CType(2, Object))
+				m_code.Add(Code.Opcodes.opPushValue, 2)
 				GetNextSymbol()
 			Case Symbol.Tokens.tokOff
-				m_code.Add(Code.Opcodes.opPushValue, CType(0, Object))
+				m_code.Add(Code.Opcodes.opPushValue, 0)
 				GetNextSymbol()
 			Case Symbol.Tokens.tokOn
-				m_code.Add(Code.Opcodes.opPushValue, CType(1, Object))
+				m_code.Add(Code.Opcodes.opPushValue, 1)
 				GetNextSymbol()
 			Case _
 				Symbol.Tokens.tokMsgbox, _
@@ -1744,12 +1744,12 @@ Friend Class SyntaxAnalyser
 			' Loop back to see if it is time to exit...
 			m_code.Add(Code.Opcodes.opJump, jumpOutPC) ' End Of the detection loop
 
-			m_code.FixUp(CType(jmpTFIS, Short), CType(m_code.EndOfCodePC + 1, Object)) ' Fix up the false-jump from the Condition to end up here
+			m_code.FixUp(jmpTFIS, m_code.EndOfCodePC + 1) ' Fix up the false-jump from the Condition to end up here
 			m_code.Add(Code.Opcodes.opPop)
 
 			' A true IF condition leaves through opJumpPop and lands here, past the opPop. A
 			' timeout reaches the opPop first. Both paths then end with opPopScope.
-			m_code.FixUp(CType(repeatPC, Short), CType(m_code.EndOfCodePC + 1, Object))
+			m_code.FixUp(repeatPC, m_code.EndOfCodePC + 1)
 			m_code.Add(Code.Opcodes.opPopScope)
 
 		Else
@@ -1770,7 +1770,7 @@ Friend Class SyntaxAnalyser
 		m_code.Add(Code.Opcodes.opJumpPop) ' Jump out of function
 
 		' Target of the skipToEnd jump - complete the condition statement
-		m_code.FixUp(CType(skipIterationPC, Short), CType(m_code.EndOfCodePC + 1, Object))
+		m_code.FixUp(skipIterationPC, m_code.EndOfCodePC + 1)
 	End Sub
 
 	Private Sub CallDigitalInputsCompare(ByVal dropReturnValue As Boolean)
