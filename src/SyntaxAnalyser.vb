@@ -150,7 +150,7 @@ Friend Class SyntaxAnalyser
 	''' </summary>
 	Private Sub Statement(ByVal singleLineOnly As Boolean, ByVal allowFunctionDeclarations As Boolean, ByVal exitsAllowed As Integer)
 		Dim ident As String
-		Dim relOperation As Symbol.Tokens
+		Dim assignOperator As Symbol.Tokens
 
 		' Analyse one program statement.  
 		' Always end this method with a token that starts the next statement.
@@ -408,7 +408,7 @@ Friend Class SyntaxAnalyser
 					Case Symbol.Tokens.tokPlusEq, Symbol.Tokens.tokMinusEq, Symbol.Tokens.tokMultiplicationEq, Symbol.Tokens.tokDivisionEq, Symbol.Tokens.tokStringConcatEq, Symbol.Tokens.tokDivEq, Symbol.Tokens.tokModEq, Symbol.Tokens.tokEq
 						' short form: i += 3
 						' => i = i + 3
-						relOperation = m_sym.Token
+						assignOperator = m_sym.Token
 						' Constants cannot be assignment targets, not even through compound
 						' operators.
 						If m_symboltable(ident, False, Identifier.IdentifierTypes.idConst) Then
@@ -419,7 +419,7 @@ Friend Class SyntaxAnalyser
 						' For compound forms the current value goes on the stack before the
 						' right side, so the binary opcode sees the operands in source order.
 						' Example: i -= 3 emits opPushVariable i, the code for 3, opSub, opAssign i.
-						If relOperation <> Symbol.Tokens.tokEq Then
+						If assignOperator <> Symbol.Tokens.tokEq Then
 							' at not simple assignments, push the current variable onto the calculation-stack
 							m_code.Add(Code.Opcodes.opPushVariable, ident)
 						End If
@@ -428,8 +428,8 @@ Friend Class SyntaxAnalyser
 						' The right side is a full Condition, so in "x = a = b" the second "="
 						' is a comparison and x receives its Boolean result.
 						Condition()
-						' relational operation
-						Select Case relOperation
+						' operation of a compound assignment
+						Select Case assignOperator
 							Case Symbol.Tokens.tokPlusEq
 								m_code.Add(Code.Opcodes.opAdd)
 							Case Symbol.Tokens.tokMinusEq
@@ -553,12 +553,12 @@ Friend Class SyntaxAnalyser
 		Dim formalParameters As New Collection
 		Dim i As Short
 		Dim name As String
-		Dim subs As Boolean
+		Dim isSub As Boolean
 		Dim ident As Identifier
 		Dim skipFunctionPC As Short
 
 		' info: is this a sub or a function?
-		subs = m_sym.Token = Symbol.Tokens.tokSUB
+		isSub = m_sym.Token = Symbol.Tokens.tokSUB
 
 		' next symbol
 		GetNextSymbol()
@@ -592,7 +592,7 @@ Friend Class SyntaxAnalyser
 			End If
 
 			' Allocate space for function value
-			ident = m_symboltable.Allocate(name, Nothing, IIf(subs, Identifier.IdentifierTypes.idSub, Identifier.IdentifierTypes.idFunction))
+			ident = m_symboltable.Allocate(name, Nothing, IIf(isSub, Identifier.IdentifierTypes.idSub, Identifier.IdentifierTypes.idFunction))
 			' A variable named after the function is declared in the enclosing code, outside
 			' the function's scope. The body stores its result by assigning to this name, and
 			' Terminal reads it back with opPushVariable after the call.
@@ -620,15 +620,15 @@ Friend Class SyntaxAnalyser
 			Next i
 
 			' analyse the body of the function
-			StatementList(False, True, IIf(subs, Exits.exitSub, Exits.exitFunction), Symbol.Tokens.tokEOF, Symbol.Tokens.tokEND, Symbol.Tokens.tokENDFUNCTION, Symbol.Tokens.tokENDSUB)
+			StatementList(False, True, IIf(isSub, Exits.exitSub, Exits.exitFunction), Symbol.Tokens.tokEOF, Symbol.Tokens.tokEND, Symbol.Tokens.tokENDFUNCTION, Symbol.Tokens.tokENDSUB)
 
 			' Finished with the function body
 			If m_sym.Token = Symbol.Tokens.tokENDFUNCTION Or m_sym.Token = Symbol.Tokens.tokENDSUB Then
 				' A sub must close with ENDSUB and a function with ENDFUNCTION. The END SUB and
 				' END FUNCTION spellings are handled in the branch below.
-				If subs And Not m_sym.Token = Symbol.Tokens.tokENDSUB Then
+				If isSub And Not m_sym.Token = Symbol.Tokens.tokENDSUB Then
 					m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END SUB' or 'ENDSUB' at end of sub body", m_sym.Line, m_sym.Col, m_sym.Text)
-				ElseIf Not subs And m_sym.Token = Symbol.Tokens.tokENDSUB Then
+				ElseIf Not isSub And m_sym.Token = Symbol.Tokens.tokENDSUB Then
 					m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END FUNCTION' or 'ENDFUNCTION' at end of function body", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 				GetNextSymbol()
@@ -640,7 +640,7 @@ Friend Class SyntaxAnalyser
 
 				' After END, the keyword must match the kind of definition: SUB for a sub,
 				' FUNCTION for a function.
-				If subs Then
+				If isSub Then
 					If m_sym.Token = Symbol.Tokens.tokSUB Then
 						GetNextSymbol()
 						GenerateEndFunctionCode(Code.Opcodes.opReturn, skipFunctionPC, m_code.EndOfCodePC)
@@ -782,13 +782,13 @@ Friend Class SyntaxAnalyser
 	End Sub
 
 	Private Sub DoStatement(ByVal singleLineOnly As Boolean, ByVal exitsAllowed As Integer)
-		Dim jumpOutPC, repeatPC, backjumpPC As Short
+		Dim jumpOutPC, doExitPC, backjumpPC As Short
 		Dim testValue, testAtBottom As Boolean
 		Dim singleLineDo As Boolean
 
 		' Analyse the statement
 
-		repeatPC = m_code.Add(Code.Opcodes.opPushValue)
+		doExitPC = m_code.Add(Code.Opcodes.opPushValue)
 		backjumpPC = (m_code.EndOfCodePC + 1)
 
 		If m_sym.Token = Symbol.Tokens.tokWHILE Then
@@ -830,7 +830,7 @@ Friend Class SyntaxAnalyser
 					m_code.Add(Code.Opcodes.opPop)
 					' The fixup lands after the opPop, so an EXIT DO through opJumpPop skips
 					' it, while normal termination pops the exit address itself.
-					m_code.FixUp(repeatPC, m_code.EndOfCodePC + 1)
+					m_code.FixUp(doExitPC, m_code.EndOfCodePC + 1)
 				Case Else
 
 					m_code.Add(Code.Opcodes.opJump, backjumpPC)
@@ -844,7 +844,7 @@ Friend Class SyntaxAnalyser
 					m_code.Add(Code.Opcodes.opPop)
 					' Same layout as the LOOP WHILE/UNTIL case: the false jump of a leading
 					' WHILE hits the opPop, and EXIT DO lands after it.
-					m_code.FixUp(repeatPC, m_code.EndOfCodePC + 1)
+					m_code.FixUp(doExitPC, m_code.EndOfCodePC + 1)
 
 			End Select
 
@@ -857,7 +857,7 @@ Friend Class SyntaxAnalyser
 			m_code.Add(Code.Opcodes.opJump, backjumpPC)
 			m_code.FixUp(jumpOutPC, m_code.EndOfCodePC + 1)
 			m_code.Add(Code.Opcodes.opPop)
-			m_code.FixUp(repeatPC, m_code.EndOfCodePC + 1)
+			m_code.FixUp(doExitPC, m_code.EndOfCodePC + 1)
 		End If
 	End Sub
 
@@ -1699,7 +1699,7 @@ Friend Class SyntaxAnalyser
 
 
 	Private Sub CallBreak(ByVal dropReturnValue As Boolean)
-		Dim jumpOutPC, jmpTFIS, repeatPC As Short
+		Dim backjumpPC, timeoutPC, exitPC As Short
 		Dim varname As String
 
 		' The runtime scope holds LocalBreakVariable for the wait loop and is removed by the
@@ -1726,8 +1726,8 @@ Friend Class SyntaxAnalyser
 
 
 		' Start of DoWhile loop
-		repeatPC = m_code.Add(Code.Opcodes.opPushValue) ' Save space for later
-		jumpOutPC = (m_code.EndOfCodePC + 1)
+		exitPC = m_code.Add(Code.Opcodes.opPushValue) ' Save space for later
+		backjumpPC = (m_code.EndOfCodePC + 1)
 
 
 		m_code.Add(Code.Opcodes.opPushVariable, varname) ' end time variable 
@@ -1735,21 +1735,21 @@ Friend Class SyntaxAnalyser
 		' The loop runs while the end time is still at or above the current timer value. Once
 		' the timer passes it, the opJumpFalse leaves the loop.
 		m_code.Add(Code.Opcodes.opGEq)
-		jmpTFIS = m_code.Add(Code.Opcodes.opJumpFalse) ' If the condition is not true, Then exit the loop
+		timeoutPC = m_code.Add(Code.Opcodes.opJumpFalse) ' If the condition is not true, Then exit the loop
 
 		If m_sym.Token = Symbol.Tokens.tokIF Then
 			GetNextSymbol()
 			BreakIFStatement()
 
 			' Loop back to see if it is time to exit...
-			m_code.Add(Code.Opcodes.opJump, jumpOutPC) ' End Of the detection loop
+			m_code.Add(Code.Opcodes.opJump, backjumpPC) ' End Of the detection loop
 
-			m_code.FixUp(jmpTFIS, m_code.EndOfCodePC + 1) ' Fix up the false-jump from the Condition to end up here
+			m_code.FixUp(timeoutPC, m_code.EndOfCodePC + 1) ' Fix up the false-jump from the Condition to end up here
 			m_code.Add(Code.Opcodes.opPop)
 
 			' A true IF condition leaves through opJumpPop and lands here, past the opPop. A
 			' timeout reaches the opPop first. Both paths then end with opPopScope.
-			m_code.FixUp(repeatPC, m_code.EndOfCodePC + 1)
+			m_code.FixUp(exitPC, m_code.EndOfCodePC + 1)
 			m_code.Add(Code.Opcodes.opPopScope)
 
 		Else
@@ -1760,17 +1760,17 @@ Friend Class SyntaxAnalyser
 	' Analyse the Condition and continue - as opposed to a single statement in the body
 	' of a loop - only when the Condition is true. In that case, head on back to the beginning.
 	Private Sub BreakIFStatement()
-		Dim skipIterationPC As Short
+		Dim skipExitPC As Short
 		Condition()
 
 		' A false condition falls through to the jump back in CallBreak. A true one leaves the
 		' wait through opJumpPop.
-		skipIterationPC = m_code.Add(Code.Opcodes.opJumpFalse) ' If the Condition is not true, go on
+		skipExitPC = m_code.Add(Code.Opcodes.opJumpFalse) ' If the Condition is not true, go on
 		' Exit
 		m_code.Add(Code.Opcodes.opJumpPop) ' Jump out of function
 
 		' Target of the skipToEnd jump - complete the condition statement
-		m_code.FixUp(skipIterationPC, m_code.EndOfCodePC + 1)
+		m_code.FixUp(skipExitPC, m_code.EndOfCodePC + 1)
 	End Sub
 
 	Private Sub CallDigitalInputsCompare(ByVal dropReturnValue As Boolean)
