@@ -69,7 +69,7 @@ Friend Class SyntaxAnalyser
 		StatementList(False, True, Exits.exitNone, Symbol.Tokens.tokEOF)
 		' Any token left after the top-level list is reported as unexpected.
 		If m_sym.Token <> Symbol.Tokens.tokEOF Then
-			m_error.Raise(-2147221472, "SyntaxAnalyser.Parse", "Expected: end of statement", m_sym.Line, m_sym.Col, m_sym.Text)
+			m_error.Raise(vbObjectError + 32, "SyntaxAnalyser.Parse", "Expected: end of statement", m_sym.Line, m_sym.Col, m_sym.Text)
 		End If
 
 		Return m_code
@@ -161,7 +161,7 @@ Friend Class SyntaxAnalyser
 					GetNextSymbol()
 					VariableDeclaration(True) ' True: EXTERNAL
 				Else
-					m_error.Raise(-2147221468, "SyntaxAnalyser Meldung", "EXTERNAL declarations not allowed", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 36, "SyntaxAnalyser Meldung", "EXTERNAL declarations not allowed", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 
 			Case Symbol.Tokens.tokCONST
@@ -179,7 +179,7 @@ Friend Class SyntaxAnalyser
 				If allowFunctionDeclarations Then
 					FunctionDefinition()
 				Else ' This statement not allowed here
-					m_error.Raise(-2147221468, "SyntaxAnalyser Meldung", "Hier dürfen Sie keine Funktionen deklarieren", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 36, "SyntaxAnalyser Meldung", "Hier dürfen Sie keine Funktionen deklarieren", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 
 			Case Symbol.Tokens.tokIF
@@ -208,22 +208,22 @@ Friend Class SyntaxAnalyser
 						If (exitsAllowed And Exits.exitDo) = Exits.exitDo Then
 							m_code.Add(Code.Opcodes.opJumpPop)
 						Else
-							m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "'EXIT DO' ist hier nicht erlaubt", m_sym.Line, m_sym.Col, m_sym.Text)
+							m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "'EXIT DO' ist hier nicht erlaubt", m_sym.Line, m_sym.Col, m_sym.Text)
 						End If
 					Case Symbol.Tokens.tokFOR
 						If (exitsAllowed And Exits.exitFor) = Exits.exitFor Then
 							m_code.Add(Code.Opcodes.opJumpPop)
 						Else
-							m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "'EXIT FOR' ist hier nicht erlaubt", m_sym.Line, m_sym.Col, m_sym.Text)
+							m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "'EXIT FOR' ist hier nicht erlaubt", m_sym.Line, m_sym.Col, m_sym.Text)
 						End If
 					Case Symbol.Tokens.tokSUB
 						If (exitsAllowed And Exits.exitSub) = Exits.exitSub Then
 							m_code.Add(Code.Opcodes.opReturn)
 						Else
 							If (exitsAllowed And Exits.exitFunction) = Exits.exitFunction Then
-								m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "Erwartet: 'EXIT FUNCTION' in der Funktion", m_sym.Line, m_sym.Col, m_sym.Text)
+								m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "Erwartet: 'EXIT FUNCTION' in der Funktion", m_sym.Line, m_sym.Col, m_sym.Text)
 							Else
-								m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "'EXIT SUB' ist hier nicht erlaubt", m_sym.Line, m_sym.Col, m_sym.Text)
+								m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "'EXIT SUB' ist hier nicht erlaubt", m_sym.Line, m_sym.Col, m_sym.Text)
 							End If
 						End If
 					Case Symbol.Tokens.tokFUNCTION
@@ -231,13 +231,13 @@ Friend Class SyntaxAnalyser
 							m_code.Add(Code.Opcodes.opReturn)
 						Else
 							If (exitsAllowed And Exits.exitSub) = Exits.exitSub Then
-								m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "Erwartet: 'EXIT SUB' in der Sub", m_sym.Line, m_sym.Col, m_sym.Text)
+								m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "Erwartet: 'EXIT SUB' in der Sub", m_sym.Line, m_sym.Col, m_sym.Text)
 							Else
-								m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "'EXIT FUNCTION' ist hier nicht erlaubt", m_sym.Line, m_sym.Col, m_sym.Text)
+								m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "'EXIT FUNCTION' ist hier nicht erlaubt", m_sym.Line, m_sym.Col, m_sym.Text)
 							End If
 						End If
 					Case Else ' Error: invalid "EXIT..."
-						m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "Erwartet: 'DO' oder 'FOR' oder 'FUNCTION' nach 'EXIT'", m_sym.Line, m_sym.Col, m_sym.Text)
+						m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "Erwartet: 'DO' oder 'FOR' oder 'FUNCTION' nach 'EXIT'", m_sym.Line, m_sym.Col, m_sym.Text)
 				End Select
 				' The token after EXIT is consumed on both the accepting path and the error
 				' path.
@@ -412,10 +412,10 @@ Friend Class SyntaxAnalyser
 						' Constants cannot be assignment targets, not even through compound
 						' operators.
 						If m_symboltable(ident, False, Identifier.IdentifierTypes.idConst) Then
-							m_error.Raise(-2147221467, "Meldung", "Wertzuweisung zu einer Konstanten '" & ident & "' ist nicht erlaubt", m_lastSym.Line, m_lastSym.Col, ident)
+							m_error.Raise(vbObjectError + 37, "Meldung", "Wertzuweisung zu einer Konstanten '" & ident & "' ist nicht erlaubt", m_lastSym.Line, m_lastSym.Col, ident)
 						End If
 						If m_optionExplicit = True And Not m_symboltable(ident, False, Identifier.IdentifierTypes.idVariable Or Identifier.IdentifierTypes.idFunction) Then _
-							m_error.Raise(-2147221467, "Meldung", "Variable/Funktion '" & ident & "' nicht definiert", m_lastSym.Line, m_lastSym.Col, ident)
+							m_error.Raise(vbObjectError + 37, "Meldung", "Variable/Funktion '" & ident & "' nicht definiert", m_lastSym.Line, m_lastSym.Col, ident)
 						' For compound forms the current value goes on the stack before the
 						' right side, so the binary opcode sees the operands in source order.
 						' Example: i -= 3 emits opPushVariable i, the code for 3, opSub, opAssign i.
@@ -466,7 +466,7 @@ Friend Class SyntaxAnalyser
 				CallValB(True)
 
 			Case Else ' Error: invalid statement 
-				m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "Erwartet: Deklarations-, Funktionsaufruf oder eine Zuweisung", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "Erwartet: Deklarations-, Funktionsaufruf oder eine Zuweisung", m_sym.Line, m_sym.Col, m_sym.Text)
 
 		End Select
 
@@ -487,7 +487,7 @@ Friend Class SyntaxAnalyser
 		Dim id As String
 		If m_sym.Token = Symbol.Tokens.tokIdentifier Then
 			If m_symboltable(m_sym.Text, True, 0) Then
-				m_error.Raise(-2147221467, "ConstDeclaration", "Constant identifier '" & m_sym.Text & "' is already declared", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 37, "ConstDeclaration", "Constant identifier '" & m_sym.Text & "' is already declared", m_sym.Line, m_sym.Col, m_sym.Text)
 			End If
 			id = m_sym.Text
 			GetNextSymbol()
@@ -502,13 +502,13 @@ Friend Class SyntaxAnalyser
 					m_code.Add(Code.Opcodes.opAllocConst, id, m_sym.Value)
 					GetNextSymbol()
 				Else ' no const value
-					m_error.Raise(-2147221472, "SyntaxAnalyser.ConstDeclaration", "Expected: const value", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 32, "SyntaxAnalyser.ConstDeclaration", "Expected: const value", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 			Else ' Error: invalid const value 
-				m_error.Raise(-2147221472, "SyntaxAnalyser.ConstDeclaration", "Expected: '=' after const identifier", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 32, "SyntaxAnalyser.ConstDeclaration", "Expected: '=' after const identifier", m_sym.Line, m_sym.Col, m_sym.Text)
 			End If
 		Else ' Error: invalid const decl
-			m_error.Raise(-2147221472, "SyntaxAnalyser.ConstDeclaration", "Expected: const identifier", m_sym.Line, m_sym.Col, m_sym.Text)
+			m_error.Raise(vbObjectError + 32, "SyntaxAnalyser.ConstDeclaration", "Expected: const identifier", m_sym.Line, m_sym.Col, m_sym.Text)
 		End If
 	End Sub
 
@@ -520,7 +520,7 @@ Friend Class SyntaxAnalyser
 		Do While (True)
 			If m_sym.Token = Symbol.Tokens.tokIdentifier Then
 				If m_symboltable(m_sym.Text, True, 0) Then
-					m_error.Raise(-2147221467, "VariableDeclaration", "Variable identifier '" & m_sym.Text & "' is already declared", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 37, "VariableDeclaration", "Variable identifier '" & m_sym.Text & "' is already declared", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 				' Both branches add a symbol so the name passes the declaration checks. Only
 				' the non-EXTERNAL branch emits a runtime declaration.
@@ -543,7 +543,7 @@ Friend Class SyntaxAnalyser
 					Exit Do
 				End If
 			Else ' Error: no variable after 'DIM'
-				m_error.Raise(-2147221472, "SyntaxAnalyser.VariableDeclaration", "Expected: variable identifier", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 32, "SyntaxAnalyser.VariableDeclaration", "Expected: variable identifier", m_sym.Line, m_sym.Col, m_sym.Text)
 			End If
 		Loop
 
@@ -586,7 +586,7 @@ Friend Class SyntaxAnalyser
 				If m_sym.Token = Symbol.Tokens.tokRightParent Then
 					GetNextSymbol()
 				Else
-					m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: ',' or ')' or identifier", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FunctionDefinition", "Expected: ',' or ')' or identifier", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 
 			End If
@@ -627,9 +627,9 @@ Friend Class SyntaxAnalyser
 				' A sub must close with ENDSUB and a function with ENDFUNCTION. The END SUB and
 				' END FUNCTION spellings are handled in the branch below.
 				If isSub And Not m_sym.Token = Symbol.Tokens.tokENDSUB Then
-					m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END SUB' or 'ENDSUB' at end of sub body", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END SUB' or 'ENDSUB' at end of sub body", m_sym.Line, m_sym.Col, m_sym.Text)
 				ElseIf Not isSub And m_sym.Token = Symbol.Tokens.tokENDSUB Then
-					m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END FUNCTION' or 'ENDFUNCTION' at end of function body", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END FUNCTION' or 'ENDFUNCTION' at end of function body", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 				GetNextSymbol()
 				GenerateEndFunctionCode(Code.Opcodes.opReturn, skipFunctionPC, m_code.EndOfCodePC)
@@ -645,7 +645,7 @@ Friend Class SyntaxAnalyser
 						GetNextSymbol()
 						GenerateEndFunctionCode(Code.Opcodes.opReturn, skipFunctionPC, m_code.EndOfCodePC)
 					Else
-						m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END SUB' or 'ENDSUB' at end of sub body", m_sym.Line, m_sym.Col, m_sym.Text)
+						m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END SUB' or 'ENDSUB' at end of sub body", m_sym.Line, m_sym.Col, m_sym.Text)
 					End If
 				Else
 
@@ -653,7 +653,7 @@ Friend Class SyntaxAnalyser
 						GetNextSymbol()
 						GenerateEndFunctionCode(Code.Opcodes.opReturn, skipFunctionPC, m_code.EndOfCodePC)
 					Else
-						m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END FUNCTION' or 'ENDFUNCTION' at end of function body", m_sym.Line, m_sym.Col, m_sym.Text)
+						m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END FUNCTION' or 'ENDFUNCTION' at end of function body", m_sym.Line, m_sym.Col, m_sym.Text)
 					End If
 
 
@@ -661,11 +661,11 @@ Friend Class SyntaxAnalyser
 
 				' error: "end function" missing
 			Else
-				m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END FUNCTION'/'ENDFUNCTION', 'END SUB'/'ENDSUB' at end of function body", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FunctionDefinition", "Expected: 'END FUNCTION'/'ENDFUNCTION', 'END SUB'/'ENDSUB' at end of function body", m_sym.Line, m_sym.Col, m_sym.Text)
 
 			End If
 		Else
-			m_error.Raise(-2147221468, "SyntaxAnalyser.FunctionDefinition", "Function/Sub name is missing in definition", m_sym.Line, m_sym.Col, m_sym.Text)
+			m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FunctionDefinition", "Function/Sub name is missing in definition", m_sym.Line, m_sym.Col, m_sym.Text)
 		End If
 
 	End Sub
@@ -694,7 +694,7 @@ Friend Class SyntaxAnalyser
 
 		If m_sym.Token = Symbol.Tokens.tokIdentifier Then
 			If m_optionExplicit = True And Not m_symboltable(m_sym.Text, False, Identifier.IdentifierTypes.idVariable) Then _
-				m_error.Raise(-2147221467, "SyntaxAnalyser.FORStatement", "Variable '" & m_sym.Text & "' not declared", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 37, "SyntaxAnalyser.FORStatement", "Variable '" & m_sym.Text & "' not declared", m_sym.Line, m_sym.Col, m_sym.Text)
 
 			' Save for later assignment
 			ident = m_sym.Text
@@ -741,7 +741,7 @@ Friend Class SyntaxAnalyser
 					If m_sym.Token = Symbol.Tokens.tokNEXT Then
 						GetNextSymbol()
 					ElseIf Not SingleLineFOR Then
-						m_error.Raise(-2147221468, "SyntaxAnalyser.FORStatement", "Expected: 'NEXT' at end of FOR-statement", m_sym.Line, m_sym.Col, m_sym.Text)
+						m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FORStatement", "Expected: 'NEXT' at end of FOR-statement", m_sym.Line, m_sym.Col, m_sym.Text)
 					End If
 					' add Code to increase counter variable
 					m_code.Add(Code.Opcodes.opPopWithIndexForNextStep, 1)
@@ -770,13 +770,13 @@ Friend Class SyntaxAnalyser
 					m_code.Add(Code.Opcodes.opPop)
 
 				Else ' Error: no "TO"
-					m_error.Raise(-2147221468, "SyntaxAnalyser.FORStatement", "Expected: 'TO' after start value of FOR-statement", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FORStatement", "Expected: 'TO' after start value of FOR-statement", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 			Else ' Error: no "="
-				m_error.Raise(-2147221468, "SyntaxAnalyser.FORStatement", "Expected: '=' after counter variable", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FORStatement", "Expected: '=' after counter variable", m_sym.Line, m_sym.Col, m_sym.Text)
 			End If
 		Else ' No start variable after "FOR"
-			m_error.Raise(-2147221468, "SyntaxAnalyser.FORStatement", "Counter variable missing in FOR-statement", m_sym.Line, m_sym.Col, m_sym.Text)
+			m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.FORStatement", "Counter variable missing in FOR-statement", m_sym.Line, m_sym.Col, m_sym.Text)
 		End If
 
 	End Sub
@@ -817,7 +817,7 @@ Friend Class SyntaxAnalyser
 			Select Case m_sym.Token
 				Case Symbol.Tokens.tokWHILE, Symbol.Tokens.tokUNTIL
 					If testAtBottom Then
-						m_error.Raise(-2147221472, "SyntaxAnalyser.DoStatement", "No 'WHILE'/'UNTIL' allowed after 'LOOP' in DO-WHILE-statement", m_sym.Line, m_sym.Col, "")
+						m_error.Raise(vbObjectError + 32, "SyntaxAnalyser.DoStatement", "No 'WHILE'/'UNTIL' allowed after 'LOOP' in DO-WHILE-statement", m_sym.Line, m_sym.Col, "")
 					End If
 					testValue = m_sym.Token = Symbol.Tokens.tokWHILE
 					GetNextSymbol()
@@ -852,7 +852,7 @@ Friend Class SyntaxAnalyser
 			' A missing LOOP is accepted only for a single-line DO that starts with WHILE, which
 			' then ends as with a plain LOOP.
 			If Not (testAtBottom And singleLineDo) Then
-				m_error.Raise(-2147221468, "SyntaxAnalyser.DoStatement", "'LOOP' is missing at end of DO-statement", m_sym.Line, m_sym.Col, "")
+				m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.DoStatement", "'LOOP' is missing at end of DO-statement", m_sym.Line, m_sym.Col, "")
 			End If
 			m_code.Add(Code.Opcodes.opJump, backjumpPC)
 			m_code.FixUp(jumpOutPC, m_code.EndOfCodePC + 1)
@@ -905,7 +905,7 @@ Friend Class SyntaxAnalyser
 					' elseifCount starts at -1 and the array has 128 slots (0 to 127). The
 					' 128th ELSEIF uses slot 127, and the 129th raises.
 					If elseifCount > 127 Then
-						m_error.Raise(-2147221468, "SyntaxAnalyser.IFStatement", "Zu viele ELSEIF", m_sym.Line, m_sym.Col, m_sym.Text)
+						m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.IFStatement", "Zu viele ELSEIF", m_sym.Line, m_sym.Col, m_sym.Text)
 						Exit Sub
 					End If
 					' Terminate the previous section of code
@@ -918,7 +918,7 @@ Friend Class SyntaxAnalyser
 					GetNextSymbol()
 					Condition()
 					If m_sym.Token <> Symbol.Tokens.tokTHEN Then
-						m_error.Raise(-2147221468, "SyntaxAnalyser.IFStatement", "THEN fehlt nach ELSEIF", m_sym.Line, m_sym.Col, m_sym.Text)
+						m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.IFStatement", "THEN fehlt nach ELSEIF", m_sym.Line, m_sym.Col, m_sym.Text)
 						Exit Sub
 					End If
 					GetNextSymbol()
@@ -943,18 +943,18 @@ Friend Class SyntaxAnalyser
 				If m_sym.Token = Symbol.Tokens.tokIF Then
 					GetNextSymbol()
 				Else
-					m_error.Raise(-2147221468, "SyntaxAnalyser.IFStatement", "'END IF' oder 'ENDIF' erwartet", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.IFStatement", "'END IF' oder 'ENDIF' erwartet", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 			ElseIf m_sym.Token = Symbol.Tokens.tokENDIF Then
 				' single line variant
 				GetNextSymbol()
 			ElseIf Not singleLineIF Then
 				' Error: no END IF (only allowed at ML-ifs)
-				m_error.Raise(-2147221468, "SyntaxAnalyser.IFStatement", "'END IF' oder 'ENDIF' erwartet", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.IFStatement", "'END IF' oder 'ENDIF' erwartet", m_sym.Line, m_sym.Col, m_sym.Text)
 
 			End If
 		Else ' Error: no THEN
-			m_error.Raise(-2147221468, "SyntaxAnalyser.IFStatement", "THEN fehlt nach IF", m_sym.Line, m_sym.Col, m_sym.Text)
+			m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.IFStatement", "THEN fehlt nach IF", m_sym.Line, m_sym.Col, m_sym.Text)
 		End If
 
 		' When we get to here, an if-elseif-else statement has been analysed
@@ -1199,7 +1199,7 @@ Friend Class SyntaxAnalyser
 				GetNextSymbol()
 			Case Symbol.Tokens.tokIdentifier
 				If m_optionExplicit = True And Not m_symboltable(m_sym.Text, False, 0) Then _
-					m_error.Raise(-2147221467, "SyntaxAnalyser Meldung", "Identifier '" & m_sym.Text & "' wurde nicht deklariert", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 37, "SyntaxAnalyser Meldung", "Identifier '" & m_sym.Text & "' wurde nicht deklariert", m_sym.Line, m_sym.Col, m_sym.Text)
 
 				' A function call yields its result. A sub has no result and is rejected in an
 				' expression.
@@ -1213,7 +1213,7 @@ Friend Class SyntaxAnalyser
 					m_code.Add(Code.Opcodes.opPushVariable, storeIDName)
 				ElseIf m_symboltable(m_sym.Text, False, Identifier.IdentifierTypes.idSub) Then
 					' identifier is a sub-call
-					m_error.Raise(-2147221465, "SyntaxAnalyser Meldung", "Sub " & m_sym.Text & " kann nicht aufgerufen werden ", m_sym.Line, m_sym.Col, "")
+					m_error.Raise(vbObjectError + 39, "SyntaxAnalyser Meldung", "Sub " & m_sym.Text & " kann nicht aufgerufen werden ", m_sym.Line, m_sym.Col, "")
 				Else
 					m_code.Add(Code.Opcodes.opPushVariable, m_sym.Text)
 					GetNextSymbol()
@@ -1390,10 +1390,10 @@ Friend Class SyntaxAnalyser
 					If m_sym.Token = Symbol.Tokens.tokRightParent Then
 						GetNextSymbol()
 					Else
-						m_error.Raise(-2147221473, "SyntaxAnalyser Meldung", "Nach den Funktionsparametern wurde die Klammer nicht geschlossen ')' ", m_sym.Line, m_sym.Col, m_sym.Text)
+						m_error.Raise(vbObjectError + 31, "SyntaxAnalyser Meldung", "Nach den Funktionsparametern wurde die Klammer nicht geschlossen ')' ", m_sym.Line, m_sym.Col, m_sym.Text)
 					End If
 				Else
-					m_error.Raise(-2147221471, "SyntaxAnalyser Meldung", "Klammer wurde im Funktionsaufruf nicht geöffnet '(' ", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 33, "SyntaxAnalyser Meldung", "Klammer wurde im Funktionsaufruf nicht geöffnet '(' ", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 
 			Case _
@@ -1426,10 +1426,10 @@ Friend Class SyntaxAnalyser
 								m_code.Add(Code.Opcodes.opATan)
 						End Select
 					Else
-						m_error.Raise(-2147221473, "SyntaxAnalyser Meldung", "Nach den Funktionsparametern wurde die Klammer nicht geschlossen ')'", m_sym.Line, m_sym.Col, m_sym.Text)
+						m_error.Raise(vbObjectError + 31, "SyntaxAnalyser Meldung", "Nach den Funktionsparametern wurde die Klammer nicht geschlossen ')'", m_sym.Line, m_sym.Col, m_sym.Text)
 					End If
 				Else
-					m_error.Raise(-2147221471, "SyntaxAnalyser Meldung", "Klammer wurde nach Funktionsaufruf nicht geöffnet '('", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 33, "SyntaxAnalyser Meldung", "Klammer wurde nach Funktionsaufruf nicht geöffnet '('", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 			Case Symbol.Tokens.tokIIF
 				GetNextSymbol()
@@ -1450,16 +1450,16 @@ Friend Class SyntaxAnalyser
 							If m_sym.Token = Symbol.Tokens.tokRightParent Then
 								GetNextSymbol()
 							Else
-								m_error.Raise(-2147221473, "SyntaxAnalyser Meldung", "Vermisse ')' nach dem letzten IIF-Parameter", m_sym.Line, m_sym.Col, m_sym.Text)
+								m_error.Raise(vbObjectError + 31, "SyntaxAnalyser Meldung", "Vermisse ')' nach dem letzten IIF-Parameter", m_sym.Line, m_sym.Col, m_sym.Text)
 							End If
 						Else
-							m_error.Raise(-2147221470, "SyntaxAnalyser Meldung", "Vermisse ',' nach True-Value von IIF", m_sym.Line, m_sym.Col, m_sym.Text)
+							m_error.Raise(vbObjectError + 34, "SyntaxAnalyser Meldung", "Vermisse ',' nach True-Value von IIF", m_sym.Line, m_sym.Col, m_sym.Text)
 						End If
 					Else
-						m_error.Raise(-2147221470, "SyntaxAnalyser Meldung", "Vermisse ',' nach IIF-Bedingung", m_sym.Line, m_sym.Col, m_sym.Text)
+						m_error.Raise(vbObjectError + 34, "SyntaxAnalyser Meldung", "Vermisse ',' nach IIF-Bedingung", m_sym.Line, m_sym.Col, m_sym.Text)
 					End If
 				Else
-					m_error.Raise(-2147221471, "SyntaxAnalyser.Terminal", "Vermisse Klammerauf '(' nach IIF", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 33, "SyntaxAnalyser.Terminal", "Vermisse Klammerauf '(' nach IIF", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 			Case Symbol.Tokens.tokLeftParent
 				GetNextSymbol()
@@ -1467,12 +1467,12 @@ Friend Class SyntaxAnalyser
 				If m_sym.Token = Symbol.Tokens.tokRightParent Then
 					GetNextSymbol()
 				Else
-					m_error.Raise(-2147221473, "SyntaxAnalyser Meldung", "Vermisse Klammerzu ')'", m_sym.Line, m_sym.Col, m_sym.Text)
+					m_error.Raise(vbObjectError + 31, "SyntaxAnalyser Meldung", "Vermisse Klammerzu ')'", m_sym.Line, m_sym.Col, m_sym.Text)
 				End If
 			Case Symbol.Tokens.tokEOF
-				m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "Identifizierer oder Funktion oder '(' erwartet", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "Identifizierer oder Funktion oder '(' erwartet", m_sym.Line, m_sym.Col, m_sym.Text)
 			Case Else
-				m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "Ausdruck erwartet ; Symbol gefunden '" & m_sym.Text & "'", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "Ausdruck erwartet ; Symbol gefunden '" & m_sym.Text & "'", m_sym.Line, m_sym.Col, m_sym.Text)
 		End Select
 
 	End Sub
@@ -1618,7 +1618,7 @@ Friend Class SyntaxAnalyser
 		' Checked before the symbol is retrieved, so an undeclared name is reported before its
 		' parameter list is used.
 		If Not m_symboltable(ident, False, Identifier.IdentifierTypes.idFunction Or Identifier.IdentifierTypes.idSub) Then
-			m_error.Raise(-2147221467, "Statement", "Function/Sub '" & ident & "' not declared", m_lastSym.Line, m_lastSym.Col, ident)
+			m_error.Raise(vbObjectError + 37, "Statement", "Function/Sub '" & ident & "' not declared", m_lastSym.Line, m_lastSym.Col, ident)
 		End If
 
 		' Does this routine have actual parameters? (Parentheses are optional if not)
@@ -1655,7 +1655,7 @@ Friend Class SyntaxAnalyser
 
 		' Check that the right number of parameters were specified
 		If function_id.formalParameters.Count <> actparam Then
-			m_error.Raise(-2147221466, "SyntaxAnalyser Meldung", "Falsche Anzahl Parameter beim Aufruf der Funktion '" & ident & "' (" & CStr(function_id.formalParameters.Count) & " erwartet aber nur " & CStr(actparam) & " gefunden)", m_sym.Line, m_sym.Col, m_sym.Text)
+			m_error.Raise(vbObjectError + 38, "SyntaxAnalyser Meldung", "Falsche Anzahl Parameter beim Aufruf der Funktion '" & ident & "' (" & CStr(function_id.formalParameters.Count) & " erwartet aber nur " & CStr(actparam) & " gefunden)", m_sym.Line, m_sym.Col, m_sym.Text)
 		End If
 
 		' The calculation stack contains the values of the actual parameters at this point.
@@ -1674,7 +1674,7 @@ Friend Class SyntaxAnalyser
 			If m_sym.Token = Symbol.Tokens.tokRightParent Then
 				GetNextSymbol()
 			Else
-				m_error.Raise(-2147221472, "SyntaxAnalyser Meldung", "Expected: ')' after function parameters", m_sym.Line, m_sym.Col, m_sym.Text)
+				m_error.Raise(vbObjectError + 32, "SyntaxAnalyser Meldung", "Expected: ')' after function parameters", m_sym.Line, m_sym.Col, m_sym.Text)
 			End If
 		End If
 
@@ -1753,7 +1753,7 @@ Friend Class SyntaxAnalyser
 			m_code.Add(Code.Opcodes.opPopScope)
 
 		Else
-			m_error.Raise(-2147221468, "SyntaxAnalyser.BREAKStatement", "IF erwartet", m_sym.Line, m_sym.Col, m_sym.Text)
+			m_error.Raise(vbObjectError + 36, "SyntaxAnalyser.BREAKStatement", "IF erwartet", m_sym.Line, m_sym.Col, m_sym.Text)
 		End If
 	End Sub
 
