@@ -26,7 +26,7 @@ Partial Friend Class mdiObrivoMain
 		'bei Drdckknopf ESC können alle Berechnungen abgebrochen werden
 
         KeyPressedOnFrm = KeyAscii
-        If KeyAscii = 27 Then 'Damit man den Q-Compiler abbrechen kann
+        If KeyAscii = ESC Then 'Damit man den Q-Compiler abbrechen kann
             If ProgramIsRunning Then
                 If mnuRun.Enabled Then
                     If mnuRunStop.Enabled Then
@@ -226,9 +226,9 @@ InterpreterError:
 
         'Die Felder für die Editfenster werden initialisiert
 
-        ReDim ChildEditInfo(100)
+        ReDim ChildEditInfo(MaxEditChildWindow)
         Dim j As Short
-        For j = 0 To 100
+        For j = 0 To MaxEditChildWindow
             ChildEditInfo(j).Column = 1
             ChildEditInfo(j).Line = 1
             ChildEditInfo(j).SelStart = 0
@@ -321,7 +321,7 @@ InterpreterError:
         'Variablen der Ablaufkontrolle ruecksetzen
         ActionAllowed = False
         ObrivoBusy = False
-        PrintStatus("obrivo führt im Moment keinen Befehl aus")
+        PrintStatus(ObrivoAus)
 
         Buchstaben = 0
 
@@ -330,7 +330,7 @@ InterpreterError:
 
         'initialize com Port
 
-        If OnlineModus = -1 Then
+        If OnlineModus = ModeType.ONLINEMODUS Then
             ObrivoCommunication.OpenObrivoCom()
             DOUTLow = 0
             DOUTHigh = 0
@@ -345,7 +345,7 @@ InterpreterError:
         ' running.
         If Not ObrivoCommunication.InitObrivo2() Then
             ObrivoCommunication.ShowError(15)
-            OnlineModus = 0
+            OnlineModus = ModeType.OFFLINEMODUS
             ComPortOK = True
         End If
         ObrivoRuecksetzen()
@@ -440,7 +440,7 @@ InterpreterError:
         'damit beim Verlassen auch alle Schaltungen aus sind
         ObrivoRuecksetzen()
         ' The port is only open in online mode. End then stops the whole process.
-        If OnlineModus = -1 Then ObrivoCommunication.CloseObrivoCom()
+        If OnlineModus = ModeType.ONLINEMODUS Then ObrivoCommunication.CloseObrivoCom()
 
         'Ende des Programms
         End
@@ -491,7 +491,7 @@ InterpreterError:
         ' The counter goes up before the limit check, and the new window takes the new value as
         ' its number.
         LastActiveChildWindow = LastActiveChildWindow + 1 'Höchsten Fensterpointer um eins erhöhen
-        If LastActiveChildWindow > 100 Then Exit Sub 'vor 99 Programmen bei Selbstprogrammierung Schluss machen
+        If LastActiveChildWindow > MaxEditChildWindow Then Exit Sub 'vor 99 Programmen bei Selbstprogrammierung Schluss machen
 
         If LastActiveChildWindow > 0 Then
             'Aktivieren von Menüpunkten beim öffnen von Fenstern
@@ -729,7 +729,7 @@ InterpreterError:
 
         Run(False, ChildEditInfo(ActiveChildWindow).CompileFlag) ' Neue Anwendungs anfang
 
-        PrintStatus("obrivo führt im Moment keinen Befehl aus")
+        PrintStatus(ObrivoAus)
         ObrivoRuecksetzen()
         SetRunMode(False, True)
 
@@ -786,7 +786,7 @@ InterpreterError:
 
         Run(True, ChildEditInfo(ActiveChildWindow).CompileFlag)
 
-        PrintStatus("obrivo führt im Moment keinen Befehl aus")
+        PrintStatus(ObrivoAus)
         SetRunMode(True, True)
         'Menüeinträge auf Startniveau setzen
         ChildEditInfo(ActiveChildWindow).SaveFlag = tmpSaveFlag
@@ -1076,7 +1076,7 @@ InterpreterError:
     Private Sub mdiObrivoMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim KeyCode As Short = e.KeyCode
         Dim Shift As Short = e.KeyData \ &H10000
-        If KeyCode = 27 Then
+        If KeyCode = ESC Then
             If ProgramIsRunning Then
                 If mnuRun.Enabled Then
                     If mnuRunStop.Enabled Then
@@ -1126,7 +1126,7 @@ InterpreterError:
         Dim ExOrdner As String = IniPath
         IniOrdner.ShowDialog()
         If Not IniPath.Equals(ExOrdner) Then
-            If OnlineModus = -1 Then ObrivoCommunication.CloseObrivoCom()
+            If OnlineModus = ModeType.ONLINEMODUS Then ObrivoCommunication.CloseObrivoCom()
             LoadIniFile()
 
             'einstellen der Hintergrundfarbe der Ausgabebox
@@ -1139,7 +1139,7 @@ InterpreterError:
             'Variablen der Ablaufkontrolle ruecksetzen
             ActionAllowed = False
             ObrivoBusy = False
-            PrintStatus("obrivo führt im Moment keinen Befehl aus")
+            PrintStatus(ObrivoAus)
 
             Buchstaben = 0
 
@@ -1147,7 +1147,7 @@ InterpreterError:
 
             'initialize com Port
 
-            If OnlineModus = -1 Then
+            If OnlineModus = ModeType.ONLINEMODUS Then
                 ObrivoCommunication.OpenObrivoCom()
                 DOUTLow = 0
                 DOUTHigh = 0
@@ -1160,7 +1160,7 @@ InterpreterError:
 
             If Not ObrivoCommunication.InitObrivo2() Then
                 ObrivoCommunication.ShowError(15)
-                OnlineModus = 0
+                OnlineModus = ModeType.OFFLINEMODUS
                 ComPortOK = True
             End If
             ObrivoRuecksetzen()
