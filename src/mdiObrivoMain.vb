@@ -942,21 +942,21 @@ InterpreterError:
         Dim ent As Integer
         Index = -1
         'überprüfen ob Klick im Ausgangfeld war
-        If Y < 144 Then
+        If Y < YOffsetPic2 Then
             For dial_num = 0 To 7
                 Xdiff = StartX - x ' Ausgang High Po
-                Ydiff = (10 + ((dial_num * 16))) - Y
+                Ydiff = (StartY + ((dial_num * AbstY))) - Y
                 ent = CInt(System.Math.Sqrt((Xdiff * Xdiff) + (Ydiff * Ydiff)))
-                If ent <= 5 Then 'Klick in Ausgang Highpol
+                If ent <= Radius1 Then 'Klick in Ausgang Highpol
                     ' Even indexes are high pins (2n) and odd indexes are low pins (2n+1). The
                     ' command sent below uses Index + 1, so outputs are numbered from 1.
                     Index = dial_num * 2
                     Exit For
                 Else
-                    Xdiff = Xdiff + 16 '+16 da Breite Pin + Breite Lücke
-                    Ydiff = Ydiff + 8 ' Für Low Pot
+                    Xdiff = Xdiff + DistX '+16 da Breite Pin + Breite Lücke
+                    Ydiff = Ydiff + DistY ' Für Low Pot
                     ent = CInt(System.Math.Sqrt((Xdiff * Xdiff) + (Ydiff * Ydiff)))
-                    If ent <= 5 Then 'Klick in Ausgang Lowpol
+                    If ent <= Radius1 Then 'Klick in Ausgang Lowpol
                         Index = 1 + (dial_num * 2)
                         Exit For
                     End If
@@ -984,21 +984,21 @@ InterpreterError:
                     frmDigiOut.Enabled = True
                 End If
             End If
-        ElseIf Y < 144 + (6 * 8) Then
+        ElseIf Y < YOffsetPic3 Then
             If Not frmAnaOut.Visible Then
                 frmAnaOut.Show(Me)
             End If
             '***************************************************************************************
             '*************** Klick für neue Befehle (Eigabe in Echtzeit) ***************************
-        ElseIf Y < 144 + (24 * 8) Then
+        ElseIf Y < YOffsetPic4 Then
             If Not frmDigiIn.Visible Then
                 frmDigiIn.Show(Me)
             End If
-        ElseIf Y < 144 + (30 * 8) Then
+        ElseIf Y < YOffsetPic5 Then
             If Not frmAnaIn.Visible Then
                 frmAnaIn.Show(Me)
             End If
-        ElseIf Y < 144 + (36 * 8) Then
+        ElseIf Y < YOffsetPic6 Then
             Exit Sub
         Else
             ' allgemeine Daten des Bewegungsablaufs
@@ -1013,15 +1013,15 @@ InterpreterError:
     ''' </summary>
     Private Sub picInterface_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
         Dim Hinweis As String = ""
-        If eventArgs.Y < 144 Then
+        If eventArgs.Y < YOffsetPic2 Then
             Hinweis = "Digitale Ausgänge"
-        ElseIf eventArgs.Y < 144 + (6 * 8) Then
+        ElseIf eventArgs.Y < YOffsetPic3 Then
             Hinweis = "Analoge Ausgänge"
-        ElseIf eventArgs.Y < 144 + (24 * 8) Then
+        ElseIf eventArgs.Y < YOffsetPic4 Then
             Hinweis = "Digitale Eingänge"
-        ElseIf eventArgs.Y < 144 + (30 * 8) Then
+        ElseIf eventArgs.Y < YOffsetPic5 Then
             Hinweis = "Analoge Eingänge"
-        ElseIf eventArgs.Y >= 144 + (36 * 8) Then
+        ElseIf eventArgs.Y >= YOffsetPic6 Then
             Hinweis = "Schrittmotoren"
         End If
         If ToolTip1.GetToolTip(picInterface) <> Hinweis Then ToolTip1.SetToolTip(picInterface, Hinweis)
