@@ -43,7 +43,7 @@ Partial Friend Class mdiObrivoMain
     ''' <param name="SyntaxCheckOnly">If true, only compile; if false, run as well.</param>
     Private Sub Run(ByVal SyntaxCheckOnly As Boolean, ByRef CompileFlag As Short)
         Dim i As Short
-        Dim oldcursorPosition As Integer
+        Dim ErrLineStart As Integer
         Dim AuszugCharacter As String
         Dim AusgabeString As String
         Dim ErrStr As String
@@ -92,8 +92,8 @@ compileError:
             CompileFlag = -1
             'set cursor in text at position of error
             If .Col>0 Then
-                 oldcursorPosition = CType(ActiveMdiChild.ActiveControl, RichTextBox).GetFirstCharIndexFromLine(.Line - 1)
-                 CType(ActiveMdiChild.ActiveControl, RichTextBox).Select(oldcursorPosition + .Col - 1, IIf(.ErrSource<>"", Len(.ErrSource), 1))
+                 ErrLineStart = CType(ActiveMdiChild.ActiveControl, RichTextBox).GetFirstCharIndexFromLine(.Line - 1)
+                 CType(ActiveMdiChild.ActiveControl, RichTextBox).Select(ErrLineStart + .Col - 1, IIf(.ErrSource<>"", Len(.ErrSource), 1))
             End If
             PrintStatus("Fehler : " & .Description)
             MsgBox("Fehler in " & .source & " bei Zeile " & CStr(.Line) & "/ Zeichen " & CStr(.Col) & ":" & vbCrLf & .Description, MsgBoxStyle.Critical)
@@ -609,8 +609,8 @@ InterpreterError:
     End Sub
 
     Public Sub mnuFileSaveAs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileSaveAs.Click
-        Dim LastSaveFile As Short
-        FileSaveAs(LastSaveFile)
+        Dim Cancel As Short
+        FileSaveAs(Cancel)
     End Sub
 
     Public Sub mnuInfoHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
@@ -927,7 +927,7 @@ InterpreterError:
     ''' pin and hits the low pin of row 1, so Index = 3 and output 4 is switched.
     ''' </summary>
     Private Sub picInterface_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles picInterface.MouseDown
-        Dim dial_num As Short
+        Dim PinRow As Short
         ' Dividing by &H100000 turns the MouseButtons value into the old button code, so Left
         ' becomes 1. Dividing ModifierKeys by &H10000 gives Shift 1, Control 2 and Alt 4.
         Dim Button As Short = eventArgs.Button \ &H100000
@@ -939,29 +939,29 @@ InterpreterError:
         Dim Index As Short
         Dim Xdiff As Single
         Dim Ydiff As Single
-        Dim ent As Integer
+        Dim Distance As Integer
         Index = -1
         'überprüfen ob Klick im Ausgangfeld war
         If Y < YOffsetPic2 Then
-            For dial_num = 0 To 7
+            For PinRow = 0 To 7
                 Xdiff = StartX - x ' Ausgang High Po
-                Ydiff = (StartY + ((dial_num * AbstY))) - Y
-                ent = CInt(System.Math.Sqrt((Xdiff * Xdiff) + (Ydiff * Ydiff)))
-                If ent <= Radius1 Then 'Klick in Ausgang Highpol
+                Ydiff = (StartY + ((PinRow * AbstY))) - Y
+                Distance = CInt(System.Math.Sqrt((Xdiff * Xdiff) + (Ydiff * Ydiff)))
+                If Distance <= Radius1 Then 'Klick in Ausgang Highpol
                     ' Even indexes are high pins (2n) and odd indexes are low pins (2n+1). The
                     ' command sent below uses Index + 1, so outputs are numbered from 1.
-                    Index = dial_num * 2
+                    Index = PinRow * 2
                     Exit For
                 Else
                     Xdiff = Xdiff + DistX '+16 da Breite Pin + Breite Lücke
                     Ydiff = Ydiff + DistY ' Für Low Pot
-                    ent = CInt(System.Math.Sqrt((Xdiff * Xdiff) + (Ydiff * Ydiff)))
-                    If ent <= Radius1 Then 'Klick in Ausgang Lowpol
-                        Index = 1 + (dial_num * 2)
+                    Distance = CInt(System.Math.Sqrt((Xdiff * Xdiff) + (Ydiff * Ydiff)))
+                    If Distance <= Radius1 Then 'Klick in Ausgang Lowpol
+                        Index = 1 + (PinRow * 2)
                         Exit For
                     End If
                 End If
-            Next dial_num
+            Next PinRow
             If Index = -1 Then 'Wenn kein Pin angeklickt, dann Fenster Digitalausgang zeigen ...
                 If Not frmDigiOut.Visible Then
                     frmDigiOut.Show(Me)
@@ -1122,7 +1122,7 @@ InterpreterError:
     ''' Everything is reloaded only when the dialog changed IniPath. This repeats the start-up
     ''' sequence with a new communication object and refreshes the recent file texts.
     ''' </summary>
-    Private Sub EinstellungenLadenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IniOrdnerToolStripMenuItem.Click
+    Private Sub IniOrdnerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IniOrdnerToolStripMenuItem.Click
         Dim ExOrdner As String = IniPath
         IniOrdner.ShowDialog()
         If Not IniPath.Equals(ExOrdner) Then
