@@ -411,7 +411,7 @@ InterpreterError:
             Return
         End If
 
-        Dim RecentFilePath As String = CStr(mnuSender.Text)
+        Dim RecentFilePath As String = mnuSender.Text
         Dim RecentFileName As String = System.IO.Path.GetFileName(RecentFilePath)
         Dim oldPos As Integer = Len(RecentFilePath) - Len(RecentFileName)
         Dim oldDateiPfad As String = ""
@@ -429,7 +429,6 @@ InterpreterError:
     ''' </summary>
     Private Sub mdiObrivoMain_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         SaveIniFile()
         CloseAllFiles(Cancel) 'close all child windows
         eventArgs.Cancel = Cancel
@@ -719,9 +718,9 @@ InterpreterError:
                 .SelectAll()
                 ' Resetting font and colour removes the marks the compiler left from an earlier
                 ' error.
-                .SelectionFont = New System.Drawing.Font("Courier New", CSng(10), System.Drawing.FontStyle.Regular)
+                .SelectionFont = New System.Drawing.Font("Courier New", 10, System.Drawing.FontStyle.Regular)
                 .SelectionColor = Color.Black
-                .Select((Len(CType(ActiveMdiChild.ActiveControl, RichTextBox).Text)), 0)
+                .Select(Len(.Text), 0)
             End With
 
         End If
@@ -779,7 +778,7 @@ InterpreterError:
         'Fehlertext auf Bildschirm löschen
         With CType(ActiveMdiChild.ActiveControl, RichTextBox)
             .SelectAll()
-            .SelectionFont = New System.Drawing.Font("Courier New", CSng(10), System.Drawing.FontStyle.Regular)
+            .SelectionFont = New System.Drawing.Font("Courier New", 10, System.Drawing.FontStyle.Regular)
             .SelectionColor = Color.Black
             .DeselectAll()
         End With
@@ -834,13 +833,12 @@ InterpreterError:
         On Error Resume Next
         frmUmrechnung.Combo1.Items.Clear() 'zur sicherheit die Box erst leeren
         Dim Length As Integer
-        Dim action As MsgBoxResult
         Length = UBound(AInLoadedTables)
         'Nachsehen ob überhaupt schon Tabellen geladen wurden
         If Err.Number <> 9 Then
             FillComboBoxWithTableNames(AInLoadedTables(0).TabellenName)
         Else
-            action = MsgBox("Es wurde noch keine Tabelle angelegt/importiert!", MsgBoxStyle.Critical, "obrivo - Fehler")
+            MsgBox("Es wurde noch keine Tabelle angelegt/importiert!", MsgBoxStyle.Critical, "obrivo - Fehler")
             EntfernModus = False
             Exit Sub
         End If
@@ -928,10 +926,6 @@ InterpreterError:
     ''' </summary>
     Private Sub picInterface_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles picInterface.MouseDown
         Dim PinRow As Short
-        ' Dividing by &H100000 turns the MouseButtons value into the old button code, so Left
-        ' becomes 1. Dividing ModifierKeys by &H10000 gives Shift 1, Control 2 and Alt 4.
-        Dim Button As Short = eventArgs.Button \ &H100000
-        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim x As Single = eventArgs.X
         Dim Y As Single = eventArgs.Y
 
@@ -1035,7 +1029,7 @@ InterpreterError:
     Private Sub document_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
         Dim charsFitted As Integer = 0
         Dim linesFilled As Integer = 0
-        Dim myFont As New Font("Courier New", CSng(10), System.Drawing.FontStyle.Regular)
+        Dim myFont As New Font("Courier New", 10, System.Drawing.FontStyle.Regular)
         e.Graphics.MeasureString(strToPrint, myFont, e.MarginBounds.Size, StringFormat.GenericTypographic, charsFitted, linesFilled)
         ' PageNumber only ever goes up here; it is never reset in this handler.
         PageNumber = PageNumber + 1
@@ -1075,7 +1069,6 @@ InterpreterError:
     ''' </summary>
     Private Sub mdiObrivoMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim KeyCode As Short = e.KeyCode
-        Dim Shift As Short = e.KeyData \ &H10000
         If KeyCode = ESC Then
             If ProgramIsRunning Then
                 If mnuRun.Enabled Then
