@@ -180,10 +180,8 @@ InterpreterError:
     Private Sub mdiObrivoMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim strLoadFile As String
         Dim i As Integer
-        Dim oldPos As Integer
         Dim RecentFilePath As String
         Dim RecentFileName As String
-        Dim oldDateiPfad As String
         Dim Cancel As Short
 
         mnuFile.Text = My.Resources.str1
@@ -364,11 +362,6 @@ InterpreterError:
         For Each strloadfile In My.Application.CommandLineArgs
             RecentFilePath = strLoadFile
             RecentFileName = System.IO.Path.GetFileName(RecentFilePath)
-            oldPos = Len(RecentFilePath) - Len(RecentFileName)
-            oldDateiPfad = ""
-            If oldPos > 0 Then
-                oldDateiPfad = Microsoft.VisualBasic.Left(RecentFilePath, oldPos)
-            End If
             LoadFile(RecentFilePath, RecentFileName, Cancel)
             If mnuWinProgHelp.Checked Then Call ProgrammierFenster(2)
             ChangeRecentFiles(RecentFilePath)
@@ -382,19 +375,12 @@ InterpreterError:
     Public Sub mdiObrivoMain_StartupNextInstance(ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupNextInstanceEventArgs)
         Dim strLoadFile As String
         Dim Cancel As Short
-        Dim oldPos As Integer
         Dim RecentFilePath As String
         Dim RecentFileName As String
-        Dim oldDateiPfad As String
 
         For Each strLoadFile In e.CommandLine
             RecentFilePath = strLoadFile
             RecentFileName = System.IO.Path.GetFileName(RecentFilePath)
-            oldPos = Len(RecentFilePath) - Len(RecentFileName)
-            oldDateiPfad = ""
-            If oldPos > 0 Then
-                oldDateiPfad = Microsoft.VisualBasic.Left(RecentFilePath, oldPos)
-            End If
             LoadFile(RecentFilePath, RecentFileName, Cancel)
             If mnuWinProgHelp.Checked Then Call ProgrammierFenster(2)
             ChangeRecentFiles(RecentFilePath)
@@ -413,11 +399,6 @@ InterpreterError:
 
         Dim RecentFilePath As String = mnuSender.Text
         Dim RecentFileName As String = System.IO.Path.GetFileName(RecentFilePath)
-        Dim oldPos As Integer = Len(RecentFilePath) - Len(RecentFileName)
-        Dim oldDateiPfad As String = ""
-        If oldPos > 0 Then
-            oldDateiPfad = Microsoft.VisualBasic.Left(RecentFilePath, oldPos)
-        End If
         LoadFile(RecentFilePath, RecentFileName, Cancel)
         If mnuWinProgHelp.Checked Then Call ProgrammierFenster(2)
         ChangeRecentFiles(RecentFilePath)
@@ -555,8 +536,6 @@ InterpreterError:
 
         Dim RecentFilePath As String
         Dim RecentFileName As String
-        Dim oldPos As Integer
-        Dim oldDateiPfad As String
 
         On Error Resume Next
 
@@ -571,11 +550,6 @@ InterpreterError:
 
             RecentFilePath = CommonDialog1Open.FileName
             RecentFileName = CommonDialog1Open.SafeFileName
-            oldPos = Len(RecentFilePath) - Len(RecentFileName)
-            oldDateiPfad = ""
-            If oldPos > 0 Then
-                oldDateiPfad = Microsoft.VisualBasic.Left(RecentFilePath, oldPos)
-            End If
 
 
             LoadFile(RecentFilePath, RecentFileName, Cancel)
@@ -1186,19 +1160,12 @@ InterpreterError:
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim FilePaths() As String = DirectCast(e.Data.GetData(DataFormats.FileDrop), String())
             Dim strLoadFile As String
-            Dim oldPos As Integer
             Dim RecentFilePath As String
             Dim RecentFileName As String
-            Dim oldDateiPfad As String
             ' Each dropped file is loaded and added to the recent files, the same way as Open.
             For Each strLoadFile In FilePaths
                 RecentFilePath = strLoadFile
                 RecentFileName = System.IO.Path.GetFileName(RecentFilePath)
-                oldPos = Len(RecentFilePath) - Len(RecentFileName)
-                oldDateiPfad = ""
-                If oldPos > 0 Then
-                    oldDateiPfad = Microsoft.VisualBasic.Left(RecentFilePath, oldPos)
-                End If
                 LoadFile(RecentFilePath, RecentFileName, Cancel)
                 If mnuWinProgHelp.Checked Then Call ProgrammierFenster(2)
                 ChangeRecentFiles(RecentFilePath)
