@@ -122,7 +122,7 @@ Friend Class frmEdit
 	End Sub
 	
 	Private Sub frmEdit_QueryUnload(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Dim UnloadChildNumber, fileNumber As Short
+        Dim UnloadChildNumber, Cancel As Short
         Dim msg As String
         Dim response As Short
 
@@ -153,10 +153,10 @@ Friend Class frmEdit
                 Else
 
                     'file has no name yet, so give it one ...
-                    FileSaveAs(fileNumber)
+                    FileSaveAs(Cancel)
 
                     'if user cancels now, restore edit window and get out
-                    If fileNumber = 3 Then
+                    If Cancel = 3 Then
                         'set flag so frmEdit.QueryUnload knows that the MDIfrm.QueryUnload
                         'has been canceled
                         CancelUnload = -1
@@ -178,8 +178,8 @@ Friend Class frmEdit
 
 	Private Sub frmEdit_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Dim UnloadChildNumber As Short = WindowNumber
-        Dim msg As String
-        Dim response As Short
+        Dim Caption As String
+        Dim ChildNumber As Short
         Dim chan As Short
 
         ' Keeps ChildEditInfo(1 to LastActiveChildWindow) filled without gaps. Closing window 2 of
@@ -201,15 +201,14 @@ Friend Class frmEdit
                 ' Every MDI child is cast to frmEdit, so another MDI child form type would make
                 ' the cast fail. The form at index 0 is never looked at.
                 If Not My.Application.OpenForms.Item(chan).MdiParent Is Nothing Then
-                    msg = My.Application.OpenForms.Item(chan).Text
-                    ' response is reused here to hold the other window's number.
-                    response = (CType(My.Application.OpenForms.Item(chan), frmEdit).WindowNumber)
-                    If response > UnloadChildNumber Then
-                        ' msg goes in holding the old caption and is then written back as the
-                        ' window's caption.
-                        Call SetChildNumber(CType(response - 1, Short), msg)
-                        My.Application.OpenForms.Item(chan).Text = msg
-                        CType(My.Application.OpenForms.Item(chan), frmEdit).WindowNumber = CType(response - 1, Short)
+                    Caption = My.Application.OpenForms.Item(chan).Text
+                    ChildNumber = CType(My.Application.OpenForms.Item(chan), frmEdit).WindowNumber
+                    If ChildNumber > UnloadChildNumber Then
+                        ' SetChildNumber writes the new number into Caption, which is then written
+                        ' back as the window's caption.
+                        Call SetChildNumber(CType(ChildNumber - 1, Short), Caption)
+                        My.Application.OpenForms.Item(chan).Text = Caption
+                        CType(My.Application.OpenForms.Item(chan), frmEdit).WindowNumber = CType(ChildNumber - 1, Short)
 
                     End If
                 End If
@@ -344,7 +343,7 @@ Friend Class frmEdit
             Case System.Windows.Forms.Keys.Insert
                 If Shift = 0 Then
                     ' Not flips the Short flag between 0 and -1.
-                    ChildEditInfo(ActiveChildWindow).InsertMode = CType(Not ChildEditInfo(ActiveChildWindow).InsertMode, Short)
+                    ChildEditInfo(ActiveChildWindow).InsertMode = Not ChildEditInfo(ActiveChildWindow).InsertMode
                 End If
         End Select
     End Sub
@@ -441,8 +440,6 @@ Friend Class frmEdit
 	
 	Private Sub rtbEdit_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles rtbEdit.KeyUp
 		
-		Dim keycode As Short = CType(eventArgs.KeyCode, Short)
-		Dim shift As Short = eventArgs.KeyData \ &H10000
 		Dim line As Integer
 		
 		line = SendMessage(rtbEdit.Handle.ToInt32, EM_LINEFROMCHAR, CType(- 1, IntPtr), CType(0, IntPtr))
@@ -458,8 +455,6 @@ Friend Class frmEdit
         'this handles popup menus
         Dim lbutton As Integer = CType(eventArgs.Button, Integer)
         Dim lShift As Integer = CType(System.Windows.Forms.Control.ModifierKeys, Integer)
-        Dim x As Single = eventArgs.X
-        Dim y As Single = eventArgs.Y
 
 
         ' Popup menus appear only while no program runs. ModifierKeys must match exactly, so
