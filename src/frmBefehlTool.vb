@@ -69,7 +69,6 @@ Friend Class frmBefehlTool
 	''' Combo2.SelectedIndex is set at the end, because that assignment fills Combo1 from the table.
 	''' </summary>
 	Private Sub frmBefehlTool_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim lex As New LexicalAnalyser
         Dim Zaehler As Integer
         Zaehler = 0
 

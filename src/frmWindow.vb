@@ -16,7 +16,6 @@ Friend Class frmWindow
 	
 	Private Sub frmWindow_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 		Dim KeyCode As Short = eventArgs.KeyCode
-		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		
 		KeyPressedOnFrm = KeyCode
 		
@@ -40,7 +39,6 @@ Friend Class frmWindow
 	''' </summary>
 	Private Sub Text1_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Text1.KeyDown
 		Dim KeyCode As Short = eventArgs.KeyCode
-		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		
 		KeyPressedOnFrm = KeyCode
 		
