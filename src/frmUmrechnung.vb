@@ -12,11 +12,9 @@ Friend Class frmUmrechnung
         On Error Resume Next
 		If Not EditModus And Not ImportModus And Not EntfernModus Then
 			If Combo1.SelectedIndex = -1 Then
-				l = MsgBox("Bitte wählen Sie eine Tabelle aus oder klicken Sie auf 'Abbrechen!", MsgBoxStyle.Critical, "obrivo - Fehler")
+				MsgBox("Bitte wählen Sie eine Tabelle aus oder klicken Sie auf 'Abbrechen!", MsgBoxStyle.Critical, "obrivo - Fehler")
 				Exit Sub
 			End If
-			Dim Tmp As Byte
-			Dim tmp2 As Byte
 			' Modes 0 and 2 assign the table the same way. Any other mode skips the assignment but
 			' still writes the command lines below.
 			If AInUmrechnungZuweisungMode = 0 Then
@@ -28,9 +26,7 @@ Friend Class frmUmrechnung
                 frmAnaIn.Buttons(AktAIn).Enabled = True
                 frmAnaIn.CheckBox(AktAIn).Text = "Tabelle: " & AInUmrechnungsTabelle(AktAIn).TabellenName
                 frmAnaIn.Labels(AktAIn).Text = AInUmrechnungsTabelle(AktAIn).Einheit
-                Tmp = AktAIn
-                tmp2 = LoadAInValue(Tmp)
-                frmAnaIn.Textboxes2(AktAIn).Text = Trim(Str(CalcNewAIn(tmp2, AInUmrechnungsTabelle(AktAIn))))
+                frmAnaIn.Textboxes2(AktAIn).Text = Trim(Str(CalcNewAIn(LoadAInValue(AktAIn), AInUmrechnungsTabelle(AktAIn))))
             ElseIf AInUmrechnungZuweisungMode = 2 Then
                 AInUmrechnungsTabelle(AktAIn) = AInLoadedTables(Combo1.SelectedIndex)
                 Me.Close()
@@ -38,9 +34,7 @@ Friend Class frmUmrechnung
                 frmAnaIn.Buttons(AktAIn).Enabled = True
                 frmAnaIn.CheckBox(AktAIn).Text = "Tabelle: " & AInUmrechnungsTabelle(AktAIn).TabellenName
                 frmAnaIn.Labels(AktAIn).Text = AInUmrechnungsTabelle(AktAIn).Einheit
-                tmp2 = AktAIn
-                Tmp = LoadAInValue(tmp2)
-                frmAnaIn.Textboxes2(AktAIn).Text = Trim(Str(CalcNewAIn(Tmp, AInUmrechnungsTabelle(AktAIn))))
+                frmAnaIn.Textboxes2(AktAIn).Text = Trim(Str(CalcNewAIn(LoadAInValue(AktAIn), AInUmrechnungsTabelle(AktAIn))))
             End If
             ' Textboxes2 slots 4 and 5 hold the script commands, while slots 0 to 3 belong to the
             ' four inputs.
@@ -54,7 +48,7 @@ Friend Class frmUmrechnung
             frmAnaIn.ToolTip1.SetToolTip(frmAnaIn.Textboxes2(5), "Befehl wie er im OBRIVO-Basic zum Eingangswert umrechnen benutzt wird")
         ElseIf EditModus Then
             If Combo1.SelectedIndex = -1 Then
-                l = MsgBox("Bitte wählen Sie eine Tabelle aus oder klicken Sie auf 'Abbrechen!", MsgBoxStyle.Critical, "obrivo - Fehler")
+                MsgBox("Bitte wählen Sie eine Tabelle aus oder klicken Sie auf 'Abbrechen!", MsgBoxStyle.Critical, "obrivo - Fehler")
                 Exit Sub
             Else
                 ' Records which loaded slot is being edited, because Table receives the entry's
@@ -90,14 +84,13 @@ Friend Class frmUmrechnung
         End If
 	End Sub
 	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
-        Dim FileNInd As String
+        Dim DateiName As String
 		Dim FileEndung As String
-		Dim FileLen As String
 		Dim OBRIVOTable As Short
         Dim MyAttr As Object
         Dim MyLine(3) As String
 		Dim myRes As Object
-		Dim MySecRes As Short
+		Dim VorhandenerIndex As Short
         On Error Resume Next
 		' GetAttr raises error 53 when the folder is missing. Resume Next lets the check below
 		' create it before the dialog opens there.
@@ -115,15 +108,14 @@ Friend Class frmUmrechnung
 		CommonDialog1Open.Filter = "OBRIVO-Umrechnungstabelle (*.ctb)|*.ctb|Text (*.txt, *.csv)|*.txt;*.csv|Alle Dateien (*.*)|*.*"
 		CommonDialog1Open.ShowDialog()
 		If Not Err.Number = 2 Then 'cancel
-			FileNInd = CommonDialog1Open.FileName
-			FileLen = Len(FileNInd)
+			DateiName = CommonDialog1Open.FileName
 			' The extension is the last three characters. For example, "C:\a\b.ctb" has length 10,
 			' so Mid starts at 8 and gives "ctb". Four-letter extensions match no branch, so
 			' nothing is imported.
-			FileEndung = LCase(Mid(FileNInd, (CDbl(FileLen) - 2), 3))
+			FileEndung = LCase(Mid(DateiName, Len(DateiName) - 2, 3))
 			If (FileEndung = "txt") Or (FileEndung = "csv") Then
 				OBRIVOTable = 0
-				If ImportTextFile(FileNInd, OBRIVOTable, True) = 0 And Me.Visible Then
+				If ImportTextFile(DateiName, OBRIVOTable, True) = 0 And Me.Visible Then
 					HideAllTableFrames()
 					frmUmrechnungsTabelle.Width = frmUmrechnungsTabelle.Frame3.Width + 30
 					frmUmrechnungsTabelle.Height = frmUmrechnungsTabelle.Frame3.Height + frmUmrechnungsTabelle.Frame4.Height + 40
@@ -138,7 +130,7 @@ Friend Class frmUmrechnung
             ElseIf FileEndung = "ctb" Then
                 Dim fh As Short
                 fh = FreeFile()
-                FileOpen(fh, FileNInd, OpenMode.Binary, OpenAccess.Read, OpenShare.LockWrite)
+                FileOpen(fh, DateiName, OpenMode.Binary, OpenAccess.Read, OpenShare.LockWrite)
                 ' A .ctb file starts with four lines: marker, table name, unit and Art. They are
                 ' read here only to check the marker and name before the full import.
                 MyLine(0) = LineInput(fh)
@@ -148,22 +140,22 @@ Friend Class frmUmrechnung
                 FileClose(fh)
                 If MyLine(0) = "<OBRIVO-Tabelle, ZenveRix>" Then
                     OBRIVOTable = 4
-                    If ImportTextFile(FileNInd, OBRIVOTable, True) = 0 And Me.Visible Then
-                        ' MySecRes receives the index of the loaded table that already has this
+                    If ImportTextFile(DateiName, OBRIVOTable, True) = 0 And Me.Visible Then
+                        ' VorhandenerIndex receives the index of the loaded table that already has this
                         ' name.
-                        If TableNameExistAlready(MyLine(1), MySecRes) Then
+                        If TableNameExistAlready(MyLine(1), VorhandenerIndex) Then
                             myRes = MsgBox("Eine Tabelle mit diesem Namen existiert schon, überschreiben? ", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "obrivo - Fehler")
                             If myRes = MsgBoxResult.Yes Then
                                 ' Overwrite: the import appended the new table as the last entry.
                                 ' Copying it over the slot with the same name and then dropping
                                 ' the last slot replaces the old table without growing the list.
-                                AInLoadedTables(MySecRes) = AInLoadedTables(UBound(AInLoadedTables, 1))
+                                AInLoadedTables(VorhandenerIndex) = AInLoadedTables(UBound(AInLoadedTables, 1))
                                 ReDim Preserve AInLoadedTables(UBound(AInLoadedTables, 1) - 1)
-                                AInLoadedTables(MySecRes).TabellenName = MyLine(1)
-                                AInLoadedTables(MySecRes).Einheit = MyLine(2)
-                                AInLoadedTables(MySecRes).Art = CShort(MyLine(3))
-                                AInLoadedTables(MySecRes).TabellenDatei = FileNInd
-                                Combo1.SelectedIndex = MySecRes
+                                AInLoadedTables(VorhandenerIndex).TabellenName = MyLine(1)
+                                AInLoadedTables(VorhandenerIndex).Einheit = MyLine(2)
+                                AInLoadedTables(VorhandenerIndex).Art = CShort(MyLine(3))
+                                AInLoadedTables(VorhandenerIndex).TabellenDatei = DateiName
+                                Combo1.SelectedIndex = VorhandenerIndex
                             Else
                                 ' Declining the overwrite drops the entry the import just
                                 ' appended, so the list returns to its previous length.
@@ -173,7 +165,7 @@ Friend Class frmUmrechnung
                             AInLoadedTables(UBound(AInLoadedTables, 1)).TabellenName = MyLine(1)
                             AInLoadedTables(UBound(AInLoadedTables, 1)).Einheit = MyLine(2)
                             AInLoadedTables(UBound(AInLoadedTables, 1)).Art = CShort(MyLine(3))
-                            AInLoadedTables(UBound(AInLoadedTables, 1)).TabellenDatei = FileNInd
+                            AInLoadedTables(UBound(AInLoadedTables, 1)).TabellenDatei = DateiName
                             FillComboBoxWithTableNames(AInLoadedTables(UBound(AInLoadedTables, 1)).TabellenName)
                         End If
                     End If
@@ -181,7 +173,7 @@ Friend Class frmUmrechnung
                     myRes = MsgBox("Keine OBRIVO-Tabellen-Datei! Stattdessen als Text-Datei öffnen? ", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "obrivo - Fehler")
                     If myRes = MsgBoxResult.Yes Then
                         OBRIVOTable = 0
-                        If ImportTextFile(FileNInd, OBRIVOTable, True) = 0 And Me.Visible Then
+                        If ImportTextFile(DateiName, OBRIVOTable, True) = 0 And Me.Visible Then
                             FillComboBoxWithTableNames(AInLoadedTables(UBound(AInLoadedTables, 1)).TabellenName)
                         End If
                     End If
@@ -227,8 +219,8 @@ Friend Class frmUmrechnung
 		End If
 	End Sub
 	Private Sub frmUmrechnung_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-		Width = System.Convert.ToDouble((Frame1.Width + 20))
-		Height = System.Convert.ToDouble((Frame1.Height + Frame2.Height + 40))
+		Width = Frame1.Width + 20
+		Height = Frame1.Height + Frame2.Height + 40
 		Frame1.Top = 0
 		Frame1.Left = 0
 		Frame2.Top = Frame1.Height
