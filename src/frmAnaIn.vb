@@ -68,11 +68,10 @@ Friend Class frmAnaIn
 		End If
 	End Sub
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-        Dim Ergebnis As Byte, ReadAValue(3) As Byte
+        Dim ReadAValue(3) As Byte
         Dim ret As Short
         Dim Value As Short
         Dim Index As Short
-        Dim ChannelAReq As Byte
         ' ObrivoBusy is shared with the timer and the insert buttons. When it is already set,
         ' nothing is read and ret stays 0, so no error is shown.
         If Not ObrivoBusy Then
@@ -121,8 +120,6 @@ Friend Class frmAnaIn
     ''' </summary>
     Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         'eventSender ist laut Constraints ein Button
-        Dim i As Short
-        Dim TabellenNummerFromAktuelleATabelle As Short
         Dim eventSenderTemp As Button = CType(eventSender, Button)
         Dim ctl As Button
         Dim ctlIndex As Short
@@ -220,18 +217,17 @@ Friend Class frmAnaIn
 	''' shown.
 	''' </summary>
 	Private Sub Command8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command8.Click
-		Dim Aktiv As Short
-		Dim X As Object
+		Dim Fehler As Short
 		Dim Ergebnis As Double
 		Dim Wert As Short
 		If AInRememberLastAIn < 4 Then
 			If Len(Textboxes2(5).Text) > 0 Then
 				If Combo1.SelectedIndex = 0 Then
 				ElseIf Combo1.SelectedIndex = 1 Then 
-					Ergebnis = OBRIVOBefehlAInUseTable(AInUmrechnungsTabelle(AInRememberLastAIn).TabellenName, AInRememberLastAIn + 1, Aktiv)
-					X = MsgBox(Trim(Str(Ergebnis)), MsgBoxStyle.OkCancel, "Umgerechneter AIn-Wert")
+					Ergebnis = OBRIVOBefehlAInUseTable(AInUmrechnungsTabelle(AInRememberLastAIn).TabellenName, AInRememberLastAIn + 1, Fehler)
+					MsgBox(Trim(Str(Ergebnis)), MsgBoxStyle.OkCancel, "Umgerechneter AIn-Wert")
 				ElseIf Combo1.SelectedIndex = 2 Then 
-					Ergebnis = OBRIVOBefehlAInUseTable(AInUmrechnungsTabelle(AInRememberLastAIn).TabellenName, AInRememberLastAIn + 1, Aktiv)
+					Ergebnis = OBRIVOBefehlAInUseTable(AInUmrechnungsTabelle(AInRememberLastAIn).TabellenName, AInRememberLastAIn + 1, Fehler)
 					frmDebug.DebugPrint(Trim(Str(Ergebnis)))
 				End If
 			End If
@@ -239,11 +235,11 @@ Friend Class frmAnaIn
 			If Len(Textboxes2(5).Text) > 0 Then
 				If Combo1.SelectedIndex = 0 Then
 				ElseIf Combo1.SelectedIndex = 1 Then 
-					ObrivoCommunication.GetAIN(AInRememberLastAIn - 4, Wert, Aktiv)
-					If Aktiv = 0 Then X = MsgBox(Trim(Str(Wert)), MsgBoxStyle.OkCancel, "Wert am Eingang AIn " & Trim(Str(AInRememberLastAIn - 4 + 1))) Else ObrivoCommunication.ShowError(Aktiv)
+					ObrivoCommunication.GetAIN(AInRememberLastAIn - 4, Wert, Fehler)
+					If Fehler = 0 Then MsgBox(Trim(Str(Wert)), MsgBoxStyle.OkCancel, "Wert am Eingang AIn " & Trim(Str(AInRememberLastAIn - 4 + 1))) Else ObrivoCommunication.ShowError(Fehler)
 				ElseIf Combo1.SelectedIndex = 2 Then 
-					ObrivoCommunication.GetAIN(AInRememberLastAIn - 4, Wert, Aktiv)
-					If Aktiv = 0 Then frmDebug.DebugPrint(Trim(Str(Wert))) Else ObrivoCommunication.ShowError(Aktiv)
+					ObrivoCommunication.GetAIN(AInRememberLastAIn - 4, Wert, Fehler)
+					If Fehler = 0 Then frmDebug.DebugPrint(Trim(Str(Wert))) Else ObrivoCommunication.ShowError(Fehler)
 				End If
 			End If
 		End If
@@ -323,15 +319,8 @@ Friend Class frmAnaIn
 		Labels(2).Parent.Controls.Add(Labels(2))
 		Labels(3) = _Label1_3
 		Labels(3).Parent.Controls.Add(Labels(3))
-		Dim Addr As Integer
 		Dim Wert As Short
 		Dim ii As Short
-		Dim ReadAValue(3) As Byte
-		' von Obrivo
-		Dim A(0) As String
-		Dim Ret2 As Short
-		Dim Thread As System.Threading.Thread
-		A(0) = "OBRIVO"
 		Me.Text = My.Resources.str300
 		'Frame1
 		Frame1.Text = "Anzeige :"
@@ -341,8 +330,7 @@ Friend Class frmAnaIn
 			ToolTip1.SetToolTip(Textboxes1(ii), "Name des analogen Eingangs am OBRIVO")
 			ToolTip1.SetToolTip(Textboxes1(ii + 4), "Wert von 0..255 der am Eingang anliegt")
 			ToolTip1.SetToolTip(CheckBox(ii), "Umrechnung aktivieren/ausschalten")
-			' A CheckState of 1 means Checked.
-			If CheckBox(ii).CheckState = 1 Then
+			If CheckBox(ii).CheckState = System.Windows.Forms.CheckState.Checked Then
 				CheckBox(ii).Text = "Tabelle: keine gewählt"
 			End If
 		Next ii
@@ -369,7 +357,7 @@ Friend Class frmAnaIn
 		Frame2.Top = Frame4.Height + Frame3.Height + Frame1.Height
 		Frame2.Left = 0
 		For ii = 0 To 3
-			Dim I As Short, k As Short
+			Dim k As Short
             ' Tables are matched by name against AInLoadedTables. If the name is not found,
             ' conversion is switched off for that input.
             If TableNameExistAlready(AInUmrechnungsTabelle(ii).TabellenName, k) Then
@@ -381,8 +369,7 @@ Friend Class frmAnaIn
                 ' Load attaches Check_CheckStateChanged before this, so the handler runs here.
                 ' Geladen is still False, so no dialog opens during Load.
                 CheckBox(ii).CheckState = System.Windows.Forms.CheckState.Checked
-                ' With Option Strict Off, 1 converts to True.
-                Buttons(ii).Enabled = 1
+                Buttons(ii).Enabled = True
                 CheckBox(ii).Text = "Tabelle: " & AInUmrechnungsTabelle(ii).TabellenName
                 Labels(ii).Text = AInUmrechnungsTabelle(ii).Einheit
                 Textboxes2(ii).Text = Trim(Str(CalcNewAIn(LoadAInValue(ii), AInUmrechnungsTabelle(ii))))
@@ -413,7 +400,6 @@ Friend Class frmAnaIn
 		End If
 		For ii = 0 To 3
             Textboxes1(ii).Text = AnalogEin(ii)
-            A(0) = Trim(Str(ii + 1))
         Next ii
 		Geladen = True
 	End Sub
@@ -474,9 +460,9 @@ Friend Class frmAnaIn
 					End If
 					Textboxes1(I + 4).Text = Str(Wert)
 					If Wert < 2 Then
-						PinAE(I) = 0
+						PinAE(I) = False
 					Else
-						PinAE(I) = 1
+						PinAE(I) = True
 					End If
 				Next I
 			Else
