@@ -253,14 +253,12 @@ Friend Class frmAnaOut
 	End Sub
 	
     Private Sub Text1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        Dim Index As Short = -1
         Dim Textfeld As System.Windows.Forms.TextBox = eventSender
         Textfeld.SelectAll()
     End Sub
 
     Private Sub Text1_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
         Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
         Dim Index As Short = -1
         Dim Textfeld As System.Windows.Forms.TextBox
         Textfeld = eventSender
