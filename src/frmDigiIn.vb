@@ -5,7 +5,7 @@ Friend Class frmDigiIn
 	
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
 		
-		Dim IsError, Channel As Short
+		Dim Fehler, Channel As Short
 		
 		' ObrivoBusy blocks a second request while one is running; it is cleared only at the end of
 		' this handler.
@@ -15,14 +15,14 @@ Friend Class frmDigiIn
 		
 		Call PrintStatus("obrivo führt Befehl aus")
 		If ObrivoCommunication.InitObrivo2 Then
-			Call ObrivoCommunication.GetDIN(IsError)
+			Call ObrivoCommunication.GetDIN(Fehler)
 		Else
 			' A failed init is reported through ShowError like a device error code.
-			IsError = 15
+			Fehler = 15
 		End If
 		
         Enabled = True
-        If IsError = 0 Then
+        If Fehler = 0 Then
             For Channel = 0 To 7
                 If (DINLow And Power2(Channel)) = 0 Then
                     ' Low byte: channel n drives indicator Text1(n + 16) and PinDE(n), so inputs 1
@@ -53,7 +53,7 @@ Friend Class frmDigiIn
 
             Call PinsZeichnen(4)
         Else
-            Call ObrivoCommunication.ShowError(IsError)
+            Call ObrivoCommunication.ShowError(Fehler)
         End If
 
         Call PrintStatus("obrivo führt im Moment keinen Befehl aus")
