@@ -32,13 +32,11 @@ Friend Class frmParameter
     ''' </summary>
     Private Function ChangeSettings(ByRef tempObrivoComPort As String) As Boolean
 
-        Dim TestComPort As Boolean
-
         ChangeSettings = True
 
-        If OnlineModus = -1 Then ObrivoCommunication.CloseObrivoCom()
+        If OnlineModus = ModeType.ONLINEMODUS Then ObrivoCommunication.CloseObrivoCom()
         ObrivoCommunication = KommunikationsFactory.GenerateComClass(ObrivoComPort)
-        If OnlineModus = -1 Then
+        If OnlineModus = ModeType.ONLINEMODUS Then
 
             ObrivoCommunication.OpenObrivoCom()
 
@@ -46,9 +44,7 @@ Friend Class frmParameter
             Command1.Enabled = False
             Command2.Enabled = False
 
-            TestComPort = ObrivoCommunication.TestObrivo
-
-            If TestComPort = False Then
+            If ObrivoCommunication.TestObrivo = False Then
                 ' SelectedIndex still holds the index chosen at load, so the combo returns to the
                 ' previous port.
                 Combo1.SelectedIndex = SelectedIndex
