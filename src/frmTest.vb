@@ -27,7 +27,7 @@ Friend Partial Class frmTest
     ''' really changes. Returns False only when the device test fails, and then the mode is set back
     ''' to offline.
     ''' </summary>
-    Private Function CheckSettings(ByRef tempState As Boolean) As Boolean
+    Private Function CheckSettings(ByRef WasOnline As Boolean) As Boolean
 
         CheckSettings = True
 
@@ -38,9 +38,9 @@ Friend Partial Class frmTest
             End If
             OnlineModus = ModeType.ONLINEMODUS
 
-            ' tempState holds the mode from before the call, converted to Boolean. The device test
+            ' WasOnline holds the mode from before the call, converted to Boolean. The device test
             ' runs only when that value is False.
-            If tempState = False Then
+            If WasOnline = False Then
                 ' Only when a new setting
                 Command0.Enabled = False
                 Command1.Enabled = False
