@@ -329,20 +329,20 @@ Public Function ImportTextFile(ByRef FileName As String, ByRef SkipLines As Shor
 Dim CurrentLine As Short
 Dim iLineCount As Integer
 Dim NewData As String
-Dim NewDataRicht As Double
-Dim NewDataWerte As Integer
+Dim EntryValue As Double
+Dim EntryIndex As Integer
 Dim FreeDatNr As Short
 Dim UBoundOld As Integer
 Dim LineIndex As Integer
 Dim ByteVal As Byte
-Dim dFirstReadMinus As Boolean
-Dim dFirstReadPlus As Boolean
-Dim PlusCheck As Boolean
-Dim MinusCheck As Boolean
-Dim TextPartNumbers() As Byte
-Dim TextPartDot() As Byte
-Dim LoadText As String
-Dim LoadDot As String
+Dim ReadingIndex As Boolean
+Dim ReadingValue As Boolean
+Dim ValueDone As Boolean
+Dim IndexDone As Boolean
+Dim IndexChars() As Byte
+Dim ValueChars() As Byte
+Dim IndexText As String
+Dim ValueText As String
 Dim LineIndex2 As Integer
 
     On Error Resume Next
@@ -375,13 +375,13 @@ Dim LineIndex2 As Integer
         If CurrentLine >= SkipLines + 1 Then
             ' Error 62 is input past end of file; reading stops there.
             If Err.Number = 62 And EOF(FreeDatNr) = True Then Exit Do
-            dFirstReadMinus = False
-            dFirstReadPlus = False
-            PlusCheck = False
-            MinusCheck = False
+            ReadingIndex = False
+            ReadingValue = False
+            ValueDone = False
+            IndexDone = False
             ' Element 0 of both buffers stays unused; the loops below start at 1.
-            ReDim TextPartNumbers(0)
-            ReDim TextPartDot(0)
+            ReDim IndexChars(0)
+            ReDim ValueChars(0)
             ' The first run of numeric characters becomes the index text, and the run after the
             ' first other character becomes the value text. So "12;3,75" gives index 12 and value
             ' 3.75. Characters before the first run are ignored.
@@ -392,61 +392,61 @@ Dim LineIndex2 As Integer
                     'zahlen rein irgendwo
                     If ByteVal = Asc(",") Then ByteVal = Asc(".")
 
-                    If Not dFirstReadMinus And Not MinusCheck Then
+                    If Not ReadingIndex And Not IndexDone Then
                         'kein minus dazwischen gehabt
-                        dFirstReadMinus = True
-                        ReDim Preserve TextPartNumbers(UBound(TextPartNumbers) + 1)
-                        TextPartNumbers(UBound(TextPartNumbers)) = ByteVal
+                        ReadingIndex = True
+                        ReDim Preserve IndexChars(UBound(IndexChars) + 1)
+                        IndexChars(UBound(IndexChars)) = ByteVal
                     Else
-                        If MinusCheck And Not dFirstReadPlus Then
-                            dFirstReadPlus = True
-                            ReDim Preserve TextPartDot(UBound(TextPartDot) + 1)
-                            TextPartDot(UBound(TextPartDot)) = ByteVal
+                        If IndexDone And Not ReadingValue Then
+                            ReadingValue = True
+                            ReDim Preserve ValueChars(UBound(ValueChars) + 1)
+                            ValueChars(UBound(ValueChars)) = ByteVal
                         Else
-                            If dFirstReadMinus Then
-                                ReDim Preserve TextPartNumbers(UBound(TextPartNumbers) + 1)
-                                TextPartNumbers(UBound(TextPartNumbers)) = ByteVal
+                            If ReadingIndex Then
+                                ReDim Preserve IndexChars(UBound(IndexChars) + 1)
+                                IndexChars(UBound(IndexChars)) = ByteVal
                             Else
-                                If dFirstReadPlus Then
-                                    ReDim Preserve TextPartDot(UBound(TextPartDot) + 1)
-                                    TextPartDot(UBound(TextPartDot)) = ByteVal
+                                If ReadingValue Then
+                                    ReDim Preserve ValueChars(UBound(ValueChars) + 1)
+                                    ValueChars(UBound(ValueChars)) = ByteVal
                                 End If
                             End If
                         End If
                     End If
                 Else
                     'leerzeichen oder sonst was ...
-                    If dFirstReadMinus And Not MinusCheck Then
-                        dFirstReadMinus = False
-                        MinusCheck = True
+                    If ReadingIndex And Not IndexDone Then
+                        ReadingIndex = False
+                        IndexDone = True
                     Else
-                        If dFirstReadPlus And Not PlusCheck Then
-                            dFirstReadPlus = False
-                            PlusCheck = True
+                        If ReadingValue And Not ValueDone Then
+                            ReadingValue = False
+                            ValueDone = True
                         End If
                     End If
                 End If
             Next
 
-            LoadText = ""
-            For LineIndex2 = 1 To UBound(TextPartNumbers)
-                LoadText = LoadText & Chr(TextPartNumbers(LineIndex2))
+            IndexText = ""
+            For LineIndex2 = 1 To UBound(IndexChars)
+                IndexText = IndexText & Chr(IndexChars(LineIndex2))
             Next
-            LoadDot = ""
-            For LineIndex2 = 1 To UBound(TextPartDot)
-                LoadDot = LoadDot & Chr(TextPartDot(LineIndex2))
+            ValueText = ""
+            For LineIndex2 = 1 To UBound(ValueChars)
+                ValueText = ValueText & Chr(ValueChars(LineIndex2))
             Next
             ' The index must be plain digits, so a signed or fractional index is dropped. The
             ' value may start with a minus or a dot.
-            If (LoadText Like "#" Or LoadText Like "#*#") And (LoadDot Like "#" Or LoadDot Like "#*#" Or LoadDot Like "-#*#" Or LoadDot Like "-#" Or LoadDot Like ".#*#" Or LoadDot Like ",#*#") Then
+            If (IndexText Like "#" Or IndexText Like "#*#") And (ValueText Like "#" Or ValueText Like "#*#" Or ValueText Like "-#*#" Or ValueText Like "-#" Or ValueText Like ".#*#" Or ValueText Like ",#*#") Then
                 'keine Nummer vor einem punkt und hinter punkt kein minus am anfang 1234,456-
-                NewDataWerte = CInt(LoadText)
-                NewDataRicht = Val(LoadDot)
+                EntryIndex = CInt(IndexText)
+                EntryValue = Val(ValueText)
                 ' Indices outside 0 to 255 are skipped; a repeated index overwrites the earlier
                 ' value.
-                If NewDataWerte >= 0 And NewDataWerte <= 255 Then
-                    AInLoadedTables(UBound(AInLoadedTables)).Richtwerte(NewDataWerte) = NewDataRicht
-                    AInLoadedTables(UBound(AInLoadedTables)).RichtwertDirty(NewDataWerte) = True
+                If EntryIndex >= 0 And EntryIndex <= 255 Then
+                    AInLoadedTables(UBound(AInLoadedTables)).Richtwerte(EntryIndex) = EntryValue
+                    AInLoadedTables(UBound(AInLoadedTables)).RichtwertDirty(EntryIndex) = True
                     iLineCount = iLineCount + 1
                 End If
             End If
@@ -621,20 +621,20 @@ Public Sub ShowAndCreateTable(ByRef Art As Short)
 End Sub
 
 Public Function TableNameExistAlready(ByRef TableName As String, Optional ByRef ReturnIndex As Short = 0) As Boolean
-Dim UBoundOld As Integer
+Dim UpperBound As Integer
 Dim i As Integer
 
     On Error Resume Next
 
     TableNameExistAlready = False
-    UBoundOld = UBound(AInLoadedTables)
+    UpperBound = UBound(AInLoadedTables)
 
     If Err.Number = 9 Then
         ' sonst ist alles falsch gelaufen
         Exit Function
     End If
 
-    For i = 0 To UBoundOld
+    For i = 0 To UpperBound
         ' Returns the first match; ReturnIndex is left unchanged when no name matches.
         If AInLoadedTables(i).TabellenName = TableName Then
             TableNameExistAlready = True
