@@ -287,7 +287,7 @@ Public MustInherit Class AbstraktKommunikation
 
         If Not ObrivoBusy Then
             ObrivoBusy = True
-            PrintStatus("obrivo führt Befehl aus")
+            PrintStatus(ObrivoEin)
 
             If ComPortOK Then
 
@@ -630,7 +630,7 @@ Public MustInherit Class AbstraktKommunikation
             Else
                 ErrorCode = 21S
             End If
-            PrintStatus("obrivo führt im Moment keinen Befehl aus")
+            PrintStatus(ObrivoAus)
             ObrivoBusy = False
         End If
         If ErrorCode <> 0S Then
@@ -651,14 +651,14 @@ Public MustInherit Class AbstraktKommunikation
 
         If Not ObrivoBusy Then
             ObrivoBusy = True
-            PrintStatus("obrivo führt Befehl aus")
+            PrintStatus(ObrivoEin)
 
             If ComPortOK Then
                 TestObrivo = InitObrivo2()
             End If
 
             ObrivoBusy = False
-            PrintStatus("obrivo führt im Moment keinen Befehl aus")
+            PrintStatus(ObrivoAus)
         End If
         Wait.Close()
     End Function

@@ -76,7 +76,7 @@ Friend Class frmAnaIn
         ' nothing is read and ret stays 0, so no error is shown.
         If Not ObrivoBusy Then
             ObrivoBusy = True
-            PrintStatus("obrivo führt Befehl aus")
+            PrintStatus(ObrivoEin)
             If ObrivoCommunication.InitObrivo2() Then
                 For Index = 0 To 3 'Alten Wert in rechter Anzeige eintragen
                     Call ObrivoCommunication.GetAIN(Index, Value, ret)
@@ -101,7 +101,7 @@ Friend Class frmAnaIn
             End If
             'Formteile aktivieren
             Me.Enabled = True
-            PrintStatus("obrivo führt im Moment keinen Befehl aus")
+            PrintStatus(ObrivoAus)
             ObrivoBusy = False
         End If
         If ret <> 0 Then

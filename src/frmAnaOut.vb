@@ -33,7 +33,7 @@ Friend Class frmAnaOut
 		Me.Enabled = False
 		If Not ObrivoBusy Then
 			ObrivoBusy = True
-			PrintStatus("obrivo führt Befehl aus")
+			PrintStatus(ObrivoEin)
 			If ComPortOK Then
 				If ObrivoCommunication.InitObrivo2 Then
 					If Text2.Text <> "" Then
@@ -61,7 +61,7 @@ Friend Class frmAnaOut
 			Else
 				Fehler = 21
 			End If
-			PrintStatus("obrivo führt im Moment keinen Befehl aus")
+			PrintStatus(ObrivoAus)
 			ObrivoBusy = False
 		End If
 		If Fehler Then ObrivoCommunication.ShowError(Fehler)
@@ -87,7 +87,7 @@ Friend Class frmAnaOut
 		Me.Enabled = False
 		If Not ObrivoBusy Then
 			ObrivoBusy = True
-			PrintStatus("obrivo führt Befehl aus")
+			PrintStatus(ObrivoEin)
 			If ComPortOK Then
 				If ObrivoCommunication.InitObrivo2 Then
 					ObrivoCommunication.SubAnalogOutput(1, 0, Fehler)
@@ -107,7 +107,7 @@ Friend Class frmAnaOut
 			Else
 				Fehler = 21
 			End If
-			PrintStatus("obrivo führt im Moment keinen Befehl aus")
+			PrintStatus(ObrivoAus)
 			ObrivoBusy = False
 		End If
 		If Fehler Then ObrivoCommunication.ShowError(Fehler)

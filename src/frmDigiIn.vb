@@ -13,7 +13,7 @@ Friend Class frmDigiIn
 		ObrivoBusy = True
 		Enabled = False
 		
-		Call PrintStatus("obrivo führt Befehl aus")
+		Call PrintStatus(ObrivoEin)
 		If ObrivoCommunication.InitObrivo2 Then
 			Call ObrivoCommunication.GetDIN(Fehler)
 		Else
@@ -56,7 +56,7 @@ Friend Class frmDigiIn
             Call ObrivoCommunication.ShowError(Fehler)
         End If
 
-        Call PrintStatus("obrivo führt im Moment keinen Befehl aus")
+        Call PrintStatus(ObrivoAus)
 		
         ObrivoBusy = False
 		

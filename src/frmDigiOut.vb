@@ -37,7 +37,7 @@ Friend Class frmDigiOut
 		Me.Enabled = False
 		If Not ObrivoBusy Then
 			ObrivoBusy = True
-			PrintStatus("obrivo führt Befehl aus")
+			PrintStatus(ObrivoEin)
 			If ComPortOK Then
 				If ObrivoCommunication.InitObrivo2 Then
 					If Bits <> "" Then ObrivoCommunication.SubDigitalOutputs(Bits, Fehler)
@@ -49,7 +49,7 @@ Friend Class frmDigiOut
 			Else
 				Fehler = 21
 			End If
-			PrintStatus("obrivo führt im Moment keinen Befehl aus")
+			PrintStatus(ObrivoAus)
 			ObrivoBusy = False
 		End If
 		If Fehler Then ObrivoCommunication.ShowError(Fehler)

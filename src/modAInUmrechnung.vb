@@ -477,7 +477,7 @@ Dim TempData As Short
     ' and 0 is returned.
     If ObrivoBusy = False Then
         ObrivoBusy = True
-        PrintStatus("obrivo führt Befehl aus")
+        PrintStatus(ObrivoEin)
         frmAnaIn.Enabled = False
         If ObrivoCommunication.InitObrivo2 = True Then
             For u = 0 To 3
@@ -495,7 +495,7 @@ Dim TempData As Short
             ErrorCode = 15
         End If
         frmAnaIn.Enabled = True
-        PrintStatus("obrivo führt im Moment keinen Befehl aus")
+        PrintStatus(ObrivoAus)
         ObrivoBusy = False
     End If
 
