@@ -202,8 +202,8 @@ Public MustInherit Class AbstraktKommunikation
         'Obrivo's Interpreter
         Dim Zaehler As Short
 
-        ReDim Befehle(22)
-        For Zaehler = 0S To 22S
+        ReDim Befehle(MaxBefehl)
+        For Zaehler = 0S To MaxBefehl
             Befehle(Zaehler).Code_Renamed = CodeNOP
         Next
 

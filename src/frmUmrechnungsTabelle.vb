@@ -157,7 +157,7 @@ Friend Class frmUmrechnungsTabelle
 
 	''' <summary>
 	''' Without saving, the table a .txt/.csv import appended is dropped again. Table gets its own arrays, so it
-	''' no longer shares them with a loaded table (frmUmrechnung.Command4 clears them in place).
+	''' shares none with a loaded table (frmUmrechnung.Command4 clears them in place).
 	''' </summary>
 	Private Sub frmUmrechnungsTabelle_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 		If Modus = 3 And Not Gespeichert Then
