@@ -2449,10 +2449,8 @@ DateiScheiss:
 	Public Sub FileSaveAs(ByRef Cancel As Short)
 		On Error Resume Next
 
-		Dim LenC As Integer
 		Dim TempNewFileName As String
 		Dim TempNewFileTitle As String
-		Dim TempPath As String
 		Dim Title As String = ClipExtension(ChildEditInfo(ActiveChildWindow).FileTitle)
 
 		mdiObrivoMain.CommonDialog1Save.FileName = ""
@@ -2464,9 +2462,6 @@ DateiScheiss:
 		If Not (mdiObrivoMain.CommonDialog1Save.ShowDialog = Windows.Forms.DialogResult.Cancel) Then
 			TempNewFileName = mdiObrivoMain.CommonDialog1Save.FileName
 			TempNewFileTitle = System.IO.Path.GetFileName(mdiObrivoMain.CommonDialog1Save.FileName)
-			LenC = Len(TempNewFileName) - Len(TempNewFileTitle)
-			TempPath = ""
-			If LenC > 0 Then TempPath = Microsoft.VisualBasic.Left(TempNewFileName, LenC)
 
 			' The file is written before the stored name and the title are changed.
 			FileSave(TempNewFileName)
